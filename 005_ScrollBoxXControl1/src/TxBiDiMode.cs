@@ -1,0 +1,16 @@
+using System;
+using System.Runtime.InteropServices;
+namespace ScrollBoxXControl1
+{
+	/// <summary>
+	/// Integer values must match the control's own numbering.
+	/// </summary>
+	[Guid("13EAC49B-36CC-11D7-A224-F420CCE10E70")]
+	public enum TxBiDiMode : int
+	{
+		bdLeftToRight = 0,
+		bdRightToLeft = 1,
+		bdRightToLeftNoAlign = 2,
+		bdRightToLeftReadingOnly = 3
+	}
+}

@@ -1,0 +1,66 @@
+Partial Class frmMain
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents mnuPrevedenieOpravy As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuyobraykody As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDBase_2 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDBase_3 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnubar23 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents _mnuBIO_0 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuBIO_1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuDatabase As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuDataAdd1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnunacitatdoyalohy As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnubar33 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuaktcas As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuBar11 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuDataNow As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuDataLast As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuDataDay As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuPritomny1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnunepritomnz As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuDataDoch As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnustat As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuBar10 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuspolsumar As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuspolsumodd As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnubar18 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuDataUp As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuDataHist As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnustatistika As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents mnuBar13 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents _mnudatashow_0 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuPn_spolu_0 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuPn_spolu_1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuPn_spolu_2 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuPn_spolu_3 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_2 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_3 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuplatvo_0 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuplatvo_1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_5 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuneplatvo_0 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuneplatvo_1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_7 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_8 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_9 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnusluz_0 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnusluz_1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_11 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_12 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow1_11 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow1_12 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow1_13 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow1_14 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnudatashow_29 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow2_15 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow2_16 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow2_17 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow2_18 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow2_19 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow2_20 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents _mnuDataShow2_21 As System.Windows.Forms.ToolStripMenuItem
+#End Region
+End Class

@@ -1,0 +1,59 @@
+Partial Friend Class frmMain
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents Toolbar2 As System.Windows.Forms.ToolStrip
+	Public WithEvents Label5 As System.Windows.Forms.Label
+	Public WithEvents lblDoch As System.Windows.Forms.Label
+	Public WithEvents Line6 As Microsoft.VisualBasic.PowerPacks.LineShape
+	Public WithEvents Line5 As Microsoft.VisualBasic.PowerPacks.LineShape
+	Public WithEvents fraDoch As System.Windows.Forms.GroupBox
+	Public WithEvents dbgPersons As AxMSFlexGridLib.AxMSFlexGrid
+	Public WithEvents ScrollBoxX1 As AxScrollBoxXControl1.AxScrollBoxX
+	Public WithEvents ScrollBoxX2 As AxScrollBoxXControl1.AxScrollBoxX
+	Public WithEvents _cmdHore_1 As System.Windows.Forms.Button
+	Public WithEvents _cmdHore_0 As System.Windows.Forms.Button
+	Public WithEvents fraPersons As System.Windows.Forms.GroupBox
+	Public WithEvents txtSearch As System.Windows.Forms.MaskedTextBox
+	Public WithEvents lblPersoncell As System.Windows.Forms.Label
+	Public WithEvents Label3 As System.Windows.Forms.Label
+	Public WithEvents Line4 As Microsoft.VisualBasic.PowerPacks.LineShape
+	Public WithEvents Line3 As Microsoft.VisualBasic.PowerPacks.LineShape
+	Public WithEvents Frame1 As System.Windows.Forms.GroupBox
+	Public WithEvents imlIcons1 As System.Windows.Forms.ImageList
+	Public WithEvents imlIcons2 As System.Windows.Forms.ImageList
+	Public WithEvents imlPersons2 As System.Windows.Forms.ImageList
+	Public WithEvents imlPersons1 As System.Windows.Forms.ImageList
+	Public WithEvents _cmdControl_5 As System.Windows.Forms.Button
+	Public WithEvents stbStatus As AxComctlLib.AxStatusBar
+	Public WithEvents lblViewpec As System.Windows.Forms.Label
+	Public WithEvents lblCitacka As System.Windows.Forms.Label
+	Public WithEvents Label2 As System.Windows.Forms.Label
+	Public WithEvents pcbViewpec As System.Windows.Forms.Panel
+	Public WithEvents timTime As System.Windows.Forms.Timer
+	Public WithEvents timDoch As System.Windows.Forms.Timer
+	Public WithEvents _cmdControl_3 As System.Windows.Forms.Button
+	Public WithEvents _cmdControl_4 As System.Windows.Forms.Button
+	Public WithEvents _cmdControl_2 As System.Windows.Forms.Button
+	Public WithEvents _cmdControl_1 As System.Windows.Forms.Button
+	Public WithEvents _cmdControl_0 As System.Windows.Forms.Button
+	Public WithEvents _tbToolbar_Button1 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents _tbToolbar_Button2 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button3 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button4 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button5 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button7 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents _tbToolbar_Button8 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button9 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button10 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button11 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button12 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button13 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents _tbToolbar_Button14 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button15 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button16 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button17 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button18 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button19 As System.Windows.Forms.ToolStripButton
+	Public WithEvents _tbToolbar_Button20 As System.Windows.Forms.ToolStripSeparator
+#End Region 
+End Class

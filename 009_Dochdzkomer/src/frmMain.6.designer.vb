@@ -1,0 +1,41 @@
+Partial Class frmMain
+	Inherits System.Windows.Forms.Form
+    Public WithEvents _tbToolbar_Button21 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button22 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button23 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button24 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tbToolbar_Button25 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button26 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button27 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tbToolbar_Button28 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button29 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button30_ButtonMenu1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button30_ButtonMenu2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button30_ButtonMenu3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button30 As System.Windows.Forms.ToolStripSplitButton
+    Public WithEvents _tbToolbar_Button31 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tbToolbar_Button32 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button33 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tbToolbar_Button34 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button35 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button36_ButtonMenu1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button36_ButtonMenu2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button36_ButtonMenu3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button36_ButtonMenu4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button36 As System.Windows.Forms.ToolStripSplitButton
+    Public WithEvents _tbToolbar_Button37 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button38 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button39_ButtonMenu1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button39_ButtonMenu2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button39_ButtonMenu3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button39 As System.Windows.Forms.ToolStripSplitButton
+    Public WithEvents _tbToolbar_Button40 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button41 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button42 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button43 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button44 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button45 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button46 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tbToolbar_Button47_ButtonMenu1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _tbToolbar_Button47_ButtonMenu2 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,44 @@
+Option Strict Off
+Option Explicit On
+Friend Class frmposielaniemena
+    Inherits System.Windows.Forms.Form
+    ''' <summary>
+    ''' Choice for the caller: 1 from Command1 or FormClosing, 2 from Command2, 3 from Command3.
+    ''' </summary>
+    Public vysledok As Short
+
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
+        Me.Close()
+        ' FormClosing also writes 1, so the button's value survives only if that event runs before
+        ' this line.
+        vysledok = 1
+    End Sub
+
+    Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
+        Me.Close()
+        vysledok = 2
+    End Sub
+
+    Private Sub Command3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command3.Click
+        Me.Close()
+        vysledok = 3
+    End Sub
+
+    Private Sub frmposielaniemena_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        Me.Text = prenoscpt
+        Me.Command1.Text = novyzamzrus
+        Me.Command2.Text = prenoscmd2
+        Me.Command3.Text = prenoscmd3
+
+        Me.Label1.Text = prenoslabel1
+    End Sub
+
+    Private Sub frmposielaniemena_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Dim Cancel As Boolean = eventArgs.Cancel
+        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
+        ' Any close, including the title-bar button, defaults to 1, the Command1 value.
+        vysledok = 1
+        ' Cancel is passed back unchanged, so closing is never blocked.
+        eventArgs.Cancel = Cancel
+    End Sub
+End Class
