@@ -4,6 +4,7 @@ using System.Drawing;
 using System.Windows.Forms;
 using System.Runtime.InteropServices;
 using Microsoft.Win32;
+using AxHost = ActiveXHost.AxHost;
 
 
 namespace AxChartfxLib
@@ -11,10 +12,10 @@ namespace AxChartfxLib
 	/// <summary>
 	/// Summary description for AxChartfx..
 	/// </summary>
-	[System.Windows.Forms.AxHost.ClsidAttribute("{8996b0a1-d7be-101b-8650-00aa003a5593}")]
+	[AxHost.ClsidAttribute("{8996b0a1-d7be-101b-8650-00aa003a5593}")]
 	[System.ComponentModel.DesignTimeVisibleAttribute(true)]
 	[System.ComponentModel.DefaultEventAttribute("LButtonDblClk")]
-	public class AxChartfx : System.Windows.Forms.AxHost
+	public class AxChartfx : AxHost
 	{
 		/// <summary>
 		/// Typed view of the hosted control. It stays null until AttachInterfaces succeeds, so
@@ -32,7 +33,7 @@ namespace AxChartfxLib
 		/// Holds the connection-point link between the control and the multicaster. DetachSink
 		/// disconnects it.
 		/// </summary>
-		private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
+		private AxHost.ConnectionPointCookie cookie;
 
 		/// <summary>
 		/// Create a new AxChartfx..
@@ -42,7 +43,7 @@ namespace AxChartfxLib
 		{
 			// AboutBox throws InvalidActiveXStateException if ocx is null, so the About box
 			// delegate only works once the control has been created.
-			SetAboutBoxDelegate(new System.Windows.Forms.AxHost.AboutBoxDelegate(AboutBox));
+			SetAboutBoxDelegate(new AxHost.AboutBoxDelegate(AboutBox));
 		}
 		
 		
@@ -1652,7 +1653,7 @@ namespace AxChartfxLib
 		/// </summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispId(54)]
-		[ComAliasName("StdType.IFontDisp")]
+		[ComAliasName("stdole.IFontDisp")]
 		public virtual System.Drawing.Font LeftFont
 		{
 			get
@@ -1675,7 +1676,7 @@ namespace AxChartfxLib
 				// The Font passed in is converted to an IFontDisp before the control sees it.
 				// Later changes to the Font object do not update the chart unless the property is
 				// set again.
-				ocx.LeftFont = (StdType.IFontDisp)GetIFontFromFont(value);
+				ocx.LeftFont = (stdole.IFontDisp)GetIFontFromFont(value);
 			}
 		}
 		
@@ -1684,7 +1685,7 @@ namespace AxChartfxLib
 		/// </summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispId(55)]
-		[ComAliasName("StdType.IFontDisp")]
+		[ComAliasName("stdole.IFontDisp")]
 		public virtual System.Drawing.Font RightFont
 		{
 			get
@@ -1701,7 +1702,7 @@ namespace AxChartfxLib
 				{
 					throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("RightFont", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
 				}
-				ocx.RightFont = (StdType.IFontDisp)GetIFontFromFont(value);
+				ocx.RightFont = (stdole.IFontDisp)GetIFontFromFont(value);
 			}
 		}
 		
@@ -1710,7 +1711,7 @@ namespace AxChartfxLib
 		/// </summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispId(56)]
-		[ComAliasName("StdType.IFontDisp")]
+		[ComAliasName("stdole.IFontDisp")]
 		public virtual System.Drawing.Font TopFont
 		{
 			get
@@ -1727,7 +1728,7 @@ namespace AxChartfxLib
 				{
 					throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TopFont", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
 				}
-				ocx.TopFont = (StdType.IFontDisp)GetIFontFromFont(value);
+				ocx.TopFont = (stdole.IFontDisp)GetIFontFromFont(value);
 			}
 		}
 		
@@ -1736,7 +1737,7 @@ namespace AxChartfxLib
 		/// </summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispId(57)]
-		[ComAliasName("StdType.IFontDisp")]
+		[ComAliasName("stdole.IFontDisp")]
 		public virtual System.Drawing.Font BottomFont
 		{
 			get
@@ -1753,7 +1754,7 @@ namespace AxChartfxLib
 				{
 					throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("BottomFont", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
 				}
-				ocx.BottomFont = (StdType.IFontDisp)GetIFontFromFont(value);
+				ocx.BottomFont = (stdole.IFontDisp)GetIFontFromFont(value);
 			}
 		}
 		
@@ -1762,7 +1763,7 @@ namespace AxChartfxLib
 		/// </summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispId(58)]
-		[ComAliasName("StdType.IFontDisp")]
+		[ComAliasName("stdole.IFontDisp")]
 		public virtual System.Drawing.Font XLegFont
 		{
 			get
@@ -1779,7 +1780,7 @@ namespace AxChartfxLib
 				{
 					throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("XLegFont", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
 				}
-				ocx.XLegFont = (StdType.IFontDisp)GetIFontFromFont(value);
+				ocx.XLegFont = (stdole.IFontDisp)GetIFontFromFont(value);
 			}
 		}
 		
@@ -1788,7 +1789,7 @@ namespace AxChartfxLib
 		/// </summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispId(59)]
-		[ComAliasName("StdType.IFontDisp")]
+		[ComAliasName("stdole.IFontDisp")]
 		public virtual System.Drawing.Font YLegFont
 		{
 			get
@@ -1805,7 +1806,7 @@ namespace AxChartfxLib
 				{
 					throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("YLegFont", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
 				}
-				ocx.YLegFont = (StdType.IFontDisp)GetIFontFromFont(value);
+				ocx.YLegFont = (stdole.IFontDisp)GetIFontFromFont(value);
 			}
 		}
 		
@@ -1814,7 +1815,7 @@ namespace AxChartfxLib
 		/// </summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispId(60)]
-		[ComAliasName("StdType.IFontDisp")]
+		[ComAliasName("stdole.IFontDisp")]
 		public virtual System.Drawing.Font FixedFont
 		{
 			get
@@ -1831,7 +1832,7 @@ namespace AxChartfxLib
 				{
 					throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("FixedFont", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
 				}
-				ocx.FixedFont = (StdType.IFontDisp)GetIFontFromFont(value);
+				ocx.FixedFont = (stdole.IFontDisp)GetIFontFromFont(value);
 			}
 		}
 		
@@ -1840,7 +1841,7 @@ namespace AxChartfxLib
 		/// </summary>
 		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 		[DispId(61)]
-		[ComAliasName("StdType.IFontDisp")]
+		[ComAliasName("stdole.IFontDisp")]
 		public virtual System.Drawing.Font LegendFont
 		{
 			get
@@ -1857,7 +1858,7 @@ namespace AxChartfxLib
 				{
 					throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("LegendFont", System.Windows.Forms.AxHost.ActiveXInvokeKind.PropertySet);
 				}
-				ocx.LegendFont = (StdType.IFontDisp)GetIFontFromFont(value);
+				ocx.LegendFont = (stdole.IFontDisp)GetIFontFromFont(value);
 			}
 		}
 		

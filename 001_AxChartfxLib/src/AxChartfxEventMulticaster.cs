@@ -1,6 +1,6 @@
 namespace AxChartfxLib
 {
-    using AxHost = System.Windows.Forms.AxHost;
+    using AxHost = ActiveXHost.AxHost;
 
     /// <summary>
     /// This class contains the public event members for AxChartfx.  For each of the

@@ -3,11 +3,12 @@ using System.Runtime.InteropServices;
 using System.ComponentModel;
 using System.Security.Permissions;
 using System.Windows.Forms;
+using AxHost = ActiveXHost.AxHost;
 namespace AxHHOPENLib
 {
-	[System.Windows.Forms.AxHost.ClsidAttribute("{130d7743-5f5a-11d1-b676-00a0c9697233}")]
+	[AxHost.ClsidAttribute("{130d7743-5f5a-11d1-b676-00a0c9697233}")]
 	[System.ComponentModel.DesignTimeVisible(true)]
-	public class AxHhopen : System.Windows.Forms.AxHost
+	public class AxHhopen : AxHost
 	{
         private HHOPENLib._DHhopen ocx;
         private AxHhopenEventMulticaster eventMulticaster;

@@ -4,6 +4,7 @@ using System.ComponentModel;
 using System.Windows.Forms;
 using System.Runtime.CompilerServices;
 using SocketMasterOCX;
+using AxHost = ActiveXHost.AxHost;
 
 namespace AxSocketMasterOCX
 {

@@ -314,11 +314,11 @@ namespace ScrollBoxXControl1 {
         }
         
         /// <summary>
-        /// Runs the Finalize cleanup directly, then suppresses finalization so the garbage
+        /// Runs the finalizer's cleanup directly, then suppresses finalization so the garbage
         /// collector does not run it again.
         /// </summary>
         public void Dispose() {
-            this.Finalize();
+            this.Disconnect();
             System.GC.SuppressFinalize(this);
         }
     }

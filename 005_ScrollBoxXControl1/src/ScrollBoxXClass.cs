@@ -49,5 +49,11 @@ namespace ScrollBoxXControl1
 		/// </summary>
 		[MethodImpl(MethodImplOptions.InternalCall), DispId(39)]
 		public extern virtual bool ClassNameIs([In][MarshalAs(UnmanagedType.BStr)] string Name);
+		public extern virtual event IScrollBoxXEvents_OnCanResizeEventHandler OnCanResize;
+		public extern virtual event IScrollBoxXEvents_OnClickEventHandler OnClick;
+		public extern virtual event IScrollBoxXEvents_OnConstrainedResizeEventHandler OnConstrainedResize;
+		public extern virtual event IScrollBoxXEvents_OnDblClickEventHandler OnDblClick;
+		public extern virtual event IScrollBoxXEvents_OnResizeEventHandler OnResize;
+		public extern virtual event IScrollBoxXEvents_onmousewheelEventHandler onmousewheel;
 	}
 }

@@ -57,6 +57,15 @@ namespace HHOPENLib
 		[MethodImpl(MethodImplOptions.PreserveSig|MethodImplOptions.InternalCall)]
 		[DispId(3)]
 		public virtual extern void CloseHelp();
+
+		[DispId(1)]
+		public virtual extern bool isHelpOpened
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			set;
+		}
 	}
 	#endregion
 
@@ -85,7 +94,52 @@ namespace HHOPENLib
 		[DispId(3)]
 		void CloseHelp();
 		#endregion
+
+		#region Properties
+
+		/// <summary>
+		/// Dispatch ID 1: whether the help window is open.
+		/// </summary>
+		[DispId(1)]
+		bool isHelpOpened
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			set;
+		}
+		#endregion
 }
+	#endregion
+
+	#region Hhopen
+	/// <summary>
+	/// Coclass interface Hhopen: the default interface joined with the events.
+	/// </summary>
+	[ComImport,Guid("130D7741-5F5A-11D1-B676-00A0C9697233"),CoClass(typeof(HhopenClass))]
+	public interface Hhopen : _DHhopen,_DHhopenEvents_Event
+	{
+	}
+	#endregion
+
+	#region _DHhopenEvents
+	/// <summary>
+	/// Event dispinterface _DHhopenEvents; the control declares no events in it.
+	/// </summary>
+	[ComImport,TypeLibType(0x1000),InterfaceType(ComInterfaceType.InterfaceIsIDispatch),Guid("130D7742-5F5A-11D1-B676-00A0C9697233")]
+	public interface _DHhopenEvents
+	{
+	}
+	#endregion
+
+	#region _DHhopenEvents_Event
+	/// <summary>
+	/// Managed event view of _DHhopenEvents; empty, as the event interface is.
+	/// </summary>
+	[ComVisible(false),TypeLibType(0x10)]
+	public interface _DHhopenEvents_Event
+	{
+	}
 	#endregion
 
 	#endregion

@@ -159,6 +159,14 @@ namespace SocketMasterOCX
         [DispId(1610809386)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void Accept([In(), Out()] ref int requestID);
+
+        public virtual extern event __CSocketMaster_CloseSckEventHandler CloseSckEvent;
+        public virtual extern event __CSocketMaster_ConnectEventHandler ConnectEvent;
+        public virtual extern event __CSocketMaster_ConnectionRequestEventHandler ConnectionRequest;
+        public virtual extern event __CSocketMaster_DataArrivalEventHandler DataArrival;
+        public virtual extern event __CSocketMaster_ErrorEventHandler Error;
+        public virtual extern event __CSocketMaster_SendCompleteEventHandler SendComplete;
+        public virtual extern event __CSocketMaster_SendProgressEventHandler SendProgress;
     }
     
     [TypeLibType(TypeLibTypeFlags.FControl)]
@@ -168,6 +176,93 @@ namespace SocketMasterOCX
     [ComImport()]
     public class SocketClass : _Socket, Socket, __Socket_Event
     {
+        [DispId(1745027072)]
+        public virtual extern ProtocolConstants Protocol
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
+
+        [DispId(1745027073)]
+        public virtual extern string Tag
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+
+        [DispId(1745027074)]
+        public virtual extern int SocketHandle
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+        [DispId(1745027075)]
+        public virtual extern int BytesReceived
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+        [DispId(1745027076)]
+        public virtual extern string LocalIP
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+        }
+
+        [DispId(1745027077)]
+        public virtual extern string LocalHostName
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+        }
+
+        [DispId(1745027078)]
+        public virtual extern SockState State
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+        [DispId(1745027079)]
+        public virtual extern int LocalPort
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
+
+        [DispId(1745027080)]
+        public virtual extern string RemoteHostIP
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+        }
+
+        [DispId(1745027081)]
+        public virtual extern string RemoteHost
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+
+        [DispId(1745027082)]
+        public virtual extern int RemotePort
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
+
         /// <summary>
         /// The _Socket DispIds are numbered in a different order from _CSocketMaster, so the two
         /// interfaces cannot be swapped by DispId even where member names match.
@@ -203,6 +298,14 @@ namespace SocketMasterOCX
         [DispId(1610809374)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void SendData([In(), Out(), MarshalAs(UnmanagedType.Struct)] ref object data);
+
+        public virtual extern event __Socket_CloseSckEventHandler CloseSckEvent;
+        public virtual extern event __Socket_ConnectEventHandler ConnectEvent;
+        public virtual extern event __Socket_ConnectionRequestEventHandler ConnectionRequest;
+        public virtual extern event __Socket_DataArrivalEventHandler DataArrival;
+        public virtual extern event __Socket_ErrorEventHandler Error;
+        public virtual extern event __Socket_SendCompleteEventHandler SendComplete;
+        public virtual extern event __Socket_SendProgressEventHandler SendProgress;
     }
     
     /// <summary>
@@ -214,6 +317,96 @@ namespace SocketMasterOCX
     [ComImport()]
     public interface _Socket
     {
+        /// <summary>
+        /// Properties carry the DispIds 1745027072 to 1745027082 (0x68030000 up), below the methods.
+        /// </summary>
+        [DispId(1745027072)]
+        ProtocolConstants Protocol
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
+
+        [DispId(1745027073)]
+        string Tag
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+
+        [DispId(1745027074)]
+        int SocketHandle
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+        [DispId(1745027075)]
+        int BytesReceived
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+        [DispId(1745027076)]
+        string LocalIP
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+        }
+
+        [DispId(1745027077)]
+        string LocalHostName
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+        }
+
+        [DispId(1745027078)]
+        SockState State
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+        }
+
+        [DispId(1745027079)]
+        int LocalPort
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
+
+        [DispId(1745027080)]
+        string RemoteHostIP
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+        }
+
+        [DispId(1745027081)]
+        string RemoteHost
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+
+        [DispId(1745027082)]
+        int RemotePort
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
+
         [DispId(1610809367)]
         [MethodImpl(MethodImplOptions.InternalCall)]
         void Accept([In(), Out()] ref int requestID);

@@ -526,7 +526,7 @@ namespace SocketMasterOCX
 		}
 		public void Dispose()
 		{
-			this.Finalize();
+			this.Disconnect();
 			GC.SuppressFinalize(this);
 		}
 	}

@@ -525,7 +525,7 @@ namespace SocketMasterOCX
 		}
 		public void Dispose()
 		{
-			this.Finalize();
+			this.Disconnect();
 			GC.SuppressFinalize(this);
 		}
 	}

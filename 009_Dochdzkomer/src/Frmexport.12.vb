@@ -7,7 +7,7 @@ Partial Friend Class Frmexport
         frmhiststat1 = Nothing
         eventArgs.Cancel = Cancel
     End Sub
-    Private Sub List1_Click()
+    Private Sub TreeView1_AfterSelect(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         Dim rs As DAO.Recordset, i As Integer
         ' Only persons whose pindex is below 5000 are listed when mnuDBase(2) is checked,
         ' otherwise only those at 5000 or above. The selected node's Tag, from its eighth
@@ -26,6 +26,12 @@ Partial Friend Class Frmexport
         ' Every loaded employee starts ticked for export.
         For i = 0 To List2.Items.Count - 1
             List2.SetItemChecked(i, True)
+        Next
+    End Sub
+    Private Sub chkVsetci_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkVsetci.CheckStateChanged
+        Dim i As Integer
+        For i = 0 To List2.Items.Count - 1
+            List2.SetItemChecked(i, chkVsetci.CheckState = System.Windows.Forms.CheckState.Checked)
         Next
     End Sub
     Private Sub Text1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.Enter

@@ -5,7 +5,7 @@ Partial Class Frmstatistika
     ''' A Frmhiststat is created with each Frmstatistika, as a field initializer, so it exists
     ''' before InitializeComponent runs in the constructor.
     ''' </summary>
-    Public frmhiststat1 As New Frmhiststat
+    Friend frmhiststat1 As New Frmhiststat
     ''' <summary>
     ''' Both arrays are zero-based with upper bounds 26 and 24, so each holds 27 × 25 = 675 Single
     ''' values; loops must run 0 To 26 and 0 To 24 or use UBound.

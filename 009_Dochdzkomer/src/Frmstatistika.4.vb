@@ -26,7 +26,7 @@ Partial Public Class Frmstatistika
         Chartfx1.Visible = True
         Chartfx2.Visible = True
         Chartfx2.OpenDataEx(3, ss, 1)
-        Chartfx2.Color(0) = fillcolor1(Shpdochadzka.Item(11))
+        Chartfx2.set_Color(0, fillcolor1(Shpdochadzka.Item(11)))
         ' pom and ppp are untyped, so adding label text to ppp converts it to a number; text that
         ' is not numeric throws here.
         Dim pom, ppp
@@ -35,7 +35,7 @@ Partial Public Class Frmstatistika
         For i = 0 To 24
             If (i = 11) Then i = 16
             If (optdochachadzka.Item(i).CheckState) Then
-                Chartfx2.Color(pom) = fillcolor1(Shpdochadzka.Item(i))
+                Chartfx2.set_Color(pom, fillcolor1(Shpdochadzka.Item(i)))
                 pom = pom + 1
                 ppp = ppp + lblperc.Item(i).Text
             End If
@@ -54,7 +54,7 @@ Partial Public Class Frmstatistika
             ' preved2 as the item index.
             If (i = 13) Then i = 16
             If optdochachadzka.Item(preved2(i)).CheckState Then
-                Chartfx1.Color(poradie) = fillcolor1(Shpdochadzka.Item(preved2(i)))
+                Chartfx1.set_Color(poradie, fillcolor1(Shpdochadzka.Item(preved2(i))))
                 poradie = poradie + 1
             End If
         Next i
@@ -74,18 +74,18 @@ Partial Public Class Frmstatistika
                         ' Item 11 is drawn from row 0 of the arrays; any other item n comes from
                         ' row n + 1.
                         If (preved2(i) <> 11) Then
-                            Chartfx1.Value(indx) = pocetho(1 + preved2(i), indx + 1)
+                            Chartfx1.set_Value(indx, pocetho(1 + preved2(i), indx + 1))
                         Else
-                            Chartfx1.Value(indx) = pocetho(0, indx + 1)
+                            Chartfx1.set_Value(indx, pocetho(0, indx + 1))
                             If (pom5 <= pocetho(0, indx + 1)) Then
                                 pom5 = pocetho(0, indx + 1)
                             End If
                         End If
                     Else
                         If (preved2(i) <> 11) Then
-                            Chartfx1.Value(indx) = pocetsm(1 + preved2(i), indx + 1)
+                            Chartfx1.set_Value(indx, pocetsm(1 + preved2(i), indx + 1))
                         Else
-                            Chartfx1.Value(indx) = pocetsm(0, indx + 1)
+                            Chartfx1.set_Value(indx, pocetsm(0, indx + 1))
                             If (pom5 <= pocetsm(0, indx + 1)) Then
                                 pom5 = pocetsm(0, indx + 1)
                             End If
@@ -102,18 +102,18 @@ Partial Public Class Frmstatistika
         Chartfx2.OpenDataEx(1, 1, ss)
         Chartfx2.ThisSerie = 0
         ' Slice 0 is what the checked percentages leave over, e.g. 30 and 25 checked give 45.
-        Chartfx2.Value(0) = 100 - ppp
+        Chartfx2.set_Value(0, 100 - ppp)
 
         For indx = 0 To 24
             If (indx = 11) Then indx = 16
             If (optdochachadzka.Item(indx).CheckState = System.Windows.Forms.CheckState.Checked) Then
-                Chartfx2.Value(pom) = CDbl(lblperc.Item(indx).Text)
+                Chartfx2.set_Value(pom, CDbl(lblperc.Item(indx).Text))
                 pom = pom + 1
             End If
         Next indx
         Chartfx2.CloseData(1)
-        Chartfx1.Adm(0) = 0
-        Chartfx1.Adm(1) = pom5
+        Chartfx1.set_Adm(0, 0)
+        Chartfx1.set_Adm(1, pom5)
         ' Guards the division when kolko is zero; ss is never below 1 here.
         If ss * kolko <> 0 Then
             ' Gap is the chart width in twips over 1.5 per bar, capped at 50. For example, 9000
@@ -169,24 +169,24 @@ Partial Public Class Frmstatistika
         End If
 
         Chartfx2.OpenDataEx(3, 2, 1)
-        Chartfx2.Color(0) = fillcolor1(Shpdochadzka.Item(11))
-        Chartfx2.Color(1) = fillcolor1(Shape2)
+        Chartfx2.set_Color(0, fillcolor1(Shpdochadzka.Item(11)))
+        Chartfx2.set_Color(1, fillcolor1(Shape2))
         Chartfx2.CloseData(3)
         Chartfx1.OpenDataEx(3, ss, kolko)
-        Chartfx1.Color(0) = fillcolor1(Shape1)
-        If ss = 2 Then Chartfx1.Color(1) = fillcolor1(Shape2)
+        Chartfx1.set_Color(0, fillcolor1(Shape1))
+        If ss = 2 Then Chartfx1.set_Color(1, fillcolor1(Shape2))
         Chartfx1.CloseData(3)
         Chartfx1.OpenDataEx(1, ss, kolko)
         Chartfx1.ThisSerie = 0
         For i = 0 To kolko - 1
-            Chartfx1.Value(i) = pocetsm(0, i + 1)
+            Chartfx1.set_Value(i, pocetsm(0, i + 1))
             ' Only row 0 sets the axis maximum; the row 12 series is not checked against it.
             If pom5 <= pocetsm(0, i + 1) Then pom5 = pocetsm(0, i + 1)
         Next i
         If ss = 2 Then
             Chartfx1.ThisSerie = 1
             For i = 0 To kolko - 1
-                Chartfx1.Value(i) = pocetsm(12, i + 1)
+                Chartfx1.set_Value(i, pocetsm(12, i + 1))
             Next i
             Chartfx1.CloseData(1)
         End If
@@ -194,16 +194,16 @@ Partial Public Class Frmstatistika
 
         If ss = 2 Then
             ' CShort rounds the percentage to a whole number before it is charted.
-            Chartfx2.Value(0) = CShort(100 - lblopperc.Item(1).Text)
-            Chartfx2.Value(1) = CShort(lblopperc.Item(1).Text)
+            Chartfx2.set_Value(0, CShort(100 - lblopperc.Item(1).Text))
+            Chartfx2.set_Value(1, CShort(lblopperc.Item(1).Text))
         Else
-            Chartfx2.Value(0) = 100
+            Chartfx2.set_Value(0, 100)
         End If
 
         Chartfx2.CloseData(1)
         Chartfx2.Refresh()
-        Chartfx1.Adm(0) = 0
-        Chartfx1.Adm(1) = pom5
+        Chartfx1.set_Adm(0, 0)
+        Chartfx1.set_Adm(1, pom5)
         If ss * kolko <> 0 Then
             Chartfx1.FixedGap = CShort(IIf(VB6.PixelsToTwipsX(Chartfx1.Width) / (ss * kolko * 1.5) > 50, 50, VB6.PixelsToTwipsX(Chartfx1.Width) / (ss * kolko * 1.5)))
         Else
@@ -235,37 +235,37 @@ Partial Public Class Frmstatistika
         End If
         'najprv graf na smenu
         Chartfx2.OpenDataEx(3, 2, 1)
-        Chartfx2.Color(0) = fillcolor1(Shpdochadzka.Item(11))
-        Chartfx2.Color(1) = fillcolor1(shpopp.Item(1))
+        Chartfx2.set_Color(0, fillcolor1(Shpdochadzka.Item(11)))
+        Chartfx2.set_Color(1, fillcolor1(shpopp.Item(1)))
         Chartfx2.CloseData(3)
         Chartfx3.OpenDataEx(3, 2, 1)
-        Chartfx3.Color(0) = fillcolor1(Shpdochadzka.Item(11))
-        Chartfx3.Color(1) = fillcolor1(shpopp.Item(2))
+        Chartfx3.set_Color(0, fillcolor1(Shpdochadzka.Item(11)))
+        Chartfx3.set_Color(1, fillcolor1(shpopp.Item(2)))
         Chartfx3.CloseData(3)
 
         Chartfx1.OpenDataEx(3, pom + 1, kolko)
 
-        Chartfx1.Color(0) = fillcolor1(shpopp.Item(0))
+        Chartfx1.set_Color(0, fillcolor1(shpopp.Item(0)))
         If Check2.CheckState = System.Windows.Forms.CheckState.Checked Then
-            Chartfx1.Color(1) = fillcolor1(shpopp(1))
+            Chartfx1.set_Color(1, fillcolor1(shpopp(1)))
         End If
         If Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
             ' Series index pom is 1 when only Check3 is checked and 2 when both are, matching the
             ' order values are written below.
-            Chartfx1.Color(pom) = fillcolor1(shpopp(2))
+            Chartfx1.set_Color(pom, fillcolor1(shpopp(2)))
         End If
         Chartfx1.CloseData(3)
         Chartfx1.OpenDataEx(1, pom + 1, kolko)
         Chartfx1.ThisSerie = 0
         For i = 0 To kolko - 1
-            Chartfx1.Value(i) = pocetsm(0, i + 1)
+            Chartfx1.set_Value(i, pocetsm(0, i + 1))
             If pom5 <= pocetsm(0, i + 1) Then pom5 = pocetsm(0, i + 1)
         Next i
         'graf Odstrihajucej
         If Check2.CheckState = System.Windows.Forms.CheckState.Checked Then
             Chartfx1.ThisSerie = 1
             For i = 0 To kolko - 1
-                Chartfx1.Value(i) = pocetho(13, i + 1)
+                Chartfx1.set_Value(i, pocetho(13, i + 1))
                 If pom1 = 2 Then
                     If pocetho(13, i + 1) > pom5 Then pom5 = pocetho(13, i + 1)
                 End If
@@ -276,7 +276,7 @@ Partial Public Class Frmstatistika
             ' Same slot as the colour set above, so series and colour stay paired.
             Chartfx1.ThisSerie = pom
             For i = 0 To kolko - 1
-                Chartfx1.Value(i) = pocetho(14, i + 1)
+                Chartfx1.set_Value(i, pocetho(14, i + 1))
                 If pocetho(14, i + 1) > pom5 Then pom5 = pocetho(14, i + 1)
             Next i
         End If
@@ -285,36 +285,36 @@ Partial Public Class Frmstatistika
         'graf 01 smena 
         If Check2.CheckState = System.Windows.Forms.CheckState.Checked Then
             Chartfx2.OpenDataEx(1, 1, 2)
-            Chartfx2.Value(0) = 100 - CDbl(lbloppperc.Item(1).Text)
-            Chartfx2.Value(1) = CDbl(lbloppperc.Item(1).Text)
+            Chartfx2.set_Value(0, 100 - CDbl(lbloppperc.Item(1).Text))
+            Chartfx2.set_Value(1, CDbl(lbloppperc.Item(1).Text))
             Chartfx2.CloseData(1)
         Else
             ' With Check2 off the pie still gets two points, drawn as 100 and 0.
             Chartfx2.OpenDataEx(1, 1, 2)
-            Chartfx2.Value(0) = 100
-            Chartfx2.Value(1) = 0
+            Chartfx2.set_Value(0, 100)
+            Chartfx2.set_Value(1, 0)
             Chartfx2.CloseData(1)
         End If
         'graf 02 smena 
         If Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
             Chartfx3.OpenDataEx(1, 1, 2)
-            Chartfx3.Value(0) = 100 - CDbl(lbloppperc.Item(2).Text)
-            Chartfx3.Value(1) = CDbl(lbloppperc.Item(2).Text)
+            Chartfx3.set_Value(0, 100 - CDbl(lbloppperc.Item(2).Text))
+            Chartfx3.set_Value(1, CDbl(lbloppperc.Item(2).Text))
             Chartfx3.CloseData(1)
         Else
             Chartfx3.OpenDataEx(1, 1, 2)
-            Chartfx3.Value(0) = 100
-            Chartfx3.Value(1) = 0
+            Chartfx3.set_Value(0, 100)
+            Chartfx3.set_Value(1, 0)
             Chartfx3.CloseData(1)
             Chartfx3.OpenDataEx(1, 1, 2)
-            Chartfx3.Value(0) = 100
-            Chartfx3.Value(1) = 0
+            Chartfx3.set_Value(0, 100)
+            Chartfx3.set_Value(1, 0)
             Chartfx3.CloseData(1)
         End If
         Chartfx3.Refresh()
         Chartfx2.Refresh()
-        Chartfx1.Adm(0) = 0
-        Chartfx1.Adm(1) = pom5
+        Chartfx1.set_Adm(0, 0)
+        Chartfx1.set_Adm(1, pom5)
         ' With neither box checked pom is 0 and FixedGap keeps whatever value it had before.
         If pom * kolko <> 0 Then
             Chartfx1.FixedGap = CShort(IIf(VB6.PixelsToTwipsX(Chartfx1.Width) / (pom * kolko * 1.5) > 50, 50, VB6.PixelsToTwipsX(Chartfx1.Width) / (pom * kolko * 1.5)))

@@ -579,4 +579,7 @@ Derr1:
 Koniec:
         PrewSumar = S1
     End Function
+
+    Public Class moj
+    End Class
 End Module

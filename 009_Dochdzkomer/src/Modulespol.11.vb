@@ -936,7 +936,7 @@ nemazvna:
         firm_OpenFile = False
         nacitaj_firmu()
         OpenFile = True
-        frmMain_prekresli_menu()
+        frmMain.prekresli_menu()
         DAOTabuka = datadb.OpenRecordset("Select * from pristup", DAO.RecordsetTypeEnum.dbOpenDynaset)
         DAOTabuka.MoveNext()
         DAOTabuka.MoveNext()
@@ -1032,7 +1032,7 @@ L4:
         firm_OpenFile = False
 
 
-        frmMain_prekresli_menu()
+        frmMain.prekresli_menu()
         ' The handler is switched to err_ before returning to L3, so a second failure while
         ' reading pristup ends the open instead of entering L4 again.
         On Error GoTo err_

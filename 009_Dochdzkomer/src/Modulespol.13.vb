@@ -126,7 +126,7 @@ Partial Module Modulespol
 				If .Rows >= 2 Then
 					.FixedRows = 1
 				End If
-				dbgDochView(dbgDoch)
+				frmNewPec.dbgDochView(dbgDoch)
 				With dbgDoch
 					' Columns 1 and 2 are shown as one: column 1 takes both widths, and the header
 					' joins both captions.

@@ -7,7 +7,6 @@ Imports WINAPI = Microsoft.Win32
 
 Partial Module Modulespol
 	
-    Public Const KEY_CREATE_LINK As Integer = 32
 
 
     ''' <summary>

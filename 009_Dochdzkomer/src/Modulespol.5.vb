@@ -15,7 +15,6 @@ Partial Module Modulespol
 #Region "Declarations"
 
 
-    Public Const KEY_CREATE_LINK As Int32 = &H20
 
 #End Region
 

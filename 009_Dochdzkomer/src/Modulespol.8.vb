@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Module Modulespol
-	Public Const KEY_CREATE_LINK As Integer = 32
     ''' <summary>
     ''' Makes sure the dovod table exists and has the four export columns, then loads it into the
     ''' five typodchodov arrays. tabodchod must be filled first, because the group headers take

@@ -3,7 +3,6 @@ Option Explicit On
 
 Partial Module Modulespol
 
-    Public Const KEY_CREATE_LINK As Int32 = 32
 
     '========================================================
 

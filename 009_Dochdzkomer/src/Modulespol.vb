@@ -54,6 +54,36 @@ Partial Module Modulespol
 	Private Declare Function FindFirstFile Lib "kernel32" Alias "FindFirstFileA" (ByVal lpFileName As String, ByRef lpFindFileData As WIN32_FIND_DATA) As Integer
 	Private Declare Function FindNextFile Lib "kernel32" Alias "FindNextFileA" (ByVal hFindFile As Integer, ByRef lpFindFileData As WIN32_FIND_DATA) As Integer
 	Private Declare Function FindClose Lib "kernel32"  (ByVal hFindFile As Integer) As Integer
+	Public Structure FILETIME
+		Dim dwLowDateTime As Integer
+		Dim dwHighDateTime As Integer
+	End Structure
+	''' <summary>
+	''' The names come back as fixed character arrays padded with null characters, as the callers
+	''' expect when they cut at the first vbNullChar.
+	''' </summary>
+	Public Structure WIN32_FIND_DATA
+		Dim dwFileAttributes As Integer
+		Dim ftCreationTime As FILETIME
+		Dim ftLastAccessTime As FILETIME
+		Dim ftLastWriteTime As FILETIME
+		Dim nFileSizeHigh As Integer
+		Dim nFileSizeLow As Integer
+		Dim dwReserved0 As Integer
+		Dim dwReserved1 As Integer
+		<VBFixedArray(MAX_PATH - 1), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=MAX_PATH)> Dim cFileName() As Char
+		<VBFixedArray(13), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=14)> Dim cAlternate() As Char
+	End Structure
+	Public Structure SHFILEOPSTRUCT
+		Dim hwnd As Integer
+		Dim wFunc As Integer
+		Dim pFrom As String
+		Dim pTo As String
+		Dim fFlags As Short
+		Dim fAnyOperationsAborted As Boolean
+		Dim hNameMappings As Integer
+		Dim lpszProgressTitle As String
+	End Structure
 	Public Declare Function sndPlaySound Lib "WINMM.DLL" Alias "sndPlaySoundA" (ByVal lpszSoundName As String, ByVal uFlags As Integer) As Integer
 	Public Declare Function RegOpenKeyExA Lib "advapi32.dll"  (ByVal hKey As Integer, ByVal lpszSubKey As String, ByRef dwOptions As Integer, ByVal samDesired As Integer, ByRef lpHKey As Integer) As Integer
 	Public Declare Function RegQueryValueExA Lib "advapi32.dll"  (ByVal hKey As Integer, ByVal lpszValueName As String, ByVal lpdwRes As Integer, ByRef lpdwType As Integer, ByVal lpDataBuff As String, ByRef nSize As Integer) As Integer
@@ -228,6 +258,8 @@ Partial Module Modulespol
 	Public frmhesloodd() As String
 	Public frmheslodopln() As Boolean
 	Public frmhesloakt() As Boolean
+	Public pouzpoc As Short
+	Public pouzzmena As Boolean
 	Public maxpouz, frmheslopocet, frmhesloktory, frmhesloPindex As Short
 	
 	''' <summary>
@@ -791,6 +823,35 @@ Partial Module Modulespol
 	Public tsxsum As TSx
 	Public tsxpre As TSx
 	Public tsxdni As TSx
+	
+	Public Structure TPecs
+		Dim pindex As Integer
+		Dim time As Date
+		Dim Type As Short
+		Dim Type_1 As Short
+	End Structure
+	
+	Public Structure TSx
+		Dim smena1, Smena2, Smena3, PS, RD, PN, PN2, pn3, OCR, NV, NVO, NVN, SC, NC, IN_Renamed, NL, Sum, HVRS As Decimal
+		Dim PPO, PNO, PNA, PSO, PNE, PSV, prddpp, MD, pohotovost, Pohotovostdoma, pracovne As Decimal
+		Dim prncpo, prncno, prncso, prncne, prncsv, prncddpp, nlmd, nlpv, nlnpv, rppv, rpnpv, zpdpv, zpdnpv As Decimal
+		Dim jednotlive_SC(), jednotlive_Pracovne(), jednotlive_PV(), jednotlive_NPV(), jednotlive_Prestavka() As Decimal
+		Dim pocet_zak As Short
+		Dim Zaknaz() As String
+		Dim Zakcas() As Decimal
+	End Structure
+	
+	Public Structure TSumarize
+		Dim smena1, Smena2, Smena3, Sum, Nadcas, Sobota, Nedela, RiadDov, Nemoc, Oset, SluzCesta, Sviatok As Decimal
+		Dim RD_Hours, N_Hours, O_Hours, NV_Hours, NVO_Hours, NVN_Hours, SC_Hours, ON_Hours As Decimal
+	End Structure
+	
+	Public Structure dovododchodu
+		Dim popis, poznamka, export_Text1 As String
+		Dim poradie, pocet As Short
+		Dim reprezentovane As Integer
+		Dim pv_Renamed, export_option1, export_option2, export_check1 As Boolean
+	End Structure
 	
 	''' <summary>
 	''' The two names differ only in the leading dot, so they refer to different files.

@@ -75,6 +75,20 @@ Hata:
         DispInfo_MonoBuf = temp
 
     End Function
+    ''' <summary>
+    ''' Fingerprint reader. Every call returns 0 on success, otherwise an error code. DevHandle stays
+    ''' 0 when no reader is attached.
+    ''' </summary>
+    Private Declare Function FIUStartup Lib "fiu" () As Integer
+    Private Declare Function FIUShutdown Lib "fiu" () As Integer
+    Private Declare Function FIUAcquireDevice Lib "fiu" (ByRef DevHandle As Integer, ByVal nDevice As Integer, ByVal nReserved As Integer, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal sReserved As String) As Integer
+    Private Declare Function FIUClearIndex Lib "fiu" (ByVal DevHandle As Integer, ByVal nIndex As Integer) As Integer
+    Private Declare Function FIURegisterID Lib "fiu" (ByVal DevHandle As Integer, ByVal nIndex As Integer, ByVal nReserved As Integer, ByVal nCount As Integer) As Integer
+    Private Declare Function FIUQuerySensor Lib "fiu" (ByVal DevHandle As Integer) As Integer
+    Private Declare Function FIUCopyMono Lib "fiu" (ByVal DevHandle As Integer, ByVal nBuffer As Integer, ByVal nTarget As Integer) As Integer
+    Private Declare Function FIUCompareTemplate Lib "fiu" (ByVal DevHandle As Integer, ByRef Score As Integer, ByVal nIndex As Integer) As Integer
+    Private Declare Function FIUConvertMonoToTemplate Lib "fiu" (ByVal DevHandle As Integer, ByVal nIndex As Integer, ByVal nSource As Integer) As Integer
+    Private Declare Function FIUReadIndex Lib "fiu" (ByVal DevHandle As Integer, ByVal nIndex As Integer, ByVal sTemplate As String) As Integer
     Private Sub vypni()
         Dim tmp As Integer
         tmp = FIUShutdown

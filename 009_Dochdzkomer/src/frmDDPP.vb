@@ -81,7 +81,7 @@ L0:
 			With rsl
 				' Jet date literals read month/day/year whatever the locale, so 24.12. becomes
 				' #12/24/2000# and only a record dated in 2000 matches.
-				.FindFirst("den = #" & Month(d) & "/" & Day(d) & "/" & Year(d) & "#")
+				.FindFirst("den = #" & Month(d) & "/" & Microsoft.VisualBasic.Day(d) & "/" & Year(d) & "#")
 				.Delete()
 				.Close()
 			End With
@@ -134,7 +134,7 @@ L0:
 				For i = 1 To riadky
 					.Row = i
 					.Col = 0
-					datum = DateSerial(Year(rsl.Fields(0).Value), Month(rsl.Fields(0).Value), Day(rsl.Fields(0).Value))
+					datum = DateSerial(Year(rsl.Fields(0).Value), Month(rsl.Fields(0).Value), Microsoft.VisualBasic.Day(rsl.Fields(0).Value))
 					' cmdVymaz_Click rebuilds the date from this "dd.mm." text, so the two must
 					' stay in step.
 					.Text = VB6.Format(rsl.Fields(0).Value, "dd.mm.")

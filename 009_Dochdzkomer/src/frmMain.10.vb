@@ -133,8 +133,8 @@ Partial Friend Class frmMain
 
                     ' Offsets are added in twips, including x and fixed margins of 100 and 1000,
                     ' then converted back to pixels.
-                    frmfotky.Left = TwipsToPixelsX(PixelsToTwipsX(dbgDoch.Left) + PixelsToTwipsX(ScrollBoxX4.Left) + PixelsToTwipsX(Me.fraDoch.Left) + 100 + x)
-                    frmfotky.Top = TwipsToPixelsY(PixelsToTwipsY(dbgDoch.Top) + PixelsToTwipsY(ScrollBoxX4.Top) + PixelsToTwipsY(Me.fraDoch.Top) + 1000 + y)
+                    frmfotky.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(dbgDoch.Left) + VB6.PixelsToTwipsX(ScrollBoxX4.Left) + VB6.PixelsToTwipsX(Me.fraDoch.Left) + 100 + x)
+                    frmfotky.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(dbgDoch.Top) + VB6.PixelsToTwipsY(ScrollBoxX4.Top) + VB6.PixelsToTwipsY(Me.fraDoch.Top) + 1000 + y)
 
                     frmfotky.Label1.Text = dochpecrs.Fields(1).Value
                     frmfotky.Label2.Text = dochpecrs.Fields(2).Value

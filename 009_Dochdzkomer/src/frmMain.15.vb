@@ -9,7 +9,6 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 
-	Private Const FILE_ATTRIBUTE_ARCHIVE As Integer = 32
 
 	
 	

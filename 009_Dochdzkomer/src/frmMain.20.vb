@@ -618,7 +618,7 @@ L4:
         CType(Toolbar2.Items(1), System.Windows.Forms.ToolStripButton).Checked = True
         CType(Toolbar2.Items(3), System.Windows.Forms.ToolStripButton).Checked = False
         cmdB = True
-        dbgDochView()
+        frmNewPec.dbgDochView(dbgDoch)
         With dbgDoch
             ' Column 2 is folded into column 1: its width is added to column 1, it is hidden with
             ' width 0, and both headers are joined with "-".

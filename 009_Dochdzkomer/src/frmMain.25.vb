@@ -3,10 +3,6 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
 
-	''' <summary>
-	''' The Win32 value of the temporary file attribute.
-	''' </summary>
-	Private Const FILE_ATTRIBUTE_TEMPORARY As Integer = 256
 
 	''' <summary>
 	''' Loads new stamps from every source and recalculates attendance. With zViacerych set, it

@@ -3,8 +3,6 @@ Option Explicit On
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class frmMain
 	Inherits System.Windows.Forms.Form
-	Const WM_NCLBUTTONDOWN As Int32 = &HA1
-	Const FILE_ATTRIBUTE_ARCHIVE As Int32 = &H20
 
 	Public Sub mnuDataNow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataNow.Click
 

@@ -5,7 +5,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Const FILE_ATTRIBUTE_ARCHIVE As Integer = 32
 
 #Region "Upgrade Support "
     Private Sub dbgDoch_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles dbgDoch.DblClick

@@ -382,7 +382,7 @@ L2:
 			mnuDatabase.Visible = Value
 			mnudata.Visible = Value
 			mnuclose.Enabled = Value
-			' The Save item and button follow tmpdatabase, not Value.
+			tmpdatabase = Value
 			mnuSave.Enabled = tmpdatabase
 			tbToolbar.Items(3).enabled = tmpdatabase
 			mnuulozitod.Enabled = Value
@@ -410,6 +410,16 @@ L2:
 			nastav_menu()
 		End Set
 	End Property
+	''' <summary>
+	''' The terminal-only items (mnuNew enables them again for a new file) follow Value, and stay
+	''' off for a file kept only on a Touch terminal (lentouch).
+	''' </summary>
+	Sub zablokuj_podla_touch(ByVal Value As Boolean)
+		mnuServisDelPerson.Enabled = Value And Not lentouch
+		mnuPrenos.Enabled = Value And Not lentouch
+		mnuPrenos_odpr_casu.Enabled = Value And Not lentouch
+		mnunazvycit.Enabled = Value And Not lentouch
+	End Sub
 	Public WriteOnly Property PersControls() As Boolean
 		Set(ByVal Value As Boolean)
 			Dim i As Short

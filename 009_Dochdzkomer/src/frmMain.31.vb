@@ -47,7 +47,7 @@ Partial Friend Class frmMain
             .Clear()
             .Redraw = False
 
-            Call dbgDochView(Nothing)
+            Call frmNewPec.dbgDochView(dbgDoch)
 
             .set_ColWidth(0, 2000)
             ' Column 1 takes over column 2's width and column 2 is hidden, because column 1 holds

@@ -120,6 +120,41 @@ touPerr:
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.OKOnly + MsgBoxStyle.Critical, Modulespol.Text1, Nothing, Nothing)
         Exit Function
     End Function
+
+    ''' <summary>
+    ''' The code button in BIO mode: sends the fingerprints stored for the person selected in
+    ''' dbgPersons to the terminal, as the upload (mnuprenos) does for each person. Nothing is sent
+    ''' for a Touch-only file or without the licensed hardware key.
+    ''' </summary>
+    Public Sub Codeperson_BIO()
+        Dim qd As DAO.QueryDef
+        Dim rs As DAO.Recordset
+        Dim i As Short
+        Dim va As Object
+
+        If lentouch Then Exit Sub
+        dbgPersons.Col = 0
+        On Error GoTo touPerr
+        qd = datadb.CreateQueryDef("", "PARAMETERS pMeno Text ( 255 ); SELECT * FROM Persons WHERE Name = [pMeno] AND State = 1")
+        qd.Parameters("pMeno").Value = dbgPersons.Text
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        If rs.EOF Then Exit Sub
+        If zisti_hardwarkluc() <> heslo_hard Then
+            msgbox1(moddennypraccas.neplatnyharkluc, MsgBoxStyle.OKOnly, "", Nothing, Nothing)
+            Exit Sub
+        End If
+        mscserial.portopen = True
+        If VerifyOnLine() Then Exit Sub
+        Zisti_verziu(i)
+        va = ComReceiv(2, Chr(&H16) & Chr((rs.Fields("PIndex").Value \ i)))
+        mscserial.portopen = False
+        Posli_nastav_code(rs.Fields("PIndex").Value, rs.Fields("PouzOdtl1").Value, IIf(IsDBNull(rs.Fields("Odtl1").Value), "", rs.Fields("Odtl1").Value), IIf(IsDBNull(rs.Fields("PoisOdtl1").Value), "", rs.Fields("PoisOdtl1").Value), rs.Fields("PouzOdtl2").Value, IIf(IsDBNull(rs.Fields("Odtl2").Value), "", rs.Fields("Odtl2").Value), IIf(IsDBNull(rs.Fields("PoisOdtl2").Value), "", rs.Fields("PoisOdtl2").Value))
+        rs.Close()
+        Exit Sub
+touPerr:
+        If mscserial.portopen Then mscserial.portopen = False
+        msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.OKOnly + MsgBoxStyle.Critical, Modulespol.Text1, Nothing, Nothing)
+    End Sub
 	
 	''' <summary>
 	''' Opens frmNewPec, with the main window disabled, only if Peciatky has at least one row.

@@ -61,6 +61,14 @@ chyba:
         Return sprava
     End Function
 
+    ''' <summary>
+    ''' Called with the key read from the terminal before zisti_hardwarkluc returns it. No code or
+    ''' note tells what it rewrites, so the key stays as read and the callers' comparison with
+    ''' heslo_hard decides as before.
+    ''' </summary>
+    Private Sub prepis_na_chybnu(ByRef hard_kluc As String)
+    End Sub
+
     Private Sub Nast_hard_heslo()
         Dim temp_odpoved As Object
         Dim hard_kluc As String

@@ -103,6 +103,10 @@ Partial Friend Class frmMain
 	Private Const WM_NCLBUTTONDOWN As Integer = &HA1
 	Private Const WM_NCRBUTTONDBLCLK As Integer = &HA6
 	Dim frmNewPerson As frmPerson
+	''' <summary>
+	''' True while a database is open for work (set with FileControls); Save runs only then.
+	''' </summary>
+	Dim tmpdatabase As Boolean
 
 	''' <summary>
 	''' The Windows path limit of 260 characters, including the terminating null. The file name
@@ -193,4 +197,38 @@ Partial Friend Class frmMain
 	''' menu paints with it.
 	''' </summary>
 	Private Declare Function CreateSolidBrush Lib "gdi32" (ByVal crColor As Integer) As Integer
+	Private Structure RECT
+		Dim Left_Renamed As Integer
+		Dim Top_Renamed As Integer
+		Dim Right_Renamed As Integer
+		Dim Bottom_Renamed As Integer
+	End Structure
+	Private Structure MENUINFO
+		Dim cbSize As Integer
+		Dim fMask As Integer
+		Dim dwStyle As Integer
+		Dim cyMax As Integer
+		Dim hbrBack As Integer
+		Dim dwContextHelpID As Integer
+		Dim dwMenuData As Integer
+	End Structure
+	Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
+	''' <summary>
+	''' The high bit of the result is set (a negative value) while the key is held down.
+	''' </summary>
+	Private Declare Function GetKeyState Lib "user32" (ByVal nVirtKey As Integer) As Short
+	Private Structure NOTIFYICONDATA
+		Dim cbSize As Integer
+		Dim hwnd As Integer
+		Dim uID As Integer
+		Dim uFlags As Integer
+		Dim uCallbackMessage As Integer
+		Dim hIcon As Integer
+		<VBFixedString(64), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=64)> Dim szTip As String
+	End Structure
+	''' <summary>
+	''' dwMessage 0 adds the tray icon and 2 deletes it.
+	''' </summary>
+	Private Declare Function Shell_NotifyIcon Lib "shell32" Alias "Shell_NotifyIconA" (ByVal dwMessage As Integer, ByRef pnid As NOTIFYICONDATA) As Integer
+	Dim NewIcon As NOTIFYICONDATA
 End Class

@@ -137,6 +137,88 @@ Partial Public Class frmNastav
 	
 	Private Sub frmNastav_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.LostFocus
 	End Sub
+	' Puts the texts of the chosen language (SK2.lng, read in frmMain) on the form each time it is shown.
+	Private Sub frmNastav_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
+		If Not Me.Visible Then Return
+		Dim i As Short
+		Me.Text = nastavcpt
+		cmdNastavit.Text = nastavnastav
+		cmdPlateneSviatky.Text = nastavsviatky
+		cmdDDPP.Text = nastavcheckddpp
+		_Option1_0.Text = nastavoption1_0
+		_Option1_1.Text = nastavoption1_1
+		_Option1_2.Text = frmNastav_Option1_2
+		optDennyPracCas.Text = nastavoptDennyPracCas
+		optInyPracCas.Text = nastavoptInyPracCas
+		optTyzdeniPracCas.Text = frmNastav_optTyzdeniPracCas
+		Option2.Text = nastavoption2
+		_optPruzPracCas_0.Text = nastavoptPruzPracCas_0
+		_optPruzPracCas_1.Text = nastavoptPruzPracCas_1
+		CheckSmeny.Text = nastavsmeny
+		chkVsetci.Text = nastavvsetci
+		Frame2.Text = nastavframe2
+		Frame3.Text = nastavframe3
+		Frame5.Text = frmNastav_Frame5
+		Frame6.Text = frmNastav_Frame6
+		fraNastCasuPrestavok.Text = nastavfraNastCasuPrestavok
+		fraOstatne.Text = nastavfraostatne
+		fraPocitaniePriplatkov.Text = nastavfraPocitaniePriplatkov
+		Label1.Text = nastavlabel1
+		Label2.Text = nastavlabel2
+		Label3.Text = nastavlabel3
+		Label4.Text = nastavlabel4
+		Label10.Text = nastavlebel10
+		Label24.Text = nastavlabel24
+		Label25.Text = nastavlabel25
+		Label27.Text = nastavlabel27
+		Label5.Text = frmNastav_label5
+		Label6.Text = frmNastav_label6
+		Label8.Text = frmNastav_label8
+		Label9.Text = frmNastav_label9
+		Label11.Text = frmNastav_label11
+		Label28.Text = frmNastav_label28
+		Label30.Text = frmNastav_label30
+		Label31.Text = frmNastav_label31
+		Label33.Text = frmNastav_label33
+		Label34.Text = frmNastav_label34
+		Label35.Text = frmNastav_label35
+		Label36.Text = frmNastav_label36
+		Label37.Text = frmNastav_label37
+		Label41.Text = frmNastav_label41
+		Label42.Text = frmNastav_label42
+		Label46.Text = frmNastav_label46
+		Label47.Text = frmNastav_label47
+		Label48.Text = frmNastav_label48
+		_Label40_0.Text = frmNastav_Label40_0
+		_Label43_0.Text = frmNastav_Label43_0
+		chkPoobednajsia.Text = nastavchkPoobednajsia
+		chkNocna.Text = nastavchkNocna
+		Check1.Text = nastavcheck1
+		Check2.Text = nastavcheck2
+		Check3.Text = nastavcheck3
+		Check5.Text = nastavcheck5
+		Check6.Text = frmnastavcheck6
+		Check7.Text = frmnastavcheck7
+		Check8.Text = frmNastav_check8
+		Check9.Text = frmNastav_check9
+		Check10.Text = frmNastav_check10
+		For i = 1 To 4
+			TabControl1.TabPages(i - 1).Text = Choose(i, frmNastav_TabControl1_TabPages_1, frmNastav_TabControl1_TabPages_2, frmNastav_TabControl1_TabPages_3, frmNastav_TabControl1_TabPages_4)
+		Next i
+		For i = 0 To 6
+			chkDniDennyPracCas(i).Text = nastavdni(i)
+			chkDniInyPracCas(i).Text = nastavdni(i)
+		Next i
+		For i = 0 To 2
+			optPrestavka(i).Text = nastavoptPrestavka(i)
+		Next i
+		For i = 0 To 3
+			optPriNedodPracDoby(i).Text = nastavoptPriNedodPracDoby(i)
+		Next i
+		Combo5.Items(0) = frmNastav_combo5_1
+		Combo5.Items(1) = frmNastav_combo5_2
+	End Sub
+
 	
 	
 	Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check1.CheckStateChanged

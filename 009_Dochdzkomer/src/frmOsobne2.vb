@@ -180,7 +180,7 @@ L0:
             RS.Fields(15).Value = ik2
             ' Derived from field 0 after the truncation above, so it must stay after that
             ' assignment.
-            RS.Fields(16).Value = Left(convert1(RS.Fields(0).Value), RS.Fields(16).Size)
+            RS.Fields(16).Value = Strings.Left(convert1(RS.Fields(0).Value), RS.Fields(16).Size)
             RS.Fields(17).Value = nl(0)
             RS.Fields(18).Value = nl(1)
             RS.Fields(19).Value = nl(2)

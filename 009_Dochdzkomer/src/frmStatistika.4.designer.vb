@@ -373,7 +373,7 @@ Partial Class Frmstatistika
         '
         Me._shpopp_2.BackColor = System.Drawing.SystemColors.Window
         Me._shpopp_2.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._shpopp_2.FillColor = System.Drawing.Color.FromArgb((CType((128, Byte), Integer)), (CType((255, Byte), Integer)), (CType((128, Byte), Integer)))
+        Me._shpopp_2.FillColor = System.Drawing.Color.FromArgb((CType(CType(128, Byte), Integer)), (CType(CType(255, Byte), Integer)), (CType(CType(128, Byte), Integer)))
         Me._shpopp_2.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.shpopp.SetIndex(Me._shpopp_2, CType(2, Short))
         Me._shpopp_2.Location = New System.Drawing.Point(8, 99)
@@ -536,7 +536,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_24.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_24.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_24.FillColor = System.Drawing.Color.FromArgb((CType((192, Byte), Integer)), (CType((192, Byte), Integer)), (CType((192, Byte), Integer)))
+        Me._Shpdochadzka_24.FillColor = System.Drawing.Color.FromArgb((CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)))
         Me._Shpdochadzka_24.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_24, CType(24, Short))
         Me._Shpdochadzka_24.Location = New System.Drawing.Point(-4, 392)
@@ -548,7 +548,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_23.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_23.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_23.FillColor = System.Drawing.Color.FromArgb((CType((192, Byte), Integer)), (CType((192, Byte), Integer)), (CType((192, Byte), Integer)))
+        Me._Shpdochadzka_23.FillColor = System.Drawing.Color.FromArgb((CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)))
         Me._Shpdochadzka_23.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_23, CType(23, Short))
         Me._Shpdochadzka_23.Location = New System.Drawing.Point(4, 287)
@@ -559,7 +559,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_22.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_22.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_22.FillColor = System.Drawing.Color.FromArgb((CType((192, Byte), Integer)), (CType((192, Byte), Integer)), (CType((192, Byte), Integer)))
+        Me._Shpdochadzka_22.FillColor = System.Drawing.Color.FromArgb((CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)))
         Me._Shpdochadzka_22.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_22, CType(22, Short))
         Me._Shpdochadzka_22.Location = New System.Drawing.Point(-4, 415)
@@ -571,7 +571,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_21.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_21.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_21.FillColor = System.Drawing.Color.FromArgb((CType((128, Byte), Integer)), 0, (CType((128, Byte), Integer)))
+        Me._Shpdochadzka_21.FillColor = System.Drawing.Color.FromArgb((CType(CType(128, Byte), Integer)), 0, (CType(CType(128, Byte), Integer)))
         Me._Shpdochadzka_21.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_21, CType(21, Short))
         Me._Shpdochadzka_21.Location = New System.Drawing.Point(4, 271)
@@ -582,7 +582,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_20.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_20.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_20.FillColor = System.Drawing.Color.FromArgb((CType((192, Byte), Integer)), (CType((192, Byte), Integer)), (CType((192, Byte), Integer)))
+        Me._Shpdochadzka_20.FillColor = System.Drawing.Color.FromArgb((CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)))
         Me._Shpdochadzka_20.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_20, CType(20, Short))
         Me._Shpdochadzka_20.Location = New System.Drawing.Point(20, 339)
@@ -594,7 +594,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_19.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_19.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_19.FillColor = System.Drawing.Color.FromArgb((CType((192, Byte), Integer)), (CType((192, Byte), Integer)), (CType((192, Byte), Integer)))
+        Me._Shpdochadzka_19.FillColor = System.Drawing.Color.FromArgb((CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)))
         Me._Shpdochadzka_19.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_19, CType(19, Short))
         Me._Shpdochadzka_19.Location = New System.Drawing.Point(20, 323)
@@ -635,7 +635,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_9.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_9.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_9.FillColor = System.Drawing.Color.FromArgb((CType((0, Byte), Integer)), (CType((0, Byte), Integer)), (CType((128, Byte), Integer)))
+        Me._Shpdochadzka_9.FillColor = System.Drawing.Color.FromArgb((CType(CType(0, Byte), Integer)), (CType(CType(0, Byte), Integer)), (CType(CType(128, Byte), Integer)))
         Me._Shpdochadzka_9.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_9, CType(9, Short))
         Me._Shpdochadzka_9.Location = New System.Drawing.Point(4, 155)
@@ -668,7 +668,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_4.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_4.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_4.FillColor = System.Drawing.Color.FromArgb((CType((255, Byte), Integer)), (CType((128, Byte), Integer)), (CType((255, Byte), Integer)))
+        Me._Shpdochadzka_4.FillColor = System.Drawing.Color.FromArgb((CType(CType(255, Byte), Integer)), (CType(CType(128, Byte), Integer)), (CType(CType(255, Byte), Integer)))
         Me._Shpdochadzka_4.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_4, CType(4, Short))
         Me._Shpdochadzka_4.Location = New System.Drawing.Point(4, 195)
@@ -679,7 +679,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_5.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_5.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_5.FillColor = System.Drawing.Color.FromArgb((CType((128, Byte), Integer)), (CType((255, Byte), Integer)), (CType((255, Byte), Integer)))
+        Me._Shpdochadzka_5.FillColor = System.Drawing.Color.FromArgb((CType(CType(128, Byte), Integer)), (CType(CType(255, Byte), Integer)), (CType(CType(255, Byte), Integer)))
         Me._Shpdochadzka_5.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_5, CType(5, Short))
         Me._Shpdochadzka_5.Location = New System.Drawing.Point(4, 67)
@@ -690,7 +690,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_6.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_6.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_6.FillColor = System.Drawing.Color.FromArgb((CType((64, Byte), Integer)), (CType((64, Byte), Integer)), (CType((64, Byte), Integer)))
+        Me._Shpdochadzka_6.FillColor = System.Drawing.Color.FromArgb((CType(CType(64, Byte), Integer)), (CType(CType(64, Byte), Integer)), (CType(CType(64, Byte), Integer)))
         Me._Shpdochadzka_6.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_6, CType(6, Short))
         Me._Shpdochadzka_6.Location = New System.Drawing.Point(4, 83)
@@ -701,7 +701,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_7.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_7.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_7.FillColor = System.Drawing.Color.FromArgb((CType((128, Byte), Integer)), 0, 0)
+        Me._Shpdochadzka_7.FillColor = System.Drawing.Color.FromArgb((CType(CType(128, Byte), Integer)), 0, 0)
         Me._Shpdochadzka_7.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_7, CType(7, Short))
         Me._Shpdochadzka_7.Location = New System.Drawing.Point(4, 123)
@@ -712,7 +712,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_8.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_8.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_8.FillColor = System.Drawing.Color.FromArgb(0, (CType((128, Byte), Integer)), 0)
+        Me._Shpdochadzka_8.FillColor = System.Drawing.Color.FromArgb(0, (CType(CType(128, Byte), Integer)), 0)
         Me._Shpdochadzka_8.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_8, CType(8, Short))
         Me._Shpdochadzka_8.Location = New System.Drawing.Point(4, 139)
@@ -723,7 +723,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_10.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_10.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_10.FillColor = System.Drawing.Color.FromArgb((CType((128, Byte), Integer)), (CType((128, Byte), Integer)), 0)
+        Me._Shpdochadzka_10.FillColor = System.Drawing.Color.FromArgb((CType(CType(128, Byte), Integer)), (CType(CType(128, Byte), Integer)), 0)
         Me._Shpdochadzka_10.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_10, CType(10, Short))
         Me._Shpdochadzka_10.Location = New System.Drawing.Point(4, 171)
@@ -767,7 +767,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_14.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_14.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_14.FillColor = System.Drawing.Color.FromArgb((CType((192, Byte), Integer)), (CType((192, Byte), Integer)), (CType((255, Byte), Integer)))
+        Me._Shpdochadzka_14.FillColor = System.Drawing.Color.FromArgb((CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)), (CType(CType(255, Byte), Integer)))
         Me._Shpdochadzka_14.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_14, CType(14, Short))
         Me._Shpdochadzka_14.Location = New System.Drawing.Point(4, 27)
@@ -778,7 +778,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_16.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_16.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_16.FillColor = System.Drawing.Color.FromArgb((CType((255, Byte), Integer)), (CType((192, Byte), Integer)), (CType((192, Byte), Integer)))
+        Me._Shpdochadzka_16.FillColor = System.Drawing.Color.FromArgb((CType(CType(255, Byte), Integer)), (CType(CType(192, Byte), Integer)), (CType(CType(192, Byte), Integer)))
         Me._Shpdochadzka_16.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_16, CType(16, Short))
         Me._Shpdochadzka_16.Location = New System.Drawing.Point(4, 243)
@@ -789,7 +789,7 @@ Partial Class Frmstatistika
         '
         Me._Shpdochadzka_17.BackColor = System.Drawing.SystemColors.Window
         Me._Shpdochadzka_17.BorderColor = System.Drawing.SystemColors.WindowText
-        Me._Shpdochadzka_17.FillColor = System.Drawing.Color.FromArgb((CType((224, Byte), Integer)), (CType((224, Byte), Integer)), (CType((224, Byte), Integer)))
+        Me._Shpdochadzka_17.FillColor = System.Drawing.Color.FromArgb((CType(CType(224, Byte), Integer)), (CType(CType(224, Byte), Integer)), (CType(CType(224, Byte), Integer)))
         Me._Shpdochadzka_17.FillStyle = Microsoft.VisualBasic.PowerPacks.FillStyle.Solid
         Me.Shpdochadzka.SetIndex(Me._Shpdochadzka_17, CType(17, Short))
         Me._Shpdochadzka_17.Location = New System.Drawing.Point(4, 259)

@@ -65,7 +65,7 @@ err_cmdHelp:
             ' Jet date literals are always read month first (#m/d/yyyy#), so the literal is built
             ' from parts, not from the local date format. It matches only rows whose stored datum
             ' has the year 2000.
-            RS.FindFirst("datum = #" & Month(datum) & "/" & Day(datum) & "/" & Year(datum) & "#")
+            RS.FindFirst("datum = #" & Month(datum) & "/" & Microsoft.VisualBasic.Day(datum) & "/" & Year(datum) & "#")
             RS.Delete()
             RS.Close()
             ' Reload so the deleted holiday leaves the grid.

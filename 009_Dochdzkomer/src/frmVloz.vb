@@ -314,6 +314,24 @@ L0:
     ''' Adds one type-4 row for a single day and employee. The hours from pocet1 go into the one
     ''' field that matches the absence text chosen in combo1.
     ''' </summary>
+    ''' <summary>
+    ''' The shift or absence name from the fixed list that GetSmenaInt gives the text; a reason from
+    ''' a sub-list becomes the name of its group. Text with no code is returned as it is.
+    ''' </summary>
+    Private Function smena_nazov_oprava(ByVal GS As String) As String
+        Dim k As Short = GetSmenaInt(GS)
+        Select Case k
+            Case 1 To 3 : smena_nazov_oprava = CStr(k) & tabsmena
+            Case 4 To 11 : smena_nazov_oprava = tabodchod(k + 2)
+            Case 12 : smena_nazov_oprava = tabodchod(16)
+            Case 13, 14 : smena_nazov_oprava = tabodchod(k + 1)
+            Case 32 To 34 : smena_nazov_oprava = tabodchod(k - 15)
+            Case 41 To 48 : smena_nazov_oprava = tabodchod(k - 21)
+            Case 52 : smena_nazov_oprava = tabodchod(35)
+            Case 58 : smena_nazov_oprava = tabodchod(37)
+            Case Else : smena_nazov_oprava = GS
+        End Select
+    End Function
     Sub savedata1(ByVal datum As Date, ByVal pindex As Short, ByVal oddrs_12 As Short)
         Dim index As Object
         Dim rs3 As DAO.Recordset

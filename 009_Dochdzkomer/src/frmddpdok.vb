@@ -57,7 +57,7 @@ L0:
             ' The row to edit is found by the grid's date text plus year 2000. The literal is
             ' built month/day/year, as the # date syntax requires.
             oprav_hl = DateValue(frmDDPP.grdSviatky.Text & "2000")
-            rs_ddpd.FindFirst("den = #" & Month(oprav_hl) & "/" & Day(oprav_hl) & "/" & Year(oprav_hl) & "#")
+            rs_ddpd.FindFirst("den = #" & Month(oprav_hl) & "/" & Microsoft.VisualBasic.Day(oprav_hl) & "/" & Year(oprav_hl) & "#")
             rs_ddpd.Edit()
         End If
         rs_ddpd.Fields(0).Value = DateValue(VB6.Format(mebDatum.Text, "dd.mm.") & "2000")

@@ -8,6 +8,7 @@ Friend Class frmjheslo
 	Dim rob As Boolean
 	Dim uz_moze As Boolean = True
 	Dim cisloodd As Short
+	Const DBFR As Short = 3
     ''' <summary>
     ''' Walks children before the node and writes one character per department into s1. A node whose
     ''' Tag has no leading number lands on department 0.

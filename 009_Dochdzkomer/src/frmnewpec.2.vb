@@ -285,10 +285,12 @@ Partial Public Class frmNewPec
     End Sub
 #End Region
 	
-	Private Sub dbgDochView()
+	Public Sub dbgDochView(Optional ByVal dbgDoch As AxMSFlexGridLib.AxMSFlexGrid = Nothing)
 		
 		Dim I As Object
 		Dim b As Short
+		' frmMain lays out its own grid with this too.
+		If dbgDoch Is Nothing Then dbgDoch = Me.dbgDoch
 		
         With dbgDoch
             ' Columns 11 to 13 exist only when zobrazene_zakazky is set, so Cols must be set

@@ -1,5 +1,11 @@
 Imports DAO
 Partial Module module_denny_prac_cas_nova
+    Public Class Tzaznam
+        Public prichod, odchod, zapis_prichod, zapis_odchod As Date
+        Public smena, co, typ_odchodu, typ_odchodu1, pohotovost As Byte
+        Public pindex As Integer
+        Public vp100, zakazka As String
+    End Class
     Private cislo_posledn As Integer
     Public zaznamy0(101) As Tzaznam
     Public zaznamyP(201) As Tzaznam
