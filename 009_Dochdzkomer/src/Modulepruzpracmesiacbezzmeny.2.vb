@@ -1,4 +1,5 @@
 Partial Module Modulepruzpracmesiacbezzmeny
+    Private j As Boolean
 
     ''' <summary>
     ''' Adds one stored day of the employee in rs to the module's VP running totals, reading

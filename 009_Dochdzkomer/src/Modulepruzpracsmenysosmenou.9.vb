@@ -102,7 +102,7 @@ Partial Module Modulepruzpracsmenysosmenou
 
     End Function
 
-    Private Function CalcHours13(ByVal time1 As Date, ByVal time2 As Date, ByRef t3 As Date, ByRef t4 As Date, ByRef smena As Byte, ByRef nastrs As DAO.Recordset) As Decimal
+    Public Function CalcHours13(ByVal time1 As Date, ByVal time2 As Date, ByRef t3 As Date, ByRef t4 As Date, ByRef smena As Byte, ByRef nastrs As DAO.Recordset) As Decimal
 
         Dim x, y1, y_ As Decimal
         Dim t3n, t4n, z_ As Object, vseo As Decimal
@@ -144,7 +144,7 @@ Partial Module Modulepruzpracsmenysosmenou
     End Function
 
     'hodiny sa robia presne podla zaciatku prace a konca prace ~ ako v starej verzii
-    Private Function CalcHours15(ByVal time1 As Date, ByVal time2 As Date) As Decimal
+    Public Function CalcHours15(ByVal time1 As Date, ByVal time2 As Date) As Decimal
 
         Dim x, y1, y_ As Decimal
         Dim t3n, t4n, z_ As Object, vseo As Decimal

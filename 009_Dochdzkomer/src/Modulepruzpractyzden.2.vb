@@ -1,4 +1,5 @@
 Partial Module Modulepruzpractyzden
+    Private nerob_sa As Boolean
     ''' <summary>
     ''' Adds the time between the previous same-day stamp of worker ToltPIndex (Type below 3) and
     ''' the current stamp rs to the VP day totals. It applies break and threshold deductions from

@@ -285,6 +285,15 @@ Partial Module Modulespol
 	Public WebString As String
 	Public prvykrat1 As Boolean
 	Public ComError As Short
+	Public iba_na_citanie As Boolean
+	Public otvorene As Boolean
+	Public databazaBIO As Boolean
+	Public aut_doplnenie As Boolean
+	Public autom_chyba As Boolean
+	Public autom_ts As Object
+	Public hod_cez_sob As Decimal
+	Private p As Short
+	Private pridal As Boolean
 	
 	''' <summary>
 	''' Private window messages are numbered WM_USER + n, so they stay clear of the system messages

@@ -468,6 +468,21 @@ chyba:
 		TreeView1_AfterSelect(TreeView1, Nothing)
 	End Sub
 
+	''' <summary>
+	''' The node under hladaj (itself included) whose Tag begins with the key co, taken as
+	''' Mid(Tag, 1, 8) before ShowGroups; Nothing when there is none.
+	''' </summary>
+	Private Function najdi_node(ByVal hladaj As System.Windows.Forms.TreeNode, ByVal co As String) As System.Windows.Forms.TreeNode
+		Dim index As Integer
+		Dim vys As System.Windows.Forms.TreeNode
+		If Mid(hladaj.Tag, 1, 8) = co Then Return hladaj
+		For index = 0 To hladaj.Nodes.Count - 1
+			vys = najdi_node(hladaj.Nodes(index), co)
+			If vys IsNot Nothing Then Return vys
+		Next
+		Return Nothing
+	End Function
+
 
 	Public Sub mnuLastfile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuLastfile.Click
 		mnuLastfile.Checked = Not mnuLastfile.Checked

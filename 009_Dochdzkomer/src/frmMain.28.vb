@@ -420,6 +420,12 @@ L2:
 		mnuPrenos_odpr_casu.Enabled = Value And Not lentouch
 		mnunazvycit.Enabled = Value And Not lentouch
 	End Sub
+	''' <summary>
+	''' Called by FileControls after it has set the items. No code or note tells what else it sets,
+	''' so it changes nothing.
+	''' </summary>
+	Sub nastav_menu()
+	End Sub
 	Public WriteOnly Property PersControls() As Boolean
 		Set(ByVal Value As Boolean)
 			Dim i As Short

@@ -107,6 +107,14 @@ Partial Friend Class frmMain
 	''' True while a database is open for work (set with FileControls); Save runs only then.
 	''' </summary>
 	Dim tmpdatabase As Boolean
+	''' <summary>
+	''' SOUBOR is the file given on the command line; autom_* serve the /nacitaj= run and its log.
+	''' </summary>
+	Dim SOUBOR As String
+	Dim autom_fso, autom_f As Object
+	Dim autom_ukon As Boolean
+	Dim zdopln, nacitaj_treba, cislo_zrus, nepovol1, tbPersons_Items_Item_3_Enabled As Boolean
+	Dim lastx1, last4 As Short
 
 	''' <summary>
 	''' The Windows path limit of 260 characters, including the terminating null. The file name

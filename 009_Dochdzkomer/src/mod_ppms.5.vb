@@ -78,4 +78,19 @@ Partial Module mod_ppms
 
     End Sub
 
+
+    ''' <summary>
+    ''' Month without shifts: the whole day is one group, written as one shift of zapis_den_ppms.
+    ''' </summary>
+    Public Sub zapis_den_ppm(ByRef nastrs As DAO.Recordset)
+        Dim i1 As Integer
+        If pocet_zaznamov = -1 Then Exit Sub
+        For i1 = 0 To pocet_zaznamov
+            zaznamy(i1).zapis_odchod = zaznamy(i1).odchod
+            zaznamy(i1).zapis_prichod = zaznamy(i1).prichod
+        Next i1
+        zaznamy(0).prichod = DateAdd(DateInterval.Minute, IIf(IsNumeric(nastrs.Fields(106).Value), Val(nastrs.Fields(106).Value), 0), zaznamy(0).prichod)
+        zaznamy(pocet_zaznamov).odchod = DateAdd(DateInterval.Minute, -IIf(IsNumeric(nastrs.Fields(107).Value), Val(nastrs.Fields(107).Value), 0), zaznamy(pocet_zaznamov).odchod)
+        zapis_den_ppms1(nastrs)
+    End Sub
 End Module

@@ -1,6 +1,8 @@
 Imports DAO
 Imports VB = Microsoft.VisualBasic
 Partial Module mod_ppt
+    Public i45 As Integer
+    Private i46 As Integer
 
     ''' <summary>
     ''' Computes and writes one day for the records zaznamy(0) to zaznamy(pocet_zaznamov), using the
@@ -219,7 +221,7 @@ Partial Module mod_ppt
                 ' gap 2 with top-up 0.8 leaves 1.2 and a top-up of 0. Gap 0.5 with top-up 0.8
                 ' leaves 0 and a top-up of 0.3.
                 Case 9
-                    medzera = vypocitaj_medzeru_sc(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs, True)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0
@@ -574,9 +576,9 @@ Partial Module mod_ppt
                     End If
                     VP16 = 0
                 Case 27
-                    ' Like case 9, the gap comes from vypocitaj_medzeru_sc and counts as worked
+                    ' Like case 9, the gap comes from vypocitaj_medzeru without the shift clamp and counts as worked
                     ' time. It is written under 58.
-                    medzera = vypocitaj_medzeru_sc(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs, True)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0

@@ -4,7 +4,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.Compatibility
 Partial Module mod_ppt
-    Private Function nastav_zaciatok_pracovnej_doby_priplatky(ByVal cas_prichod_nadcas As Date, ByVal cislo_smeny As Byte, ByVal od_kedy As Date, ByRef nastrs As DAO.Recordset) As Single
+    Public Function nastav_zaciatok_pracovnej_doby_priplatky(ByVal cas_prichod_nadcas As Date, ByVal cislo_smeny As Byte, ByVal od_kedy As Date, ByRef nastrs As DAO.Recordset) As Single
         Dim od_kedy1 As Single
         ' A null time is treated as midnight.
         Dim majnxt As String = VB6.Format(VB.IIf(IsDBNull(nastrs.Fields(63).Value), "00:00", nastrs.Fields(63).Value), "hh:nn")
@@ -41,7 +41,7 @@ Partial Module mod_ppt
         End If
         nastav_zaciatok_pracovnej_doby_priplatky = od_kedy1
     End Function
-    Private Function nastav_koniec_pracovnej_doby_priplatky(ByVal cas_prichod As Date, ByVal cas_odchod As Date, ByVal od_kedy As Date, ByVal cislo_smeny As Byte, ByRef nastrs As DAO.Recordset) As Single
+    Public Function nastav_koniec_pracovnej_doby_priplatky(ByVal cas_prichod As Date, ByVal cas_odchod As Date, ByVal od_kedy As Date, ByVal cislo_smeny As Byte, ByRef nastrs As DAO.Recordset) As Single
         Dim minu As Single
         Dim od_kedy1 As Single
         Dim majnxt_1 As String = VB6.Format(VB.IIf(IsDBNull(nastrs.Fields(61).Value), "00:00", nastrs.Fields(61).Value), "hh:nn")
@@ -78,16 +78,19 @@ Partial Module mod_ppt
         End If
         nastav_koniec_pracovnej_doby_priplatky = od_kedy1
     End Function
-    Private Function vypocet_prip_jeden_zaznam(ByVal zac As Date, ByVal kon As Date, ByVal od1 As Date, ByVal do1 As Date, ByVal smena As Byte, ByRef nastrs As DAO.Recordset)
+    Public Function vypocet_prip_jeden_zaznam(ByVal zac As Date, ByVal kon As Date, ByVal od1 As Date, ByVal do1 As Date, ByVal smena As Byte, ByRef nastrs As DAO.Recordset)
         vypocet_prip_jeden_zaznam = (nastav_koniec_pracovnej_doby_priplatky(od1, do1, kon, smena, nastrs) - nastav_zaciatok_pracovnej_doby_priplatky(od1, smena, zac, nastrs))
         ' A record that ends before the surcharge window begins gives a negative span. It is
         ' clamped so that it adds nothing.
         If vypocet_prip_jeden_zaznam < 0 Then vypocet_prip_jeden_zaznam = 0
     End Function
-    Private Function vypocet_prip(ByVal zac As Date, ByVal kon As Date, ByRef nastrs As DAO.Recordset)
+    ''' <summary>
+    ''' With vzdy the window is counted whatever the day and the overtime settings.
+    ''' </summary>
+    Public Function vypocet_prip(ByVal zac As Date, ByVal kon As Date, ByRef nastrs As DAO.Recordset, Optional ByVal vzdy As Boolean = False)
         Dim i As Short
         Dim pomv As Single
-        If nastrs.Fields(50 + Weekday(System.DateTime.FromOADate(zaznamy(0).prichod.ToOADate - 1))).Value Or nastrs.Fields(5).Value Or nastrs.Fields(46).Value Then
+        If vzdy Or nastrs.Fields(50 + Weekday(System.DateTime.FromOADate(zaznamy(0).prichod.ToOADate - 1))).Value Or nastrs.Fields(5).Value Or nastrs.Fields(46).Value Then
             For i = 0 To pocet_zaznamov
                 ' Every record is passed the shift of record 0, and the loop includes index
                 ' pocet_zaznamov.

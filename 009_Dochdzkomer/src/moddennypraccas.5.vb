@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 Partial Module moddennypraccas
+    Private pitie As Boolean
 
     ''' <summary>
     ''' Adds the stamp before rs into the module-level VP running totals and applies break
@@ -392,4 +393,54 @@ pitie_hen:
         End If
     End Sub
 
+    ''' <summary>
+    ''' Fills the VP values of one closed Peciatky record rs (field 3 = 1) from the settings row
+    ''' nastrs: worked hours rounded to the interval in field 14 (VP22, and VP8 to VP10 by shift),
+    ''' the part inside the planned shift (VP23), the rest as overtime (VP19, VP28), and the hours
+    ''' inside the afternoon (VP26) and night (VP27) windows, on Saturday (VP29), Sunday (VP30) and
+    ''' holidays (VP31). An open record gets zeros.
+    ''' </summary>
+    Public Sub VypocitajPeciatku(ByRef rs As DAO.Recordset, ByRef nastrs As DAO.Recordset)
+        Dim t1, t2, dt As Date
+        Dim sm As Short
+        vynuluj()
+        If rs.Fields(3).Value <> 1 Then Exit Sub
+        t1 = rs.Fields(1).Value
+        t2 = rs.Fields(2).Value
+        dt = DateValue(rs.Fields(6).Value)
+        sm = rs.Fields(4).Value
+        If sm < 1 Or sm > 3 Then Exit Sub
+        VP22 = CalcHours1(t1, t2, nastrs.Fields(14).Value)
+        If VP22 < 0 Then VP22 = 0
+        Select Case sm
+            Case 1 : VP8 = VP22
+            Case 2 : VP9 = VP22
+            Case 3 : VP10 = VP22
+        End Select
+        VP23 = Prekryv(t1, t2, nastrs.Fields(7 + sm).Value, nastrs.Fields(10 + sm).Value, dt)
+        If VP23 > VP22 Then VP23 = VP22
+        VP19 = VP22 - VP23 ' Nadcas
+        VP28 = VP19
+        ' A night window opened the evening before also covers early-morning work.
+        VP27 = Prekryv(t1, t2, nastrs.Fields(22).Value, nastrs.Fields(23).Value, DateAdd(DateInterval.Day, -1, dt)) + Prekryv(t1, t2, nastrs.Fields(22).Value, nastrs.Fields(23).Value, dt)
+        VP26 = Prekryv(t1, t2, nastrs.Fields(42).Value, nastrs.Fields(43).Value, dt)
+        If Weekday(dt, FirstDayOfWeek.Monday) = 6 Then VP29 = VP22
+        If Weekday(dt, FirstDayOfWeek.Monday) = 7 Then VP30 = VP22
+        If zisti_ci_je_sviatok(dt) Then VP31 = VP22
+    End Sub
+
+    ''' <summary>
+    ''' Hours of t1 to t2 inside the window od to do1 on day dt; a window that ends before it starts
+    ''' ends the next day, and an empty or null window gives 0.
+    ''' </summary>
+    Private Function Prekryv(ByVal t1 As Date, ByVal t2 As Date, ByVal od As Object, ByVal do1 As Object, ByVal dt As Date) As Decimal
+        Dim z, k As Date
+        If IsDBNull(od) Or IsDBNull(do1) Then Exit Function
+        z = dt.Add(TimeValue(od).TimeOfDay)
+        k = dt.Add(TimeValue(do1).TimeOfDay)
+        If k < z Then k = DateAdd(DateInterval.Day, 1, k)
+        If t1 > z Then z = t1
+        If t2 < k Then k = t2
+        If k > z Then Prekryv = DateDiff1(DateInterval.Minute, z, k) / 60
+    End Function
 End Module

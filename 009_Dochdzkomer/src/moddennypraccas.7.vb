@@ -229,6 +229,51 @@ Partial Module moddennypraccas
     End Function
 
     ''' <summary>
+    ''' Breaks of a shift: the gaps between its consecutive worked records, the departure rounded
+    ''' down and the return rounded up to pdint, which is the time SumSmena rounds away.
+    ''' </summary>
+    Function SumPrest(ByRef rs As DAO.Recordset, ByRef smena As Short, ByRef pdint As Short) As Decimal
+        Dim odchod As Date
+        Dim bol As Boolean
+        rs.FindFirst("Type = 1 AND Smena = " & smena)
+        Do While Not rs.NoMatch
+            If bol Then SumPrest = SumPrest + CalcHours3(odchod, rs.Fields(1).Value, pdint)
+            odchod = rs.Fields(2).Value
+            bol = True
+            rs.FindNext("Type = 1 AND Smena = " & smena)
+        Loop
+    End Function
+
+    ''' <summary>
+    ''' The same gaps with the break windows of SumSmena2: a departure inside a window counts from
+    ''' its start, a return inside one up to its end, other times are rounded as in SumSmena2.
+    ''' </summary>
+    Function SumPrest2(ByRef rs As DAO.Recordset, ByRef smena As Short, ByVal dt As Date) As Decimal
+        Dim rs_p As DAO.Recordset
+        Dim pdint As Short
+        Dim odchod, prichod As Date
+        Dim bol As Boolean
+        rs.Filter = "Type = 1 AND Smena = " & smena
+        rs_p = rs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        rs.Filter = ""
+        pdint = settrs.Fields(14).Value
+        While Not (rs_p.EOF)
+            If bol Then
+                If Not (CheckPrestDo(prichod, rs_p, dt)) Then
+                    prichod = DateAdd(DateInterval.Minute, (Hour(rs_p.Fields(1).Value) * 60 + Minute(rs_p.Fields(1).Value) + (pdint - 1)) \ pdint * pdint, DateValue(rs_p.Fields(1).Value))
+                End If
+                SumPrest2 = SumPrest2 + DateDiff1(DateInterval.Minute, odchod, prichod) / 60
+            End If
+            If Not (CheckPrestOd(odchod, rs_p, dt)) Then
+                odchod = DateAdd(DateInterval.Minute, (Hour(rs_p.Fields(2).Value) * 60 + Minute(rs_p.Fields(2).Value)) \ pdint * pdint, DateValue(rs_p.Fields(2).Value))
+            End If
+            bol = True
+            rs_p.MoveNext()
+        End While
+        rs_p.Close()
+    End Function
+
+    ''' <summary>
     ''' Scans the three break windows (start fields 15-17, end fields 18-20). A window with equal
     ''' ends counts as unset, and one whose end is earlier than its start runs past midnight.
     ''' </summary>

@@ -4,6 +4,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports DAO
 Partial Module modpruzpracden
+	Private KontrolujDoch As Boolean
 
 	''' <summary>
 	''' Folds the punch before rs (same day, same ToltPIndex, Type &lt; 3) into the module-level

@@ -1,5 +1,9 @@
 Partial Module modpruzpracden
-    Private Sub ProcessData(ByVal Rec As Short, ByRef Pecs() As TPecs)
+    ''' <summary>
+    ''' The download's ProcessData (frmMain.25.vb): closes open arrivals and stores the new pairs of
+    ''' stamps as Peciatky records.
+    ''' </summary>
+    Public Sub ProcessData(ByVal Rec As Short, ByRef Pecs() As TPecs)
         Dim i As Short, IX As Short
         Dim prac As DAO.Recordset, s As DAO.Recordset
 

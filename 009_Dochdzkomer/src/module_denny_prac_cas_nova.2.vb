@@ -6,7 +6,7 @@ Partial Module module_denny_prac_cas_nova
 
 
     '----------------------------------------------------------------------------------------18.09.2020 boliMedzera
-    Private Function vypocitaj_medzeru(ByRef dat As Date, ByVal Cas2 As Date, ByVal Cas1 As Date, ByRef smena As Byte, ByRef nastrs As DAO.Recordset, Optional ByRef jetopracovne As Object = Nothing) As Single
+    Public Function vypocitaj_medzeru(ByRef dat As Date, ByVal Cas2 As Date, ByVal Cas1 As Date, ByRef smena As Byte, ByRef nastrs As DAO.Recordset, Optional ByRef jetopracovne As Object = Nothing) As Single
         Dim hodinyNaspat As Single
         Dim hodiny As Single
         Dim vypocet_medzera As Single
@@ -92,7 +92,7 @@ Partial Module module_denny_prac_cas_nova
     ''' Rounds the minutes down to the interval in field 14, which must not be zero. The date is
     ''' dropped, so callers add 24 per day themselves.
     ''' </summary>
-    Private Function zisti_interval(ByRef Cas As Object, ByRef nastrs As DAO.Recordset) As Single
+    Public Function zisti_interval(ByRef Cas As Object, ByRef nastrs As DAO.Recordset) As Single
         Dim hod, min As Single
         hod = DatePart(DateInterval.Hour, Cas)
         min = DatePart(DateInterval.Minute, Cas)
@@ -109,7 +109,7 @@ Partial Module module_denny_prac_cas_nova
     ''' <summary>
     ''' Same as zisti_interval, but rounds up. Example: 14:07 with 15 gives 14.25.
     ''' </summary>
-    Private Function zisti_intervalh(ByRef Cas As Object, ByRef nastrs As DAO.Recordset) As Single
+    Public Function zisti_intervalh(ByRef Cas As Object, ByRef nastrs As DAO.Recordset) As Single
         Dim hod, min As Single
         hod = DatePart(DateInterval.Hour, Cas)
         min = DatePart(DateInterval.Minute, Cas)
@@ -252,7 +252,7 @@ vypocet_prip_jeden_zaznam_n = 0
 
     End Function
     '----------------------------------------------------------------------------
-    Private Function vypocet_riadnej_Smeny(ByRef nastrs As DAO.Recordset)
+    Public Function vypocet_riadnej_Smeny(ByRef nastrs As DAO.Recordset)
         Dim i As Byte
         Dim suma As Single
 

@@ -615,4 +615,12 @@ Partial Module module_denny_prac_cas_nova
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' The gap after record ii is booked only between two records that are not standby.
+    ''' </summary>
+    Private Function moze_pohotovost_medzera(ByVal ii As Short) As Boolean
+        If zaznamy(ii).pohotovost <> 0 Then Return False
+        Return ii = pocet_zaznamov OrElse zaznamy(ii + 1).pohotovost = 0
+    End Function
 End Module

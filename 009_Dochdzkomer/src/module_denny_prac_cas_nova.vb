@@ -252,4 +252,43 @@ koniec:
             vypocitaj_den()
         End If
     End Sub
+
+    ''' <summary>
+    ''' Opens rs on one row: the number of days of kind smena (41, 44 or 46) that person pindex
+    ''' has in the year of datum up to that day. The callers compare it with a limit in days.
+    ''' </summary>
+    Public Sub spoc(ByVal pindex As Integer, ByVal smena As Short, ByVal datum As Date, ByRef rs As DAO.Recordset)
+        Dim dotaz As DAO.QueryDef
+        dotaz = datadb.CreateQueryDef("", "PARAMETERS psmena Short, ppindex Long, prok Short, pdatum DateTime; select count(*) from " & _
+        "(select distinct datevalue(date) from peciatky where smena=psmena and pindex=ppindex and year(date)=prok and datevalue(date)<=pdatum)")
+        dotaz.Parameters("psmena").Value = smena
+        dotaz.Parameters("ppindex").Value = pindex
+        dotaz.Parameters("prok").Value = Year(datum)
+        dotaz.Parameters("pdatum").Value = DateValue(CStr(datum))
+        rs = dotaz.OpenRecordset()
+    End Sub
+
+    ''' <summary>
+    ''' A break (11) whose reason typ1 is one of the user's break reasons is booked as paid leave
+    ''' (19) or unpaid leave (21), as that reason's PV flag says; any other type stays as it is.
+    ''' </summary>
+    Public Function prehod_prestavku(ByVal typ As Byte, ByVal typ1 As Byte) As Byte
+        Dim i As Short
+        If typ = 11 And typ1 <> 0 Then
+            For i = 1 To typodchodovPrestavka(0).pocet + 1
+                If typodchodovPrestavka(i).reprezentovane = typ1 Then Return IIf(typodchodovPrestavka(i).pv_Renamed, 19, 21)
+            Next i
+        End If
+        Return typ
+    End Function
+
+    ''' <summary>
+    ''' Empties the records 0 to pocet of the day just calculated.
+    ''' </summary>
+    Public Sub vynuluj_zaznamy(ByVal pocet As Short)
+        Dim i As Short
+        For i = 0 To pocet
+            zaznamy0(i + 1) = New Tzaznam
+        Next i
+    End Sub
 End Module

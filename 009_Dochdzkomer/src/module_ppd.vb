@@ -1,4 +1,7 @@
 Partial Module module_ppd
+    Private hodiny_spolu, hodiny_prac, hodiny_odpr_spolu, odpracovane, Nadcas As Single
+    Private znizil As Boolean
+    Private do_kedy_roby As Date
     ''' <summary>
     ''' Splits one day's records into regular time and overtime, cuts out the unpaid break and
     ''' totals premium hours into module fields. pocet_zaznamov is the index of the last record, not
@@ -40,9 +43,9 @@ Partial Module module_ppd
             ' types, and slot i + 1 becomes an empty record at that departure so indexes stay
             ' aligned with zaznamy.
             If i < pocet_zaznamov And zaznamy(i).typ_odchodu = 27 Then
-                jjj = 60 * zisti_intervalh1(zaznamy(i).prichod, nastrs)
+                jjj = 60 * zisti_intervalh(zaznamy(i).prichod, nastrs)
                 zaznamy1(i).prichod = DateAdd(DateInterval.Minute, jjj, DateValue(zaznamy(i).prichod))
-                jjj = 60 * zisti_interval1(zaznamy(i + 1).odchod, nastrs)
+                jjj = 60 * zisti_interval(zaznamy(i + 1).odchod, nastrs)
                 zaznamy1(i).odchod = DateAdd(DateInterval.Minute, jjj, DateValue(zaznamy(i + 1).odchod))
                 zaznamy1(i).typ_odchodu = zaznamy(i + 1).typ_odchodu
                 zaznamy1(i).typ_odchodu1 = zaznamy(i + 1).typ_odchodu1
@@ -53,9 +56,9 @@ Partial Module module_ppd
 
                 zaznamy1(i).typ_odchodu1 = 0
             Else
-                jjj = 60 * zisti_intervalh1(zaznamy(i).prichod, nastrs)
+                jjj = 60 * zisti_intervalh(zaznamy(i).prichod, nastrs)
                 zaznamy1(i).prichod = DateAdd(DateInterval.Minute, jjj, DateValue(zaznamy(i).prichod))
-                jjj = 60 * zisti_interval1(zaznamy(i).odchod, nastrs)
+                jjj = 60 * zisti_interval(zaznamy(i).odchod, nastrs)
                 zaznamy1(i).odchod = DateAdd(DateInterval.Minute, jjj, DateValue(zaznamy(i).odchod))
                 zaznamy1(i).typ_odchodu = zaznamy(i).typ_odchodu
                 zaznamy1(i).typ_odchodu1 = zaznamy(i).typ_odchodu1
@@ -194,9 +197,9 @@ Partial Module module_ppd
             i = 0
             While i <= pocet_zaznamov
                 If (i < pocet_zaznamov) And zaznamy(i).typ_odchodu = 27 Then
-                    i45 = 60 * zisti_intervalh1(zaznamy(i).prichod, nastrs)
+                    i45 = 60 * zisti_intervalh(zaznamy(i).prichod, nastrs)
                     zaznamy1(i).prichod = DateAdd(DateInterval.Minute, i45, DateValue(zaznamy(i).prichod))
-                    i45 = 60 * zisti_interval1(zaznamy(i + 1).odchod, nastrs)
+                    i45 = 60 * zisti_interval(zaznamy(i + 1).odchod, nastrs)
                     zaznamy1(i).odchod = DateAdd(DateInterval.Minute, i45, DateValue(zaznamy(i + 1).odchod))
                     zaznamy1(i).typ_odchodu = zaznamy(i + 1).typ_odchodu
                     zaznamy1(i).typ_odchodu1 = zaznamy(i + 1).typ_odchodu1
@@ -207,9 +210,9 @@ Partial Module module_ppd
 
                     zaznamy1(i).typ_odchodu1 = 0
                 Else
-                    i45 = 60 * zisti_intervalh1(zaznamy(i).prichod, nastrs)
+                    i45 = 60 * zisti_intervalh(zaznamy(i).prichod, nastrs)
                     zaznamy1(i).prichod = DateAdd(DateInterval.Minute, i45, DateValue(zaznamy(i).prichod))
-                    i45 = 60 * zisti_interval1(zaznamy(i).odchod, nastrs)
+                    i45 = 60 * zisti_interval(zaznamy(i).odchod, nastrs)
                     zaznamy1(i).odchod = DateAdd(DateInterval.Minute, i45, DateValue(zaznamy(i).odchod))
                     zaznamy1(i).typ_odchodu = zaznamy(i).typ_odchodu
                     zaznamy1(i).typ_odchodu1 = zaznamy(i).typ_odchodu1

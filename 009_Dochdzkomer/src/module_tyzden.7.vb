@@ -74,7 +74,19 @@ Partial Module module_tyzden
         End If
 
     End Function
-    Private Function vypocet_prip3(ByRef zac As Date, ByRef kon As Date, ByRef nastrs As Recordset) As Single
+    ''' <summary>
+    ''' Bonus hours of the overtime records zaznamyP within the window zac to kon. Unlike
+    ''' vypocet_prip3 a record may be removed or split at the window, so i_e follows those edits.
+    ''' </summary>
+    Public Function vypocet_prip2(ByVal zac As Date, ByVal kon As Date, ByRef nastrs As Recordset) As Single
+        Dim i_e As Short
+        i_e = 0
+        Do While i_e <= module_denny_prac_cas_nova.pocetzaznamyp
+            vypocet_prip2 = vypocet_prip2 + vypocet_prip_jeden_zaznam2(zac, kon, module_denny_prac_cas_nova.zaznamyP(i_e).prichod, module_denny_prac_cas_nova.zaznamyP(i_e).odchod, mod_ppms.zaznamy1(0).smena, nastrs, i_e)
+            i_e = i_e + 1
+        Loop
+    End Function
+    Public Function vypocet_prip3(ByRef zac As Date, ByRef kon As Date, ByRef nastrs As Recordset) As Single
 
         Dim i_e As Short
 

@@ -163,12 +163,11 @@ namespace ActiveXHost
 
         public int CopyBitmap()
         {
-            using (Bitmap bmp = new Bitmap(Math.Max(1, host.Width), Math.Max(1, host.Height)))
-            {
-                using (Graphics g = Graphics.FromImage(bmp))
-                    Draw(g, new Rectangle(0, 0, bmp.Width, bmp.Height));
-                Clipboard.SetImage(bmp);
-            }
+            // The clipboard keeps the bitmap, so it is not disposed here.
+            Bitmap bmp = new Bitmap(Math.Max(1, host.Width), Math.Max(1, host.Height));
+            using (Graphics g = Graphics.FromImage(bmp))
+                Draw(g, new Rectangle(0, 0, bmp.Width, bmp.Height));
+            Clipboard.SetImage(bmp);
             return 0;
         }
 

@@ -23,7 +23,7 @@ namespace ActiveXHost
         private Control host;
         private SynchronizationContext context;
         private System.Net.Sockets.Socket sock;
-        private IAsyncResult connecting;
+        private ManualResetEvent connecting;
         private readonly List<byte> received = new List<byte>();
         private SockState state = SockState.sckClosed;
         private ProtocolConstants protocol = ProtocolConstants.sckTCPProtocol;
@@ -254,31 +254,36 @@ namespace ActiveXHost
                 s.Bind(new IPEndPoint(IPAddress.Any, localPort));
             sock = s;
             state = SockState.sckConnecting;
-            connecting = s.BeginConnect(Resolve(remoteHost), remotePort, ConnectDone, s);
+            connecting = new ManualResetEvent(false);
+            s.BeginConnect(Resolve(remoteHost), remotePort, ConnectDone, new object[] { s, connecting });
         }
 
         private void ConnectDone(IAsyncResult ar)
         {
-            System.Net.Sockets.Socket s = (System.Net.Sockets.Socket)ar.AsyncState;
+            System.Net.Sockets.Socket s = (System.Net.Sockets.Socket)((object[])ar.AsyncState)[0];
+            ManualResetEvent done = (ManualResetEvent)((object[])ar.AsyncState)[1];
             try
             {
                 s.EndConnect(ar);
+                if (sock == s)
+                {
+                    state = SockState.sckConnected;
+                    StartReceiving(s);
+                    Raise(k => k.Connect());
+                }
             }
             catch (SocketException ex)
             {
                 if (sock == s)
                     RaiseError(ex);
-                return;
             }
             catch (ObjectDisposedException)
             {
-                return;
             }
-            if (sock != s)
-                return;
-            state = SockState.sckConnected;
-            StartReceiving(s);
-            Raise(k => k.Connect());
+            finally
+            {
+                done.Set();
+            }
         }
 
         public void GetData(ref object data, ref object varType, ref object maxLen)
@@ -361,9 +366,9 @@ namespace ActiveXHost
             }
             else
             {
-                IAsyncResult c = connecting;
+                ManualResetEvent c = connecting;
                 if (state == SockState.sckConnecting && c != null)
-                    c.AsyncWaitHandle.WaitOne();
+                    c.WaitOne();
                 if (state != SockState.sckConnected)
                     throw new COMException("Wrong protocol or connection state for the requested transaction or request", 40006);
                 try

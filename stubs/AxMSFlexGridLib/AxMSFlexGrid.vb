@@ -66,9 +66,9 @@ Namespace AxMSFlexGridLib
             Controls.Add(vScroll)
             Controls.Add(hScroll)
             ' The control's defaults: two rows, the first fixed, and two columns.
-            nFixedRows = 1
             Cols = 2
             Rows = 2
+            FixedRows = 1
             curRow = 1
             firstRow = 1
         End Sub
@@ -108,7 +108,8 @@ Namespace AxMSFlexGridLib
                     mergeRows.RemoveRange(value, mergeRows.Count - value)
                     PruneStyles()
                 End If
-                If nFixedRows > value Then nFixedRows = value
+                ' Fixed rows stay below Rows.
+                If nFixedRows >= value Then nFixedRows = Math.Max(0, value - 1)
                 If curRow >= value Then curRow = value - 1
                 If curRow < 0 AndAlso value > 0 Then curRow = Math.Min(nFixedRows, value - 1)
                 If firstRow < nFixedRows Then firstRow = nFixedRows
@@ -153,7 +154,7 @@ Namespace AxMSFlexGridLib
                 Return nFixedRows
             End Get
             Set(ByVal value As Integer)
-                If value < 0 OrElse value > cells.Count Then Throw New ArgumentException("Invalid FixedRows value")
+                If value < 0 OrElse (value > 0 AndAlso value >= cells.Count) Then Throw New ArgumentException("Invalid FixedRows value")
                 nFixedRows = value
                 If firstRow < value Then firstRow = value
                 Changed(True)

@@ -102,7 +102,8 @@ namespace DAO
         public IEnumerator GetEnumerator() { return new[] { ws }.GetEnumerator(); }
     }
 
-    /// <summary>Transactions span every database open at BeginTrans, as in a DAO workspace.</summary>
+    /// <summary>Transactions span every database open at BeginTrans, as in a DAO workspace.
+    /// A database joins at its first write, so reading connections to the same file hold no lock.</summary>
     public class Workspace
     {
         readonly DBEngine engine;
@@ -115,7 +116,6 @@ namespace DAO
             foreach (var db in engine.Open)
             {
                 if (db.Cn == null || db.Closed) continue;
-                db.Exec(db.TransDepth == 0 ? "BEGIN" : "SAVEPOINT t" + db.TransDepth);
                 db.TransDepth++;
                 dbs.Add(db);
             }
@@ -135,8 +135,9 @@ namespace DAO
             {
                 if (db.Closed) continue;
                 db.TransDepth--;
-                if (db.TransDepth == 0) db.Exec(commit ? "COMMIT" : "ROLLBACK");
-                else db.Exec(commit ? "RELEASE t" + db.TransDepth : "ROLLBACK TO t" + db.TransDepth + "; RELEASE t" + db.TransDepth);
+                if (db.TransDepth > 0 || !db.Begun) continue;   // nested levels end with the outermost
+                db.Begun = false;
+                using (var c = db.Cn.CreateCommand()) { c.CommandText = commit ? "COMMIT" : "ROLLBACK"; c.ExecuteNonQuery(); }
                 db.Changed(true);
             }
         }
@@ -149,6 +150,7 @@ namespace DAO
         internal string DbfFolder;
         internal bool Closed;
         internal int TransDepth;
+        internal bool Begun;
         internal int Stamp, SchemaStamp;
         readonly string name;
         HashSet<string> allColumns; int allColumnsStamp = -1;
@@ -170,7 +172,11 @@ namespace DAO
             return c;
         }
 
-        internal int Exec(string sql, params object[] args) { using (var c = Cmd(sql, args)) return c.ExecuteNonQuery(); }
+        internal int Exec(string sql, params object[] args)
+        {
+            if (TransDepth > 0 && !Begun) { using (var b = Cmd("BEGIN")) b.ExecuteNonQuery(); Begun = true; }
+            using (var c = Cmd(sql, args)) return c.ExecuteNonQuery();
+        }
 
         internal object Scalar(string sql, params object[] args) { using (var c = Cmd(sql, args)) return c.ExecuteScalar(); }
 
@@ -217,7 +223,7 @@ namespace DAO
                     while (r.Read())
                     {
                         var f = list.Find(x => string.Equals(x.name, r.GetString(0), StringComparison.OrdinalIgnoreCase));
-                        if (f == null) continue;
+                        if (f is null) continue;
                         f.allowZeroLength = !r.IsDBNull(1) && r.GetInt64(1) != 0;
                         f.defaultValue = r.IsDBNull(2) ? null : r.GetValue(2);
                     }

@@ -1,7 +1,17 @@
 Option Strict Off
 Option Explicit On
 
-Module uprav_combo
+''' <summary>
+''' What frmMain shares with the other forms: settings read from doch.ini and the refill of the
+''' grid editors.
+''' </summary>
+Module frmMain_spol
+	Public prvyden As Short
+	Public nastav_pindex As Short
+	Public frmautom_pocet As Short
+	Public frmautom_jednotlive() As String
+	Public frmautom_ktory_subor As String
+
 	''' <summary>
 	''' Refills the grid editors of frmMain and frmNewPec after the texts or the reason tables
 	''' (dovod) change. combo1 gets the departure reasons that GetOdchodTypeInt knows, the two others
