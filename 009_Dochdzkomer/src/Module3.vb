@@ -71,6 +71,6 @@ Module Module3
 
     ' The saved reasons are shown again in the grid's reason pickers.
     Public Sub uloz_dovod_2841()
-        frmMain.uprav_combo1_combo2_combo4(frmMain.combo1, frmMain.UserControl11, frmMain.combo4)
+        uprav_combo1_combo2_combo4(frmMain.combo1, frmMain.UserControl11, frmMain.combo4)
     End Sub
 End Module

@@ -53,7 +53,7 @@ Module Module4
             For i = 1 To pocet
                 .Row = i
                 .Col = 0
-                DummyDate = DateSerial(Year(CDate(rs.Fields(0).Value)), Month(CDate(rs.Fields(0).Value)), Day(CDate(rs.Fields(0).Value)))
+                DummyDate = DateSerial(Year(CDate(rs.Fields(0).Value)), Month(CDate(rs.Fields(0).Value)), DateAndTime.Day(CDate(rs.Fields(0).Value)))
                 ' Only day and month are shown, because JeSviatok matches holidays on day and
                 ' month in any year.
                 .Text = VB6.Format(rs.Fields(0).Value, "dd.mm.")
@@ -305,8 +305,8 @@ NezaokruhluZaciatok:
         Dim StringHodnota As String
         ' Turns minutes past midnight into a time of day, so 375 gives 6:15:00. The value must
         ' stay below 1440, or the time string cannot be parsed.
-        Hodiny = Convert.ToInt16(Fix(Minuty / 60))
-        Minut = Convert.ToInt16((Minuty / 60 - Fix(Minuty / 60)) * 60)
+        Hodiny = System.Convert.ToInt16(Fix(Minuty / 60))
+        Minut = System.Convert.ToInt16((Minuty / 60 - Fix(Minuty / 60)) * 60)
 
         StringHodnota = CStr(Hodiny) & ":" & CStr(Minut) & ":00"
 
@@ -447,7 +447,7 @@ Chyba:
 
         rs = datadb.OpenRecordset("SELECT * FROM sviatky")
         ' Matches on month and day only, so a holiday applies in every year.
-        rs.FindFirst("Month(Datum)= " + CStr(Month(Datumcek)) + " AND Day(Datum) =" & CStr(Day(Datumcek)))
+        rs.FindFirst("Month(Datum)= " + CStr(Month(Datumcek)) + " AND Day(Datum) =" & CStr(DateAndTime.Day(Datumcek)))
         If rs.NoMatch = False Then
             JeSviatok = True
         Else

@@ -169,4 +169,58 @@ Partial Module Modulespol
     Private Function OpenFile_2432() As Boolean
         Return frmMain.mnusheslom.Checked
     End Function
+    ' Around the reopen after the compact nothing is read from these two.
+    Private Sub openfile_2226()
+    End Sub
+    Private Sub openfile_2237()
+    End Sub
+    ' Rows 5 to 7 of pristup feed the Prevedenie opravy dialog; mnuView_Click only ever turns
+    ' its menu off, so each open turns it on again, and a log-in leaves it to the main user.
+    Private Sub openfile_2339()
+        frmMain.mnuPrevedenieOpravy.Enabled = True
+    End Sub
+    Private Sub openfile_2410()
+        frmMain.mnuPrevedenieOpravy.Enabled = frmhesloktory = 0
+    End Sub
+    ' The rule frmMain_Load applies after the start-up log-in.
+    Private Sub openfile_2437()
+        frmMain.mnusheslom.Enabled = frmhesloktory <= 0
+        frmMain.mnuBIO(0).Enabled = stav11 = 67 And frmhesloktory = 0
+        frmMain.mnuBIO(1).Enabled = frmMain.mnuBIO(0).Enabled
+    End Sub
+    ' The close stops this timer; the open starts it again.
+    Private Sub openfile_2981()
+        frmMain.kontr_otvorenia.Enabled = True
+    End Sub
+    ' nacitdatabazaBio only makes sure the property exists; the mode and its menu ticks are
+    ' taken from it here, before the callers put " BIO " in the title.
+    Private Sub openfile_2988()
+        databazaBIO = datadb.Properties("databazaBIO").Value
+        frmMain.mnuBio_ = databazaBIO
+    End Sub
+
+    ' An instance whose socket is bound to no port cannot be reached by the others, so it is
+    ' not listed in localIP.
+    Private Function prav_kopiu_doch_zazanam_sys_3560() As Boolean
+        Return frmMain.Vzajomny_Server.LocalPort = 0
+    End Function
+    ' The localIP row other instances use to reach this one (see posli_vsetkym, zrus_porty).
+    Private Sub prav_kopiu_doch_zazanam_sys_3580(ByRef rst1 As DAO.Recordset)
+        rst1.Fields("uzivatel").Value = frmMain.Vzajomny_Server.LocalIP
+        rst1.Fields("port").Value = frmMain.Vzajomny_Server.LocalPort
+    End Sub
+
+    ' View - Hodiny: decimal hours instead of hours and minutes.
+    Private Function preved_hod_checked_9() As Boolean
+        Return frmMain.frmhodiny(0).Checked
+    End Function
+
+    ' The sums of ShowDataCerp go into its grid.
+    Private Sub SumarizeCerppom_6065(ByRef table1 As AxMSFlexGridLib.AxMSFlexGrid)
+        table1 = frmMain.dbgDoch
+    End Sub
+
+    ' The carried hours' span o to t is read by nothing after this call.
+    Private Sub tsxx_1734(ByRef o As Date, ByRef t As Date, ByRef rs As DAO.Recordset, ByRef nastrs1 As DAO.Recordset)
+    End Sub
 End Module

@@ -292,6 +292,7 @@ Partial Module Modulespol
 	Public autom_chyba As Boolean
 	Public autom_ts As Object
 	Public hod_cez_sob As Decimal
+	Public do_obmedzenie(13) As String
 	Private p As Short
 	Private pridal As Boolean
 	

@@ -401,9 +401,15 @@ begin:
         FileDirty = True
 
     End Sub
-    Public Sub mnuSkorydchodPrest_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuSkorydchodPrest_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSkorydchodPrest.Click
 
-        mnuDataShow_Click(mnudatashow.Item(14), New System.EventArgs())
+        mnuDataShow_Click(14)
+    End Sub
+    Public Sub mnuOneskPrichodPrest_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOneskPrichodPrest.Click
+        mnuDataShow_Click(15)
+    End Sub
+    Public Sub ToolStripMenuItem3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripMenuItem3.Click
+
     End Sub
     ''' <summary>
     ''' Clears every language tick. Callers then check only the chosen item, after nastavjak has
@@ -435,6 +441,56 @@ begin:
         enabled_jazyk()
         mnucesky.Checked = True
 
+    End Sub
+    Public Sub mnuanglicky_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuanglicky.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\GB2.lng")
+        enabled_jazyk()
+        mnuanglicky.Checked = True
+    End Sub
+    Public Sub mnuNemecký_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuNemecký.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\DE2.lng")
+        enabled_jazyk()
+        mnuNemecký.Checked = True
+    End Sub
+    Public Sub mnuFrancúzsky_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFrancúzsky.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\FR2.lng")
+        enabled_jazyk()
+        mnuFrancúzsky.Checked = True
+    End Sub
+    Public Sub mnuMaďarský_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMaďarský.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\HU2.lng")
+        enabled_jazyk()
+        mnuMaďarský.Checked = True
+    End Sub
+    Public Sub mnuTalianský_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuTalianský.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\IT2.lng")
+        enabled_jazyk()
+        mnuTalianský.Checked = True
+    End Sub
+    Public Sub mnuŠpanielsky_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuŠpanielsky.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\ES2.lng")
+        enabled_jazyk()
+        mnuŠpanielsky.Checked = True
+    End Sub
+    Public Sub mnuHolanský_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHolanský.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\NL2.lng")
+        enabled_jazyk()
+        mnuHolanský.Checked = True
+    End Sub
+    Public Sub mnuDánsky_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDánsky.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\DK2.lng")
+        enabled_jazyk()
+        mnuDánsky.Checked = True
+    End Sub
+    Public Sub mnuŠvédsky_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuŠvédsky.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\SW2.lng")
+        enabled_jazyk()
+        mnuŠvédsky.Checked = True
+    End Sub
+    Public Sub mnuFínsky_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFínsky.Click
+        nastavjak(My.Application.Info.DirectoryPath & "\FI2.lng")
+        enabled_jazyk()
+        mnuFínsky.Checked = True
     End Sub
   
     Public Sub mnuStat_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnustat.Click

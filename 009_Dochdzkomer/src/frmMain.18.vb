@@ -562,4 +562,18 @@ vypocetcasu:
         End Select
         Exit Sub
     End Sub
+
+    ''' <summary>
+    ''' Adds one row to the correction log kept until Save, which writes it to table zmeny
+    ''' (zalohuj_vsetko): the user, the time, the person (SelectedName) and the day (zmenadatum) the
+    ''' caller set. No caller gives a description, so popis stays empty.
+    ''' </summary>
+    Public Sub zapiszmenu()
+        ReDim Preserve Zmenavtabulke_1_0(Zmenavtabulke_1 + 1), Zmenavtabulke_1_1(Zmenavtabulke_1 + 1), Zmenavtabulke_1_2(Zmenavtabulke_1 + 1), Zmenavtabulke_1_3(Zmenavtabulke_1 + 1), Zmenavtabulke_1_4(Zmenavtabulke_1 + 1)
+        Zmenavtabulke_1_0(Zmenavtabulke_1) = ul_combo1
+        Zmenavtabulke_1_1(Zmenavtabulke_1) = Now
+        Zmenavtabulke_1_2(Zmenavtabulke_1) = SelectedName
+        Zmenavtabulke_1_3(Zmenavtabulke_1) = zmenadatum
+        Zmenavtabulke_1 = Zmenavtabulke_1 + 1
+    End Sub
 End Class

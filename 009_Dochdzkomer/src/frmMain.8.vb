@@ -246,6 +246,10 @@ Partial Friend Class frmMain
 		tbToolbar_Butto(Item.Tag)
 	End Sub
 	
+	Private Sub tbToolbar_DropDownOpened(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _tbToolbar_Button30.DropDownOpened, _tbToolbar_Button36.DropDownOpened, _tbToolbar_Button39.DropDownOpened, _tbToolbar_Button47.DropDownOpened, _tbToolbar_Button48.DropDownOpened, _tbToolbar_Button50.DropDownOpened
+		_DropDownOpened = True
+	End Sub
+	
 	Private Sub txtSearch_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSearch.TextChanged
 		' Guard against re-entry, because writing txtSearch.Text below raises TextChanged again.
 		If xxxx Then Exit Sub

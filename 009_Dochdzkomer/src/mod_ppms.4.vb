@@ -99,10 +99,10 @@ Partial Module mod_ppms
 
             ' Time spent travelling from on-call to work reduces the leave still to fill, never
             ' below zero. For example, 4 h leave and 1.5 h travel leave 2.5 h.
-            If Convert.ToSingle(doma_z_pohotovosti_do_prace) >= doplnit_dovolenku Then
+            If System.Convert.ToSingle(doma_z_pohotovosti_do_prace) >= doplnit_dovolenku Then
                 dovolenka_ktora_sa_doplna = 0
             Else
-                dovolenka_ktora_sa_doplna = CDec(doplnit_dovolenku - Convert.ToSingle(doma_z_pohotovosti_do_prace))
+                dovolenka_ktora_sa_doplna = CDec(doplnit_dovolenku - System.Convert.ToSingle(doma_z_pohotovosti_do_prace))
             End If
 
 

@@ -163,7 +163,7 @@ Partial Module mod_ppt
                 If spolu_odprac >= IIf(IsDBNull(nastrs.Fields(59).Value), 0, nastrs.Fields(59).Value) Then
                     spolu_odprac = spolu_odprac - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
                 End If
-                vypocitaj_priplatky(nastrs)
+                module_ppd.vypocitaj_priplatky(nastrs)
                 ' Weekday of the day before the first arrival, counted from Sunday. 6 means that
                 ' day is a Friday and 7 a Saturday, so this branch runs for Saturday or Sunday
                 ' arrivals, and only when field 70 is true. VP29 takes Saturday arrivals and VP30
@@ -604,5 +604,13 @@ Partial Module mod_ppt
                     vp_65 = 0
             End Select
         Next
+    End Sub
+
+    ''' <summary>
+    ''' The callers here pass the settings row after oindex. The row is written by the common
+    ''' writer, which takes its values from the module fields, so nastrs is not needed there.
+    ''' </summary>
+    Private Sub zapis_do_databazy(ByVal od As Date, ByVal do1 As Date, ByVal type1 As Byte, ByVal odchod As Byte, ByVal odchod2 As Short, ByVal smena As Byte, ByVal oindex As Short, ByRef nastrs As DAO.Recordset, Optional ByRef vp100a As String = Nothing)
+        module_denny_prac_cas_nova.zapis_do_databazy(od, do1, type1, odchod, odchod2, smena, oindex, vp100a)
     End Sub
 End Module

@@ -86,7 +86,7 @@ Partial Module moddennypraccas
     ''' accent. For example, "Ján" gives "J0a1n0". The result is therefore always twice the input
     ''' length, and position 2k-1 holds the letter for input character k.
     ''' </summary>
-    Public Function convert1(ByRef s1 As String) As String
+    Private Function convert1(ByRef s1 As String) As String
         Dim s As String
         Dim i As Short
         s = ""

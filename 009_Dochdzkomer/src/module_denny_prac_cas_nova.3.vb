@@ -113,7 +113,7 @@ Partial Module module_denny_prac_cas_nova
     ''' Writes one Peciatky row from the module values VP8 to vp_65. With ide_edit = -1 a new row is
     ''' added. Otherwise the row whose PecCounter equals ide_edit is edited.
     ''' </summary>
-    Private Sub zapis_do_databazy(ByVal od As Date, ByVal do1 As Date, ByVal type1 As Byte, ByVal odchod As Byte, ByVal odchod2 As Short, ByVal smena As Byte, ByVal oindex As Short, Optional ByRef vp100a As String = Nothing, Optional ByRef ide_edit As Integer = -1, Optional ByRef zakazka As String = Nothing)
+    Friend Sub zapis_do_databazy(ByVal od As Date, ByVal do1 As Date, ByVal type1 As Byte, ByVal odchod As Byte, ByVal odchod2 As Short, ByVal smena As Byte, ByVal oindex As Short, Optional ByRef vp100a As String = Nothing, Optional ByRef ide_edit As Integer = -1, Optional ByRef zakazka As String = Nothing)
         Dim pozmene As Boolean = False
         Dim zapiszaznam As DAO.Recordset = Nothing
 

@@ -7,7 +7,7 @@ Partial Module module_ppd
     ''' totals premium hours into module fields. pocet_zaznamov is the index of the last record, not
     ''' the count, and is set back to its entry value at the end.
     ''' </summary>
-    Private Sub vypocitaj_priplatky(ByRef nastrs As DAO.Recordset)
+    Friend Sub vypocitaj_priplatky(ByRef nastrs As DAO.Recordset)
 
         Dim odd, dd As Date
         Dim dat1, dat2 As Date
@@ -163,7 +163,7 @@ Partial Module module_ppd
 
             px = CDec(toto2)
 
-            If Convert.ToSingle(px) >= maxhd And zaznamy1(i).prichod < zaznamy1(i).odchod Then
+            If System.Convert.ToSingle(px) >= maxhd And zaznamy1(i).prichod < zaznamy1(i).odchod Then
                 zaznamy1(i).prichod = DateAdd(DateInterval.Minute, 60 * doplnit_dovolenku, zaznamy1(i).prichod)
                 Dim toto4 As Single = zisti_interval(zaznamy1(i).odchod, nastrs)
                 Dim toto5 As Single = zisti_intervalh(zaznamy1(i).prichod, nastrs)
