@@ -292,13 +292,13 @@ Partial Friend Class Frmexport
             zapis()
             ts.Write(New String("-"c, 100) & vbCrLf)
         Else
-            If True Or Not prvykrat Then
+            If Not prvykrat Then
                 ' zapisanie dat do summara
                 tbl.Close()
                 zapisprevesumar()
 
-                ' zapisanie dat do dochadzky
-                vytvor_dat(VB.Left("s" & meno, 8), 2)
+                ' zapisanie dat do dochadzky: the previous person's summary, under that person's name
+                vytvor_dat(VB.Left("s" & poslednemeno, 8), 2)
 
                 ' zapisanie summara do vystupu
                 ShowSumar_exp(dtm)

@@ -71,6 +71,7 @@ Partial Class frmLoad
         Me.Name = "frmLoad"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.TopMost = True
         Me.ResumeLayout(False)
 
     End Sub

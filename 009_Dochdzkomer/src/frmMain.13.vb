@@ -73,6 +73,8 @@ uloz1:
             datadb.Close()
             Backup_File_Pl = Modulespol.FileName
             SaveFileAs(new_name2)
+            ' The copy is not the file in work, which is opened again below.
+            Modulespol.FileName = Backup_File_Pl
             On Error GoTo err1
             DBEngineOpenDatabase_(datadb1, new_name2, False, False, ";PWD=<database-password-1>")
 

@@ -37,6 +37,10 @@ Partial Friend Class frmMain
         Vzajomny_client.SendData("uzavri")
         Vzajomny_client.CloseSck()
 L0:
+        ' An error that jumped to L0 (SendData before the connection is up) leaves its handler
+        ' active, and Resume Next would not catch later errors (e.g. a missing doch.sys); GoTo -1
+        ' ends it.
+        On Error GoTo -1
         ' From here on, errors are ignored line by line. A bad ini value therefore leaves the
         ' default or earlier value in place instead of stopping the load.
         On Error Resume Next

@@ -1,9 +1,10 @@
 Partial Module modpruzpracden
     ''' <summary>
     ''' The download's ProcessData (frmMain.25.vb): closes open arrivals and stores the new pairs of
-    ''' stamps as Peciatky records.
+    ''' stamps as Peciatky records. Without uzavri the open arrivals stay open; podmienka limits
+    ''' them (sprav).
     ''' </summary>
-    Public Sub ProcessData(ByVal Rec As Short, ByRef Pecs() As TPecs)
+    Public Sub ProcessData(ByVal Rec As Short, ByRef Pecs() As TPecs, Optional ByVal uzavri As Boolean = True, Optional ByVal podmienka As String = "")
         Dim i As Short, IX As Short
         Dim prac As DAO.Recordset, s As DAO.Recordset
 
@@ -14,9 +15,9 @@ Partial Module modpruzpracden
         Dim PecSet As DAO.Recordset
         ' First pass: each Peciatky row with Type = 2 is closed by the first odd-typed stamp of
         ' the same person in Pecs. That stamp fills the end time in field 2 and sets field 3 to 1.
-        PecSet = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE Type = 2 ORDER BY Time1")
+        PecSet = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE Type = 2" & IIf(podmienka = "", "", " AND" & podmienka) & " ORDER BY Time1")
         If Not PecSet.EOF Then PecSet.MoveFirst()
-        While Not PecSet.EOF
+        While uzavri And Not PecSet.EOF
             For i = 0 To Rec - 1
                 If (Pecs(i).Type And 1) = 1 And Pecs(i).pindex = PecSet.Fields(0).Value Then
                     prac = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex = " & CStr(Pecs(i).pindex) & " ORDER BY OIndex")

@@ -1,0 +1,131 @@
+Imports System.Collections.Concurrent
+Imports System.Globalization
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Dochádzkomer
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's own code as the program runs it: on one UI thread, with Slovak regional
+''' settings, behind the licence check, and answers its message boxes and dialogs.
+''' </summary>
+Friend Module Harness
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private uiThread As Thread
+    Private answerTimer As System.Windows.Forms.Timer
+
+    ''' <summary>Texts of the message boxes shown so far (caption, then text).</summary>
+    Public ReadOnly Messages As New List(Of String)
+    ''' <summary>Answer given to the next message boxes; OK when empty.</summary>
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    ''' <summary>What to do with a modal form of the program when it is shown (by type name).</summary>
+    Public ReadOnly DialogHandlers As New Dictionary(Of String, Action(Of Form))(StringComparer.OrdinalIgnoreCase)
+
+    Public ReadOnly Property ProgramDir As String
+        Get
+            Return Path.GetDirectoryName(GetType(frmMain).Assembly.Location)
+        End Get
+    End Property
+
+    ''' <summary>Runs the action on the UI thread and waits for it; its exception fails the test.</summary>
+    Public Sub Run(action As Action)
+        If uiThread Is Nothing Then
+            uiThread = New Thread(AddressOf Loop1)
+            uiThread.IsBackground = True
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim(False)
+        work.Add(Sub()
+                     Try
+                         action()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         done.Set()
+                     End Try
+                 End Sub)
+        If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the program's code did not return")
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+    End Sub
+
+    Private Sub Loop1()
+        Dim sk As New CultureInfo("sk-SK")
+        Thread.CurrentThread.CurrentCulture = sk
+        Thread.CurrentThread.CurrentUICulture = sk
+        answerTimer = New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler answerTimer.Tick, AddressOf AnswerDialogs
+        answerTimer.Start()
+        For Each job As Action In work.GetConsumingEnumerable()
+            job()
+        Next
+    End Sub
+
+    ''' <summary>Ticks inside every modal loop: answers the message box or modal form on top.</summary>
+    Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Not f.Modal Then Continue For
+            Dim name = f.GetType().Name
+            If name = "MessageBoxForm" Then
+                Dim t = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Messages.Add(f.Text & ": " & CStr(t?.GetValue(f)))
+                f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            ElseIf DialogHandlers.ContainsKey(name) Then
+                Dim handler = DialogHandlers(name)
+                DialogHandlers.Remove(name)
+                handler(f)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Sets up what frmMain_Load sets before and at the licence check (defaults, the work folder,
+    ''' the licensed counts), loads the Slovak texts with the program's own nastavjak, and returns
+    ''' the main window (not shown, so its Load with the real licence check does not run).
+    ''' </summary>
+    Public Function BehindLicence(Optional users As Short = 5, Optional employees As Short = 100) As frmMain
+        Dim f = Global.Dochádzkomer.My.MyProject.Forms.frmMain
+        TempPath = Path.Combine(Path.GetTempPath(), "TMPDOCH1") & "\"
+        Directory.CreateDirectory(TempPath)
+        maxpouz = 50
+        ReDim frmheslomena(maxpouz) : ReDim frmheslohesla(maxpouz) : ReDim frmheslozmeny(maxpouz)
+        ReDim frmheslospatny(maxpouz) : ReDim frmhesloodd(maxpouz) : ReDim frmheslodopln(maxpouz)
+        ReDim frmhesloakt(maxpouz)
+        frmhesloktory = -1
+        For i = 0 To 101
+            zaznamy0(i) = New module_denny_prac_cas_nova.Tzaznam
+            zaznamy1(i) = New module_denny_prac_cas_nova.Tzaznam
+        Next
+        For i = 1 To 7
+            ViewCell(i) = True
+        Next
+        pocet_uzivatelov = users
+        heslo_hard = "TESTKEY".PadRight(16)
+        pocet_pindex = employees
+        SetField(f, "vertia", True)
+        CallPrivate(f, "nastavjak", Path.Combine(ProgramDir, "SK2.lng"))
+        Return f
+    End Function
+
+    ''' <summary>Calls a Private member of the program's code, as its own callers inside the class do.</summary>
+    Public Function CallPrivate(target As Object, name As String, ParamArray args As Object()) As Object
+        Dim t = If(TypeOf target Is Type, DirectCast(target, Type), target.GetType())
+        Dim m = t.GetMethod(name, BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.IgnoreCase)
+        Return m.Invoke(If(TypeOf target Is Type, Nothing, target), args)
+    End Function
+
+    ''' <summary>Sets a Private field of the program's code, as its own code inside the class does.</summary>
+    Public Sub SetField(target As Object, name As String, value As Object)
+        target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase).SetValue(target, value)
+    End Sub
+
+    ''' <summary>A new empty attendance database made by the program's own NewDatabase path, in a fresh folder.</summary>
+    Public Function NewFolder() As String
+        Dim d = Path.Combine(Path.GetTempPath(), "doch-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+End Module
