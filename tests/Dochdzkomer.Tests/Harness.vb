@@ -48,7 +48,9 @@ Friend Module Harness
                          done.Set()
                      End Try
                  End Sub)
-        If Not done.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("the program's code did not return")
+        If Not done.Wait(TimeSpan.FromMinutes(3)) Then
+            Throw New TimeoutException("the program's code did not return; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & If(x.Modal, "(modal)", ""))) & "; messages: " & String.Join(" | ", Messages))
+        End If
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 
@@ -120,6 +122,14 @@ Friend Module Harness
     ''' <summary>Sets a Private field of the program's code, as its own code inside the class does.</summary>
     Public Sub SetField(target As Object, name As String, value As Object)
         target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase).SetValue(target, value)
+    End Sub
+
+    ''' <summary>Answers the next file dialog of the program with this path.</summary>
+    Public Sub AnswerFileDialog(dialog As FileDialog, path As String)
+        DialogHandlers("FileDialogForm") = Sub(f)
+                                               dialog.FileName = path
+                                               f.DialogResult = DialogResult.OK
+                                           End Sub
     End Sub
 
     ''' <summary>A new empty attendance database made by the program's own NewDatabase path, in a fresh folder.</summary>
