@@ -921,10 +921,11 @@ nemazvna:
         End If
         nacitprenos()
 
-        nacitaj_pamkody()
 
         pridajdatabazuzmien()
         pridajdatabazupam()
+        ' exportpam must exist before its codes are read.
+        nacitaj_pamkody()
         pridajdatabazuTouch()
         pridajdatabazuzaloha()
         pridajdatabazuddpd()

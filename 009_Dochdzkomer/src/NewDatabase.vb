@@ -113,6 +113,11 @@ Partial Module Modulespol
         Next i
         rs.Close()
 
+        ' The computer slots (nast, with property fff), then the database's other properties in
+        ' their defaults, among them verzia 200: the tables are made in their current shape, so
+        ' OpenFile's conversion of an old file (prerob_angl_na_sl) skips them.
+        prerobdatabazu_pristupov()
+        dopln_chybajuce()
         datadb.Close()
         datadb = Nothing
         OpenFile(meno)

@@ -35,6 +35,8 @@
 		Me.MSFlexGrid1.Location = New System.Drawing.Point(0, 0)
 		Me.MSFlexGrid1.Name = "MSFlexGrid1"
 		Me.MSFlexGrid1.OcxState = CType(resources.GetObject("MSFlexGrid1.OcxState"), System.Windows.Forms.AxHost.State)
+		' Name, colour mark and kind: the three columns stood in the lost OcxState.
+		Me.MSFlexGrid1.Cols = 3
 		Me.MSFlexGrid1.Size = New System.Drawing.Size(207, 393)
 		Me.MSFlexGrid1.TabIndex = 0
 		'

@@ -51,7 +51,7 @@ Friend Module Harness
         If Not done.Wait(TimeSpan.FromMinutes(3)) Then
             Throw New TimeoutException("the program's code did not return; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & If(x.Modal, "(modal)", ""))) & "; messages: " & String.Join(" | ", Messages))
         End If
-        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString() & vbLf & "messages: " & String.Join(" | ", Messages), failure)
     End Sub
 
     Private Sub Loop1()
@@ -108,7 +108,7 @@ Friend Module Harness
         heslo_hard = "TESTKEY".PadRight(16)
         pocet_pindex = employees
         SetField(f, "vertia", True)
-        CallPrivate(f, "nastavjak", Path.Combine(ProgramDir, "SK2.lng"))
+        CallPrivate(f, "nastavjak", ProgramDir & "\SK2.lng")
         Return f
     End Function
 
@@ -126,9 +126,18 @@ Friend Module Harness
 
     ''' <summary>Answers the next file dialog of the program with this path.</summary>
     Public Sub AnswerFileDialog(dialog As FileDialog, path As String)
-        DialogHandlers("FileDialogForm") = Sub(f)
-                                               dialog.FileName = path
-                                               f.DialogResult = DialogResult.OK
+        DialogHandlers("DialogForm") = Sub(f)
+                                               Dim all As New List(Of Control)
+                                               Dim walk As Action(Of Control) = Sub(c)
+                                                                                    all.Add(c)
+                                                                                    For Each ch As Control In c.Controls
+                                                                                        walk(ch)
+                                                                                    Next
+                                                                                End Sub
+                                               walk(f)
+                                               Dim name = all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                                               name.Text = path
+                                               all.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
                                            End Sub
     End Sub
 
