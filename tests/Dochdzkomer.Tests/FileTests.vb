@@ -4,12 +4,9 @@ Public Class FileTests
     <Fact>
     Public Sub NewDatabaseOpensWithEmptyEmployeeList()
         Harness.Run(Sub()
-                        Dim f = Harness.BehindLicence()
-                        Dim fn = Path.Combine(Harness.NewFolder(), "skuska.tin")
-                        Harness.AnswerFileDialog(f.dlgCommonDialog1, fn)
-                        f.mnuNew_Click(f.mnuNew, EventArgs.Empty)
-                        Assert.True(File.Exists(fn), String.Join(" | ", Harness.Messages))
-                        Assert.Equal(fn, FileName)
+                        Dim f = Harness.NewDatabaseFile()
+                        Assert.True(File.Exists(FileName), String.Join(" | ", Harness.Messages))
+                        Assert.Equal(Path.GetFileName(FileName), "skuska.tin")
                         Assert.True(datadb.OpenRecordset("SELECT * FROM Persons").EOF)
                     End Sub)
     End Sub

@@ -89,6 +89,8 @@ Friend Module Harness
     ''' the main window (not shown, so its Load with the real licence check does not run).
     ''' </summary>
     Public Function BehindLicence(Optional users As Short = 5, Optional employees As Short = 100) As frmMain
+        Messages.Clear()
+        Answers.Clear()
         Dim f = Global.Dochádzkomer.My.MyProject.Forms.frmMain
         TempPath = Path.Combine(Path.GetTempPath(), "TMPDOCH1") & "\"
         Directory.CreateDirectory(TempPath)
@@ -141,7 +143,23 @@ Friend Module Harness
                                            End Sub
     End Sub
 
-    ''' <summary>A new empty attendance database made by the program's own NewDatabase path, in a fresh folder.</summary>
+    ''' <summary>
+    ''' Behind the licence check, makes a new attendance database through Súbor → Nový (the
+    ''' program's own mnuNew_Click and NewDatabase) in a fresh folder; returns the main window.
+    ''' </summary>
+    Public Function NewDatabaseFile(Optional name As String = "skuska.tin") As frmMain
+        Dim f = BehindLicence()
+        If FileName <> "" Then
+            Answers.Enqueue(DialogResult.No)
+            f.mnuClose_Click(f.mnuclose, EventArgs.Empty)
+            Answers.Clear()
+        End If
+        AnswerFileDialog(f.dlgCommonDialog1, Path.Combine(NewFolder(), name))
+        f.mnuNew_Click(f.mnuNew, EventArgs.Empty)
+        Return f
+    End Function
+
+    ''' <summary>A new empty folder for a test's files.</summary>
     Public Function NewFolder() As String
         Dim d = Path.Combine(Path.GetTempPath(), "doch-test-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(d)
