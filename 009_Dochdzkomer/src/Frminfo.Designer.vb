@@ -64,6 +64,8 @@
 		Me.MSFlexGrid1.Location = New System.Drawing.Point(16, 80)
 		Me.MSFlexGrid1.Name = "MSFlexGrid1"
 		Me.MSFlexGrid1.OcxState = CType(resources.GetObject("MSFlexGrid1.OcxState"), System.Windows.Forms.AxHost.State)
+		' Colour mark, department, share and headcount: the four columns (row * 4 + column) stood in the lost OcxState.
+		Me.MSFlexGrid1.Cols = 4
 		Me.MSFlexGrid1.Size = New System.Drawing.Size(321, 337)
 		Me.MSFlexGrid1.TabIndex = 7
 		Me.Command1.BackColor = System.Drawing.Color.FromArgb(CType(CType(162, Byte), Integer), CType(CType(198, Byte), Integer), CType(CType(238, Byte), Integer))

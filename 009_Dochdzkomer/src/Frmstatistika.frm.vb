@@ -448,7 +448,9 @@ Partial Public Class Frmstatistika
 	
 	Private Sub optceleobdpbie_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optceleobdpbie.CheckedChanged
 		
-		If eventSender.Checked Then
+		' The designer checks this option inside InitializeComponent, before the control arrays
+		' pomoc uses are filled; Frmstatistika_Load does that first count, so only a shown form counts here.
+		If eventSender.Checked And Visible Then
 			' Errors raised inside pomoc are ignored and execution continues after the call.
 			On Error Resume Next
 			

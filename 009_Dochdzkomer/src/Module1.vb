@@ -97,20 +97,20 @@ Module Module1
     'prevod z BCD na intenger
     Public Function BcdVal(ByVal bcd As Byte) As Short
         ' &H59 gives 5 * 10 + 9 = 59.
-        BcdVal = bcd \ 16 * 10 + (bcd And 15)
+        BcdVal = (bcd \ 16) * 10 + (bcd And 15)
     End Function
 
     'prevod z intenger na BCD
     Public Function IntBcd(ByRef i As Short) As Byte
         ' 59 gives 5 * 16 + 9 = 89, which is &H59.
-        IntBcd = i \ 10 * 16 + i Mod 10
+        IntBcd = (i \ 10) * 16 + i Mod 10
     End Function
 
     'prevod hodnoty BCD na string
     Public Function BcdStr(ByVal bcd As Byte) As String
         ' Takes a decimal 0..99 and returns one character whose code is its BCD form: 45 gives
         ' &H45 (69).
-        BcdStr = Chr(bcd \ 10 * 16 + (bcd Mod 10))
+        BcdStr = Chr((bcd \ 10) * 16 + (bcd Mod 10))
     End Function
 
     ' =====================================================================

@@ -309,13 +309,13 @@ Hata:
     End Sub
 	
 	''' <summary>
-	''' A close by the user counts as cancel. Cancel is written back unchanged, so closing is never
-	''' blocked here.
+	''' A close by the user counts as cancel; the end of the dialog after OK has hidden the form
+	''' does not. Cancel is written back unchanged, so closing is never blocked here.
 	''' </summary>
 	Private Sub frmPerson_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-        If UnloadMode = System.Windows.Forms.CloseReason.UserClosing Then
+        If UnloadMode = System.Windows.Forms.CloseReason.UserClosing And Me.Visible Then
             bCancel = True
         End If
         eventArgs.Cancel = Cancel

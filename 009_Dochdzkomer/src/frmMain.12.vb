@@ -52,6 +52,7 @@ l1:
 		' sequence.
 		polaPrac = datadb.OpenRecordset("Select Name,kode,pindex,PouzOdtl1,Odtl1,PoisOdtl1,PouzOdtl2,Odtl2,PoisOdtl2,Obmedzovac,Pracden,Sobota,Nedela from persons where pindex<5000 order by pindex", DAO.RecordsetTypeEnum.dbOpenDynaset)
 		' A list with pocet_pindex or more employees is refused before anything is sent.
+		If Not polaPrac.EOF Then polaPrac.MoveLast()
 		If polaPrac.RecordCount >= pocet_pindex Then
 			
             polaPrac.Close()

@@ -46,7 +46,7 @@ Partial Friend Class frmMain
         Toolbar2.Items(1).Enabled = False
 
 
-		If TreeView1.SelectedNode.Index = 1 Then
+		If TreeView1.SelectedNode.Equals(TreeView1.Nodes.Item(0)) Then
 			lblDoch.Text = mnuyobraykody_1
 			' With SelDatabase above 1, only State = 3 - SelDatabase is shown: 2 gives State 1, 3
 			' gives State 0.

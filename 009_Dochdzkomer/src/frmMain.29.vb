@@ -233,7 +233,8 @@ L1:
         For i = 0 To 255
             bookmark(i) = False
         Next
-        If Not GroupsRS.EOF Then GroupsRS.MoveFirst()
+        ' DAO counts only the rows visited so far, so MoveLast makes RecordCount the full count.
+        If Not GroupsRS.EOF Then GroupsRS.MoveLast() : GroupsRS.MoveFirst()
         ' With no departments the tree holds only the root and nothing is selected.
         If GroupsRS.RecordCount = 0 Then Exit Sub
         mindeX = GroupsRS.RecordCount - 1

@@ -383,14 +383,14 @@ L27:
                                         .TextArray(col * (f + 1) + f - 3 - 12) = preved_hod(IIf(pecrs.Fields(36).Value = 0, "", pecrs.Fields(36).Value)) 'NA-prechod
                                         .TextArray(col * (f + 1) + f - 3 - 11) = preved_hod(IIf(pecrs.Fields(37).Value = 0, "", pecrs.Fields(37).Value)) 'NA-prechod
                                         .TextArray(col * (f + 1) + f - 3 - 10) = preved_hod(IIf(pecrs.Fields(38).Value = 0, "", pecrs.Fields(38).Value)) 'NA-prechod
-                                        .TextArray(col * (f + 1) + f - 3 - 9) = preved_hod(IIf(IsDBNull(pecrs.Fields(45).Value), "", IIf(pecrs.Fields(45).Value = 0, "", pecrs.Fields(45).Value))) 'NA-prechod
-                                        .TextArray(col * (f + 1) + f - 3 - 2) = preved_hod(IIf(IsDBNull(pecrs.Fields(54).Value), "", IIf(pecrs.Fields(54).Value = 0, "", pecrs.Fields(54).Value))) ' nebezpracovne minuty
-                                        .TextArray(col * (f + 1) + f - 3 - 3) = preved_hod(IIf(IsDBNull(pecrs.Fields(53).Value), "", IIf(pecrs.Fields(53).Value = 0, "", pecrs.Fields(53).Value))) ' nebezpracovne minuty
-                                        .TextArray(col * (f + 1) + f - 3 - 4) = preved_hod(IIf(IsDBNull(pecrs.Fields(52).Value), "", IIf(pecrs.Fields(52).Value = 0, "", pecrs.Fields(52).Value))) ' nebezpracovne hodiny
-                                        .TextArray(col * (f + 1) + f - 3 - 5) = preved_hod(IIf(IsDBNull(pecrs.Fields(51).Value), "", IIf(pecrs.Fields(51).Value = 0, "", pecrs.Fields(51).Value))) ' nebezpracovne minuty
-                                        .TextArray(col * (f + 1) + f - 3 - 6) = preved_hod(IIf(IsDBNull(pecrs.Fields(50).Value), "", IIf(pecrs.Fields(50).Value = 0, "", pecrs.Fields(50).Value))) ' dôvodne nepritomnost
-                                        .TextArray(col * (f + 1) + f - 3 - 7) = preved_hod(IIf(IsDBNull(pecrs.Fields(49).Value), "", IIf(pecrs.Fields(49).Value = 0, "", pecrs.Fields(49).Value))) ' dôvodne
-                                        .TextArray(col * (f + 1) + f - 3 - 8) = preved_hod(IIf(IsDBNull(pecrs.Fields(35).Value), "", IIf(pecrs.Fields(35).Value = 0, "", pecrs.Fields(35).Value))) ' nebezpracovne hodiny
+                                        .TextArray(col * (f + 1) + f - 3 - 9) = preved_hod(If(IsDBNull(pecrs.Fields(45).Value), "", IIf(pecrs.Fields(45).Value = 0, "", pecrs.Fields(45).Value))) 'NA-prechod
+                                        .TextArray(col * (f + 1) + f - 3 - 2) = preved_hod(If(IsDBNull(pecrs.Fields(54).Value), "", IIf(pecrs.Fields(54).Value = 0, "", pecrs.Fields(54).Value))) ' nebezpracovne minuty
+                                        .TextArray(col * (f + 1) + f - 3 - 3) = preved_hod(If(IsDBNull(pecrs.Fields(53).Value), "", IIf(pecrs.Fields(53).Value = 0, "", pecrs.Fields(53).Value))) ' nebezpracovne minuty
+                                        .TextArray(col * (f + 1) + f - 3 - 4) = preved_hod(If(IsDBNull(pecrs.Fields(52).Value), "", IIf(pecrs.Fields(52).Value = 0, "", pecrs.Fields(52).Value))) ' nebezpracovne hodiny
+                                        .TextArray(col * (f + 1) + f - 3 - 5) = preved_hod(If(IsDBNull(pecrs.Fields(51).Value), "", IIf(pecrs.Fields(51).Value = 0, "", pecrs.Fields(51).Value))) ' nebezpracovne minuty
+                                        .TextArray(col * (f + 1) + f - 3 - 6) = preved_hod(If(IsDBNull(pecrs.Fields(50).Value), "", IIf(pecrs.Fields(50).Value = 0, "", pecrs.Fields(50).Value))) ' dôvodne nepritomnost
+                                        .TextArray(col * (f + 1) + f - 3 - 7) = preved_hod(If(IsDBNull(pecrs.Fields(49).Value), "", IIf(pecrs.Fields(49).Value = 0, "", pecrs.Fields(49).Value))) ' dôvodne
+                                        .TextArray(col * (f + 1) + f - 3 - 8) = preved_hod(If(IsDBNull(pecrs.Fields(35).Value), "", IIf(pecrs.Fields(35).Value = 0, "", pecrs.Fields(35).Value))) ' nebezpracovne hodiny
                                         .TextArray(col * (f + 1) + f - 2) = IIf(IsDBNull(pecrs.Fields(67).Value), "", pecrs.Fields(67).Value) 'naslednik-
                                         .TextArray(col * (f + 1) + f - 1) = preved_hod(IIf(IsDBNull(pecrs.Fields(68).Value), "0", pecrs.Fields(68).Value)) 'prechod
                                         .TextArray(col * (f + 1) + f) = preved_hod(IIf(IsDBNull(pecrs.Fields(69).Value), "0", pecrs.Fields(69).Value)) 'prechod

@@ -253,40 +253,40 @@ Partial Friend Class frmMain
                                              preved_hod(IIf(rs2(38).Value = 0, "", rs2(38).Value)))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 15,
-                                            preved_hod(IIf(IsDBNull(rs2(45).Value), "",
+                                            preved_hod(If(IsDBNull(rs2(45).Value), "",
                                             IIf(rs2(45).Value = 0, "", rs2(45).Value))))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 23,
-                                            preved_hod(IIf(IsDBNull(rs2(54).Value), "",
+                                            preved_hod(If(IsDBNull(rs2(54).Value), "",
                                             IIf(rs2(54).Value = 0, "", rs2(54).Value))))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 22,
-                                            preved_hod(IIf(IsDBNull(rs2(53).Value), "",
+                                            preved_hod(If(IsDBNull(rs2(53).Value), "",
                                             IIf(rs2(53).Value = 0, "", rs2(53).Value))))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 21,
-                                            preved_hod(IIf(IsDBNull(rs2(52).Value), "",
+                                            preved_hod(If(IsDBNull(rs2(52).Value), "",
                                             IIf(rs2(52).Value = 0, "", rs2(52).Value))))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 20,
-                                            preved_hod(IIf(IsDBNull(rs2(51).Value), "",
+                                            preved_hod(If(IsDBNull(rs2(51).Value), "",
                                             IIf(rs2(51).Value = 0, "", rs2(51).Value))))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 19,
-                                            preved_hod(IIf(IsDBNull(rs2(50).Value), "",
+                                            preved_hod(If(IsDBNull(rs2(50).Value), "",
                                             IIf(rs2(50).Value = 0, "", rs2(50).Value))))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 17,
-                                            preved_hod(IIf(IsDBNull(rs2(49).Value), "",
+                                            preved_hod(If(IsDBNull(rs2(49).Value), "",
                                             IIf(rs2(49).Value = 0, "", rs2(49).Value))))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 16,
-                                            preved_hod(IIf(IsDBNull(rs2(35).Value), "",
+                                            preved_hod(If(IsDBNull(rs2(35).Value), "",
                                             IIf(rs2(35).Value = 0, "", rs2(35).Value))))
 
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 26, IIf(IsDBNull(rs2(67).Value), "", rs2(67).Value))
-                                        .set_TextArray(pocriad2 * (pocdni + 1) + 27, preved_hod(IIf(IsDBNull(rs2(68).Value), "0", rs2(68).Value)))
-                                        .set_TextArray(pocriad2 * (pocdni + 1) + 28, preved_hod(IIf(IsDBNull(rs2(69).Value), "0", rs2(69).Value)))
+                                        .set_TextArray(pocriad2 * (pocdni + 1) + 27, preved_hod(If(IsDBNull(rs2(68).Value), "0", rs2(68).Value)))
+                                        .set_TextArray(pocriad2 * (pocdni + 1) + 28, preved_hod(If(IsDBNull(rs2(69).Value), "0", rs2(69).Value)))
 
                                     Else
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 10, "")

@@ -481,6 +481,7 @@ chyba:
         Exit Function
 
 chyba2:
+        System.IO.File.WriteAllText("/tmp/areaD/err.txt", Err.GetException().ToString())
         If mscserial.portopen Then mscserial.portopen = False
         msgbox1(TEXT22, MsgBoxStyle.Critical, Text1)
 

@@ -57,6 +57,8 @@
 		Me.MSFlexGrid1.Location = New System.Drawing.Point(0, 0)
 		Me.MSFlexGrid1.Name = "MSFlexGrid1"
 		Me.MSFlexGrid1.OcxState = CType(resources.GetObject("MSFlexGrid1.OcxState"), System.Windows.Forms.AxHost.State)
+		' Day, arrival, departure and name: the four columns stood in the lost OcxState.
+		Me.MSFlexGrid1.Cols = 4
 		Me.MSFlexGrid1.Size = New System.Drawing.Size(401, 113)
 		Me.MSFlexGrid1.TabIndex = 4
 		'

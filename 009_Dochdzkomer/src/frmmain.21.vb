@@ -213,7 +213,7 @@ Partial Friend Class frmMain
 			
 			.WriteLine(Str(zobrazpamkod))
 			.WriteLine(Str(frmzobrazsumar(8)))
-			.WriteLine(IIf(frmzobrazsumar(i) <> 0, "1", "0"))
+			.WriteLine(IIf(frmzobrazsumar(9) <> 0, "1", "0"))
 			
 			For i = 10 To 15
 				.WriteLine(IIf(frmzobrazsumar(i) <> 0, "1", "0"))

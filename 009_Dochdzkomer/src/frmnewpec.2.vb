@@ -294,8 +294,9 @@ Partial Public Class frmNewPec
 		
         With dbgDoch
             ' Columns 11 to 13 exist only when zobrazene_zakazky is set, so Cols must be set
-            ' before their widths and captions.
-            .Cols = 11 + IIf(zobrazene_zakazky, 3, 0)
+            ' before their widths and captions. frmMain's grid keeps 29 columns, because its views
+            ' address cells as row * 29 + column.
+            .Cols = IIf(dbgDoch Is Me.dbgDoch, 11 + IIf(zobrazene_zakazky, 3, 0), 29)
             .set_ColAlignment(0, 1)
             .set_ColAlignment(1, 1)
             .set_ColAlignment(2, 1)

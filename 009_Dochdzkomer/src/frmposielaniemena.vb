@@ -9,8 +9,6 @@ Friend Class frmposielaniemena
 
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         Me.Close()
-        ' FormClosing also writes 1, so the button's value survives only if that event runs before
-        ' this line.
         vysledok = 1
     End Sub
 
@@ -36,8 +34,9 @@ Friend Class frmposielaniemena
     Private Sub frmposielaniemena_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-        ' Any close, including the title-bar button, defaults to 1, the Command1 value.
-        vysledok = 1
+        ' A close without a button choice (the caller's -1 still there), such as the title-bar
+        ' button, counts as 1, the Command1 value.
+        If vysledok = -1 Then vysledok = 1
         ' Cancel is passed back unchanged, so closing is never blocked.
         eventArgs.Cancel = Cancel
     End Sub

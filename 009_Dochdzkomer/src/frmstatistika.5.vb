@@ -385,10 +385,10 @@ L1:
 
     Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
 
-        ' SelDatabase 2 filters on State = 1 and 3 on State = 0, and the node tag from its eighth
-        ' character on is added as the further condition. DAO applies Filter only to recordsets
-        ' opened from PersonsRS afterwards, hence the new snapshot.
-        PersonsRS.Filter = IIf(SelDatabase > 1, "State = " & 3 - SelDatabase, "") & "and" & Mid(TreeView1.SelectedNode.Tag, 8)
+        ' The node tag from its eighth character on is the condition; SelDatabase 2 adds State = 1
+        ' and 3 adds State = 0. DAO applies Filter only to recordsets opened from PersonsRS
+        ' afterwards, hence the new snapshot.
+        PersonsRS.Filter = "(" & Mid(TreeView1.SelectedNode.Tag, 8) & ")" & IIf(SelDatabase > 1, " AND State = " & 3 - SelDatabase, "")
         SelPersRS = PersonsRS.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ShowPersons()
 

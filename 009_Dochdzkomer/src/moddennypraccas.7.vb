@@ -198,22 +198,22 @@ Partial Module moddennypraccas
             ' Converts the fractional day back to hours, truncated down to whole Boli_PD minutes.
             ' For example, 0.3 day at an 8 h plan is 2.4 h (144 min); with Boli_PD 15 that gives
             ' 135 min, or 2.25 h. Boli_PD must be nonzero.
-            Out3.RD_Hours = Fix(Out3.RD_Hours * 60) \ Boli_PD * Boli_PD / 60
+            Out3.RD_Hours = (Fix(Out3.RD_Hours * 60) \ Boli_PD) * Boli_PD / 60
         End If
 
         If Out3.Nemoc - Fix(Out3.Nemoc) > 0 Then
             Out3.N_Hours = Plan_Denny * (Out3.Nemoc - Fix(Out3.Nemoc))
-            Out3.N_Hours = Fix(Out3.N_Hours * 60) \ Boli_PD * Boli_PD / 60
+            Out3.N_Hours = (Fix(Out3.N_Hours * 60) \ Boli_PD) * Boli_PD / 60
         End If
 
         If Out3.Oset - Fix(Out3.Oset) > 0 Then
             Out3.O_Hours = Plan_Denny * (Out3.Oset - Fix(Out3.Oset))
-            Out3.O_Hours = Fix(Out3.O_Hours * 60) \ Boli_PD * Boli_PD / 60
+            Out3.O_Hours = (Fix(Out3.O_Hours * 60) \ Boli_PD) * Boli_PD / 60
         End If
 
         If Out3.SluzCesta - Fix(Out3.SluzCesta) > 0 Then
             Out3.SC_Hours = Plan_Denny * (Out3.SluzCesta - Fix(Out3.SluzCesta))
-            Out3.SC_Hours = Fix(Out3.SC_Hours * 60) \ Boli_PD * Boli_PD / 60
+            Out3.SC_Hours = (Fix(Out3.SC_Hours * 60) \ Boli_PD) * Boli_PD / 60
         End If
         settrs.Close()
         Sumarize = Out3
@@ -260,12 +260,12 @@ Partial Module moddennypraccas
         While Not (rs_p.EOF)
             If bol Then
                 If Not (CheckPrestDo(prichod, rs_p, dt)) Then
-                    prichod = DateAdd(DateInterval.Minute, (Hour(rs_p.Fields(1).Value) * 60 + Minute(rs_p.Fields(1).Value) + (pdint - 1)) \ pdint * pdint, DateValue(rs_p.Fields(1).Value))
+                    prichod = DateAdd(DateInterval.Minute, ((Hour(rs_p.Fields(1).Value) * 60 + Minute(rs_p.Fields(1).Value) + (pdint - 1)) \ pdint) * pdint, DateValue(rs_p.Fields(1).Value))
                 End If
                 SumPrest2 = SumPrest2 + DateDiff1(DateInterval.Minute, odchod, prichod) / 60
             End If
             If Not (CheckPrestOd(odchod, rs_p, dt)) Then
-                odchod = DateAdd(DateInterval.Minute, (Hour(rs_p.Fields(2).Value) * 60 + Minute(rs_p.Fields(2).Value)) \ pdint * pdint, DateValue(rs_p.Fields(2).Value))
+                odchod = DateAdd(DateInterval.Minute, ((Hour(rs_p.Fields(2).Value) * 60 + Minute(rs_p.Fields(2).Value)) \ pdint) * pdint, DateValue(rs_p.Fields(2).Value))
             End If
             bol = True
             rs_p.MoveNext()
@@ -352,30 +352,30 @@ Partial Module moddennypraccas
             If rs_p.AbsolutePosition = 0 Then
                 newtime1 = time1
                 If rs_p.Fields(1).Value <= time1 Then
-                    Boli += DateDiff1(DateInterval.Minute, rs_p.Fields(1).Value, time1) \ pdint * pdint / 60
+                    Boli += (DateDiff1(DateInterval.Minute, rs_p.Fields(1).Value, time1) \ pdint) * pdint / 60
                 Else
-                    Boli -= (DateDiff1(DateInterval.Minute, time1, rs_p.Fields(1).Value) + (pdint - 1)) \ pdint * pdint / 60
+                    Boli -= ((DateDiff1(DateInterval.Minute, time1, rs_p.Fields(1).Value) + (pdint - 1)) \ pdint) * pdint / 60
                 End If
             Else
                 ' Inner arrivals are rounded up to pdint, unless they fall in a break window, in
                 ' which case they start at the window's end.
                 If Not (CheckPrestDo(newtime1, rs_p, dt)) Then
-                    newtime1 = DateAdd(DateInterval.Minute, (Hour(rs_p.Fields(1).Value) * 60 + Minute(rs_p.Fields(1).Value) + (pdint - 1)) \ pdint * pdint, DateValue(rs_p.Fields(1).Value))
+                    newtime1 = DateAdd(DateInterval.Minute, ((Hour(rs_p.Fields(1).Value) * 60 + Minute(rs_p.Fields(1).Value) + (pdint - 1)) \ pdint) * pdint, DateValue(rs_p.Fields(1).Value))
                 End If
             End If
             If rs_p.AbsolutePosition = (count - 1) Then
                 newtime2 = time2
                 If time2 <= rs_p.Fields(2).Value Then
-                    Boli += DateDiff1(DateInterval.Minute, time2, rs_p.Fields(2).Value) \ pdint * pdint / 60
+                    Boli += (DateDiff1(DateInterval.Minute, time2, rs_p.Fields(2).Value) \ pdint) * pdint / 60
                 Else
-                    Boli -= (DateDiff1(DateInterval.Minute, rs_p.Fields(2).Value, time2) + (pdint - 1)) \ pdint * pdint / 60
+                    Boli -= ((DateDiff1(DateInterval.Minute, rs_p.Fields(2).Value, time2) + (pdint - 1)) \ pdint) * pdint / 60
                 End If
 
             Else
                 ' Inner departures are rounded down to pdint, unless they fall in a break window,
                 ' in which case they end at the window's start.
                 If Not (CheckPrestOd(newtime2, rs_p, dt)) Then
-                    newtime2 = DateAdd(DateInterval.Minute, (Hour(rs_p.Fields(2).Value) * 60 + Minute(rs_p.Fields(2).Value)) \ pdint * pdint, DateValue(rs_p.Fields(2).Value))
+                    newtime2 = DateAdd(DateInterval.Minute, ((Hour(rs_p.Fields(2).Value) * 60 + Minute(rs_p.Fields(2).Value)) \ pdint) * pdint, DateValue(rs_p.Fields(2).Value))
                 End If
             End If
             Sum = Sum + DateDiff1(DateInterval.Minute, newtime1, newtime2) / 60 + Boli
@@ -412,8 +412,8 @@ Partial Module moddennypraccas
     ''' </summary>
     Function CalcHours1(ByVal time1 As Date, ByVal time2 As Date, ByVal pdint As Short) As Decimal
         Dim dt1, dt2 As Decimal
-        dt1 = (Hour(time1) * 60 + Minute(time1) + (pdint - 1)) \ pdint * pdint / 60
-        dt2 = (Hour(time2) * 60 + Minute(time2)) \ pdint * pdint / 60
+        dt1 = ((Hour(time1) * 60 + Minute(time1) + (pdint - 1)) \ pdint) * pdint / 60
+        dt2 = ((Hour(time2) * 60 + Minute(time2)) \ pdint) * pdint / 60
         CalcHours1 = dt2 + DateDiff1(DateInterval.DayOfYear, time1, time2) * 24 - dt1
     End Function
 
@@ -423,15 +423,15 @@ Partial Module moddennypraccas
     ''' </summary>
     Function CalcHours2(ByVal time1 As Date, ByVal time2 As Date) As Decimal
         Dim dt1, dt2 As Decimal
-        dt1 = (Hour(time1) * 60 + Minute(time1)) \ 6 * 6 / 60
-        dt2 = (Hour(time2) * 60 + Minute(time2) + 5) \ 6 * 6 / 60
+        dt1 = ((Hour(time1) * 60 + Minute(time1)) \ 6) * 6 / 60
+        dt2 = ((Hour(time2) * 60 + Minute(time2) + 5) \ 6) * 6 / 60
         CalcHours2 = dt2 + DateDiff1(DateInterval.DayOfYear, time1, time2) * 24 - dt1
     End Function
 
     Function CalcHours3(ByVal time1 As Date, ByVal time2 As Date, ByVal pdint As Short) As Decimal
         Dim dt1, dt2 As Decimal
-        dt1 = (Hour(time1) * 60 + Minute(time1)) \ pdint * pdint / 60
-        dt2 = (Hour(time2) * 60 + Minute(time2) + (pdint - 1)) \ pdint * pdint / 60
+        dt1 = ((Hour(time1) * 60 + Minute(time1)) \ pdint) * pdint / 60
+        dt2 = ((Hour(time2) * 60 + Minute(time2) + (pdint - 1)) \ pdint) * pdint / 60
         CalcHours3 = dt2 + DateDiff1(DateInterval.DayOfYear, time1, time2) * 24 - dt1
     End Function
     Function GetDovZost(ByRef rs As DAO.Recordset) As Decimal

@@ -128,8 +128,8 @@ Partial Module modpruzpracden
         Dim temp, p As Decimal
 
         'PRETÉKY NEMANI
-        temp = ((Hour(time1) * 60 + Minute(time1) + (pdint - 1)) \ pdint * pdint) / 60
-        p = ((Hour(time2) * 60 + Minute(time2)) \ pdint * pdint) / 60
+        temp = (((Hour(time1) * 60 + Minute(time1) + (pdint - 1)) \ pdint) * pdint) / 60
+        p = (((Hour(time2) * 60 + Minute(time2)) \ pdint) * pdint) / 60
         CalcHours1 = p + DateDiff1(DateInterval.DayOfYear, time1, time2) * 24 - temp
     End Function
 
@@ -141,8 +141,8 @@ Partial Module modpruzpracden
         Dim temp, p As Decimal
 
         'KE6DY PRET9KY SMANI NA V9OBEC MANo
-        temp = ((Hour(time1) * 60 + Minute(time1)) \ 6 * 6) / 60
-        p = ((Hour(time2) * 60 + Minute(time2) + 5) \ 6 * 6) / 60
+        temp = (((Hour(time1) * 60 + Minute(time1)) \ 6) * 6) / 60
+        p = (((Hour(time2) * 60 + Minute(time2) + 5) \ 6) * 6) / 60
         CalcHours2 = p + DateDiff1(DateInterval.DayOfYear, time1, time2) * 24 - temp
     End Function
 
@@ -153,8 +153,8 @@ Partial Module modpruzpracden
         Dim temp, p As Decimal
 
         'PRETÉKY nezaoka3emùòvat
-        temp = ((Hour(time1) * 60 + Minute(time1)) \ pdint * pdint) / 60
-        p = ((Hour(time2) * 60 + Minute(time2) + (pdint - 1)) \ pdint * pdint) / 60
+        temp = (((Hour(time1) * 60 + Minute(time1)) \ pdint) * pdint) / 60
+        p = (((Hour(time2) * 60 + Minute(time2) + (pdint - 1)) \ pdint) * pdint) / 60
 
         CalcHours3 = p + DateDiff1(DateInterval.DayOfYear, time1, time2) * 24 - temp
 

@@ -182,7 +182,8 @@ namespace DAO
         /// <summary>A value read from SQLite as a DAO field of this type returns it.</summary>
         internal static object FromStore(object raw, int type)
         {
-            if (IsNull(raw)) return DBNull.Value;
+            // A Jet Yes/No field holds no Null: one never set reads as No.
+            if (IsNull(raw)) return type == 1 ? (object)false : DBNull.Value;
             switch (type)
             {
                 case 1: return raw is string ? Conversions.ToBoolean(raw) : Convert.ToDouble(raw) != 0;

@@ -51,13 +51,22 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         ' VB6 List(i) of a ListBox or ComboBox; an index outside the list (e.g. ListIndex -1) gives "".
         Public Function GetItemString(ByVal ctl As Object, ByVal index As Integer) As String
-            If index < 0 OrElse index >= ctl.Items.Count Then Return ""
-            Return ctl.GetItemText(ctl.Items(index))
+            Dim items As System.Collections.IList = ItemsOf(ctl)
+            If index < 0 OrElse index >= items.Count Then Return ""
+            Return ctl.GetItemText(items(index))
         End Function
 
+        ' VB6 List(i) = s of a ListBox or ComboBox; i equal to the count adds the item at the end.
         Public Sub SetItemString(ByVal ctl As Object, ByVal index As Integer, ByVal value As String)
-            ctl.Items(index) = value
+            Dim items As System.Collections.IList = ItemsOf(ctl)
+            If index = items.Count Then items.Add(value) Else items(index) = value
         End Sub
+
+        ' Items of a ListBox (CheckedListBox redeclares Items, which late binding cannot choose) or ComboBox.
+        Private Function ItemsOf(ByVal ctl As Object) As System.Collections.IList
+            If TypeOf ctl Is ListBox Then Return DirectCast(ctl, ListBox).Items
+            Return DirectCast(ctl, ComboBox).Items
+        End Function
 
         Public Sub ShowForm(ByVal frm As Form, Optional ByVal modal As Integer = 0, Optional ByVal owner As Form = Nothing)
             If modal = FormShowConstants.Modal Then

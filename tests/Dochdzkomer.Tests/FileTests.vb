@@ -1,5 +1,7 @@
 Imports Dochádzkomer
+Imports System.Windows.Forms
 
+''' <summary>Jobs 3 to 9: open, new, close, save, save as, save from a date, export to 2003/2001.</summary>
 Public Class FileTests
     <Fact>
     Public Sub NewDatabaseOpensWithEmptyEmployeeList()
@@ -8,6 +10,164 @@ Public Class FileTests
                         Assert.True(File.Exists(FileName), String.Join(" | ", Harness.Messages))
                         Assert.Equal(Path.GetFileName(FileName), "skuska.tin")
                         Assert.True(datadb.OpenRecordset("SELECT * FROM Persons").EOF)
+                    End Sub)
+    End Sub
+
+    ''' <summary>A new database with one stamp on each given day, saved and closed; returns its name.</summary>
+    Private Shared Function SavedDatabase(ParamArray days As Date()) As String
+        Dim f = Harness.NewDatabaseFile()
+        AddStamps(days)
+        f.mnuSave_Click(f.mnuSave, EventArgs.Empty)
+        Dim name = FileName
+        f.mnuClose_Click(f.mnuclose, EventArgs.Empty)
+        Return name
+    End Function
+
+    ''' <summary>Stamps of employee 1 on the given days, 7:00 to 15:00, into the open database.</summary>
+    Private Shared Sub AddStamps(ParamArray days As Date())
+        Dim rs = datadb.OpenRecordset("SELECT * FROM Peciatky")
+        For Each d In days
+            rs.AddNew()
+            rs.Fields("PIndex").Value = 1
+            rs.Fields("Time1").Value = d.AddHours(7)
+            rs.Fields("Time2").Value = d.AddHours(15)
+            rs.Update()
+        Next
+        rs.Close()
+    End Sub
+
+    Private Shared Function Count(file1 As String, sql As String) As Integer
+        Dim db As DAO.Database = Nothing
+        DBEngineOpenDatabase_(db, file1, False, False, "")
+        Dim rs = db.OpenRecordset(sql)
+        Dim n = CInt(rs.Fields(0).Value)
+        rs.Close()
+        db.Close()
+        Return n
+    End Function
+
+    <Fact>
+    Public Sub OpenThroughDialogAndRecentFiles()
+        Harness.Run(Sub()
+                        Dim name = SavedDatabase(#1/5/2024#)
+                        Dim f = Harness.BehindLicence()
+                        For k = 1 To 2
+                            Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                            f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                            Assert.Equal(name, FileName)
+                            Assert.Equal(name, recentfiles(0))
+                            Assert.Equal(1, CInt(datadb.OpenRecordset("SELECT Count(*) FROM Peciatky").Fields(0).Value))
+                            f.mnuClose_Click(f.mnuclose, EventArgs.Empty)
+                            Assert.Equal("", FileName)
+                            f.mnuRecent_Click(f.mnuRecent(0), EventArgs.Empty)
+                            Assert.Equal(name, FileName)
+                            f.mnuClose_Click(f.mnuclose, EventArgs.Empty)
+                        Next
+                        ' Otvoriť sends the bank size to the terminal; none is attached here.
+                        Assert.All(Harness.Messages, Sub(m) Assert.Contains("COM1", m))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenRefusedWhenEveryComputerSlotIsTaken()
+        Harness.Run(Sub()
+                        Dim name = SavedDatabase()
+                        Dim db As DAO.Database = Nothing
+                        DBEngineOpenDatabase_(db, name, False, False, "")
+                        Dim rs = db.OpenRecordset("SELECT * FROM nast")
+                        Do While Not rs.EOF
+                            rs.Edit()
+                            rs.Fields(0).Value = zakoduj("INY-POCITAC-" & rs.AbsolutePosition)
+                            rs.Update()
+                            rs.MoveNext()
+                        Loop
+                        rs.Close()
+                        db.Close()
+                        Dim f = Harness.BehindLicence()
+                        For k = 1 To 2
+                            Harness.Messages.Clear()
+                            Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                            f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                            Assert.Contains(Harness.Messages, Function(m) m.Contains("licenciu len na toľkoto počítačov"))
+                            Assert.Equal("", FileName)
+                        Next
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesFileBackupAndChangeLog()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        Dim name = FileName
+                        For k = 1 To 2
+                            AddStamps(Today)
+                            zmenavtabulke_1 = 1
+                            Zmenavtabulke_1_0(0) = "OBTAVIO" : Zmenavtabulke_1_1(0) = Now : Zmenavtabulke_1_2(0) = "Novak"
+                            Zmenavtabulke_1_3(0) = Today : Zmenavtabulke_1_4(0) = "oprava " & k
+                            f.mnuSave_Click(f.mnuSave, EventArgs.Empty)
+                            Assert.Equal(name, FileName)
+                            Assert.Equal(k, Count(name, "SELECT Count(*) FROM Peciatky"))
+                            Assert.Equal(k, Count(name & ".doch_zaznam.zal", "SELECT Count(*) FROM zmeny"))
+                            Assert.Single(Directory.GetFiles(Path.GetDirectoryName(name), "skuska.tin Zaloha z *"))
+                        Next
+                        Assert.Empty(Harness.Messages)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsWritesNewFileWithItsBackupFile()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        Dim first = FileName
+                        For k = 1 To 2
+                            Dim other = Path.Combine(Path.GetDirectoryName(first), "kopia" & k & ".tin")
+                            AddStamps(Today)
+                            Harness.AnswerFileDialog(f.dlgCommonDialog1, other)
+                            f.mnuSaveas_Click(f.mnuSaveas, EventArgs.Empty)
+                            Assert.Equal(other, FileName)
+                            Assert.Equal(k, Count(other, "SELECT Count(*) FROM Peciatky"))
+                            Assert.True(File.Exists(other & ".doch_zaznam.zal"))
+                        Next
+                        Assert.Empty(Harness.Messages)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveFromDateKeepsLaterStampsInCopy()
+        Harness.Run(Sub()
+                        Dim name = SavedDatabase(#1/5/2024#, #2/5/2024#, #3/5/2024#)
+                        Dim f = Harness.BehindLicence()
+                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        For k = 1 To 2
+                            Dim copy = Path.Combine(Path.GetDirectoryName(name), "od" & k & ".tin")
+                            Harness.DialogHandlers("InputForm") = Sub(d) d.BeginInvoke(Sub()
+                                                                                         d.Controls.OfType(Of TextBox)().First().Text = "1.2.2024"
+                                                                                         d.AcceptButton.PerformClick()
+                                                                                     End Sub)
+                            Harness.AnswerFileDialog(f.dlgCommonDialog1, copy)
+                            f.mnuulozitod_Click(f.mnuulozitod, EventArgs.Empty)
+                            Assert.Equal(name, FileName)
+                            Assert.Equal(2, Count(copy, "SELECT Count(*) FROM Peciatky"))
+                            Assert.False(File.Exists(copy & "_x"))
+                            Assert.Equal(3, CInt(datadb.OpenRecordset("SELECT Count(*) FROM Peciatky").Fields(0).Value))
+                        Next
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExportTo2003DropsNewerTablesAndCloses()
+        Harness.Run(Sub()
+                        Dim name = SavedDatabase(#1/5/2024#)
+                        Dim f = Harness.BehindLicence()
+                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Harness.Answers.Enqueue(DialogResult.Yes)
+                        f.mnuexport2003_Click(f.mnuexport2003, EventArgs.Empty)
+                        Assert.Equal("", FileName)
+                        Assert.True(f.IsDisposed)
+                        Assert.Equal(1, Count(name, "SELECT Count(*) FROM Peciatky"))
+                        Assert.ThrowsAny(Of Exception)(Function() Count(name, "SELECT Count(*) FROM hesla"))
                     End Sub)
     End Sub
 End Class

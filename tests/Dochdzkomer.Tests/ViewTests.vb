@@ -1,0 +1,87 @@
+Imports System.Windows.Forms
+Imports Dochádzkomer
+
+''' <summary>Jobs 21-23: day view, a person's attendance and corrections, another period; the hours the calculation gives.</summary>
+Public Class ViewTests
+    ''' <summary>A new database with department "Výroba" and employee 1 "Novák Ján" with the default rules (7:00-15:00, break 11:30-12:00, rounding 30 min); the tree shown.</summary>
+    Friend Shared Function NewDatabaseWithEmployee() As frmMain
+        Dim f = Harness.NewDatabaseFile()
+        datadb.Execute("INSERT INTO Oddelenia (OIndex, Name, Parent) VALUES (1, 'Výroba', -1)")
+        datadb.Execute("INSERT INTO Persons (Name, Kode, Birth, StartDate, Cell1, Cell2, Cell3, Timeup, PIndex, State, DovZost, OIndex, Cell4, Cell5, kodj, Name1) VALUES ('Novák Ján', '0000000000000001', #1/1/1980#, #1/1/2020#, ' ', ' ', ' ', 0, 1, 1, 0, 1, ' ', ' ', '7', 'Novak Jan')")
+        default_settings(1, #1/1/1900#, #1/1/2999#)
+        f.ShowGroups()
+        Return f
+    End Function
+
+    ''' <summary>Stamps of employee 1 as the download stores them (its ProcessData): arrival, departure, arrival, ...</summary>
+    Friend Shared Sub Stamps(ParamArray times As Date())
+        Dim p(times.Length - 1) As Modulespol.TPecs
+        For i = 0 To times.Length - 1
+            p(i).pindex = 1 : p(i).time = times(i) : p(i).Type = If(i Mod 2 = 0, 0, 1)
+        Next
+        sprav(times.Length - 1, p, True, "")
+    End Sub
+
+    ''' <summary>The cells of one grid row joined with "|".</summary>
+    Friend Shared Function RowText(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer) As String
+        Return String.Join("|", Enumerable.Range(0, g.Cols).Select(Function(c) g.get_TextArray(r * g.Cols + c)))
+    End Function
+
+    Friend Shared Function AllRows(g As AxMSFlexGridLib.AxMSFlexGrid) As String
+        Return String.Join(vbLf, Enumerable.Range(0, g.Rows).Select(Function(r) RowText(g, r)))
+    End Function
+
+    <Fact>
+    Public Sub DayViewTodayYesterdayAndChosenDay()
+        Harness.Run(Sub()
+                        Dim f = NewDatabaseWithEmployee()
+                        Stamps(Today.AddDays(-1).AddHours(6), Today.AddDays(-1).AddHours(14))
+                        Stamps(Today.AddHours(7), Today.AddHours(15.5))
+                        Stamps(#3/5/2024 8:00#, #3/5/2024 11:00#)
+                        ' Editable view (ShowPeciatky2): 7:00-15:30 is 8.5 h less the 0.5 h break, 7.5 h of it in the planned shift.
+                        f.mnuDataNow_Click(f.mnuDataNow, EventArgs.Empty)
+                        Assert.StartsWith("Novák Ján|   07:00  -  15:30|||1. smena|7,5|8|Nadčas|0,5|", RowText(f.dbgDoch, 1))
+                        Assert.EndsWith(Format(Today, "d.M.yyyy"), f.lblDoch.Text)
+                        ' Read-only view (Zakáž opravy → ShowVedladnes).
+                        f.Toolbar2.Items(1).PerformClick()
+                        f.mnuDataLast_Click(f.mnuDataLast, EventArgs.Empty)
+                        Assert.Contains("06:00", AllRows(f.dbgDoch))
+                        Assert.DoesNotContain("07:00", AllRows(f.dbgDoch))
+                        ' Dňa… asks Frmdatum for the day.
+                        Harness.DialogHandlers("Frmdatum") = Sub(d)
+                                                                 CType(d, Frmdatum).Text1.Text = "5.3.2024"
+                                                                 CType(d, Frmdatum).command1.PerformClick()
+                                                             End Sub
+                        f.mnuDataDay_Click(f.mnuDataDay, EventArgs.Empty)
+                        Assert.Contains("08:00", AllRows(f.dbgDoch))
+                        Assert.EndsWith("5.3.2024", f.lblDoch.Text)
+                        Assert.Empty(Harness.Messages)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub KnownWeekShowsCalculatedHours()
+        Harness.Run(Sub()
+                        Dim f = NewDatabaseWithEmployee()
+                        ' Week 10 of 2024. Rules: plan 7:00-15:00, break 11:30-12:00 (0.5 h), arrival rounded up and departure down to 30 min.
+                        Stamps(#3/4/2024 7:00#, #3/4/2024 15:30#)   ' Mon 7:00-15:30 = 8.5 - 0.5 = 8.0 h (0.5 h over the plan)
+                        Stamps(#3/5/2024 7:10#, #3/5/2024 15:00#)   ' Tue 7:30-15:00 = 7.5 - 0.5 = 7.0 h
+                        Stamps(#3/6/2024 6:45#, #3/6/2024 15:20#)   ' Wed 7:00-15:00 = 8.0 - 0.5 = 7.5 h
+                        Stamps(#3/7/2024 7:00#, #3/7/2024 15:00#)   ' Thu 7.5 h
+                        Stamps(#3/8/2024 7:00#, #3/8/2024 15:00#)   ' Fri 7.5 h; the week: 37.5 h
+                        f.dbgPersons.Row = 0
+                        LastType = 99
+                        Harness.DialogHandlers("frmPrez") = Sub(d)
+                                                                Dim p = CType(d, frmPrez)
+                                                                p.optWeek.Checked = True
+                                                                p.lstSelect.SelectedIndex = p.lstSelect.Items.IndexOf("10.2024")
+                                                                p.cmdOk.PerformClick()
+                                                            End Sub
+                        f.mnuDataHist_Click(f.mnuDataHist, EventArgs.Empty)
+                        Assert.Equal("Dochádzka 10.tyždeň2024 - Novák Ján", f.lblDoch.Text)
+                        Dim days = Enumerable.Range(1, 5).Select(Function(r) f.dbgDoch.get_TextArray(r * f.dbgDoch.Cols + 0) & " " & f.dbgDoch.get_TextArray(r * f.dbgDoch.Cols + 6)).ToArray()
+                        Assert.Equal({"04.03.  Po 8", "05.03.  Ut 7", "06.03.  St 7,5", "07.03.  Št 7,5", "08.03.  Pi 7,5"}, days)
+                        Assert.StartsWith("Odpracovaných spolu:|37,5 h|", RowText(f.dbgSumar, 1))
+                    End Sub)
+    End Sub
+End Class
