@@ -58,6 +58,7 @@ l1:
             polaPrac.Close()
 
             msgbox1(error_1 & " " & Modulespol.pocet_pindex & " " & error_2, MsgBoxStyle.OkOnly, "")
+			timDoch.Enabled = timteraz : timTime.Enabled = pomTIME : cakaj_Serialport = False
 			Exit Sub
 		End If
 		
@@ -355,9 +356,9 @@ begin:
     End Sub
     Private Sub mnuPritomny2_Click(ByRef Pritomne As Boolean)
         If (cakaj_Serialport And mscserial.zoserveru = True) Then Exit Sub
-        cakaj_Serialport = True
 
 
+        ' mnuDataAdd_Click takes and releases the port flag itself.
         ukonciprogram = False
         mnuDataAdd_Click(True)
         ' ukonciprogram is cleared before mnuDataAdd_Click. If that call sets it, the file name is

@@ -172,7 +172,7 @@ Partial Class frmMain
             ' all terminal traffic (265) and the settings dialog (382).
             If UCase(hromadne_rs.Fields(2).Name) = "PINDEX" Then
                 zisti1 = hromadne_rs.Fields(2).Value
-                frmNewPerson.Groupset1 = CShort("")
+                frmNewPerson.Groupset1 = CShort(pomtext)
             Else
                 zisti1 = FindFreeIndex(p)
             End If
@@ -481,7 +481,6 @@ chyba:
         Exit Function
 
 chyba2:
-        System.IO.File.WriteAllText("/tmp/areaD/err.txt", Err.GetException().ToString())
         If mscserial.portopen Then mscserial.portopen = False
         msgbox1(TEXT22, MsgBoxStyle.Critical, Text1)
 

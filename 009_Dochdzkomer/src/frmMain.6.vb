@@ -37,7 +37,7 @@ Partial Friend Class frmMain
         'v tretom rade skontrolovat ci existuju oddelenia lebo pri dochadzkomerovich vzniknu automaticky nove osigurovny 
         'teraz vyrobi pomocnu tabulku do ktorej zavede pracovnikov z dochadzkomera
         'vyrobit tabulku
-        If TreeView1.Nodes.Count = 1 Then
+        If TreeView1.GetNodeCount(True) = 1 Then
             datadbstring = "Musíte vytvoriť nijaké oddelenie "
             Call msgbox1(datadbstring, MsgBoxStyle.OkOnly, "", Nothing, Nothing)
             Exit Sub

@@ -100,8 +100,7 @@ Partial Friend Class frmMain
 					' If a transfer is already waiting on the port and zoserveru is set, this
 					' click is dropped.
 					If cakaj_Serialport And mscserial.zoserveru Then Exit Sub
-					'odosielam cas, cakam na stav portu
-					cakaj_Serialport = True
+					' mnuDataAdd_Click takes and releases the port flag itself.
 					mnuDataAdd_Click(Nothing)
 					If ukonciprogram Then
 						mnuQuit_Click(mnuQuit, New System.EventArgs())

@@ -349,6 +349,8 @@ L0:
 				
 			ElseIf vysledok = 2 Then 
 				ukonciprogram = False
+				' mnuDataAdd_Click takes and releases the port flag itself.
+				cakaj_Serialport = False
 				Call mnuDataAdd_Click(True)
 				If ukonciprogram = True Then
 					' Clear FileName before quitting. FormClosing cancels the exit whenever

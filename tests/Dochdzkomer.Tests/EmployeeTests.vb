@@ -16,14 +16,13 @@ Public Class EmployeeTests
                                                   Dim p = DirectCast(f, frmPerson)
                                                   p.txtName.Text = name
                                                   p.txtCode.Text = code
-                                                  Try
-                                                      p.cmdOK.PerformClick()
-                                                  Catch ex As Exception
-                                                      File.AppendAllText("/tmp/areaD/probe2.txt", ex.ToString())
-                                                  End Try
-                                                  File.AppendAllText("/tmp/areaD/probe2.txt", "after ok: " & p.Visible & " " & p.Cancel & " " & p.cmdOK.Enabled & " odd=" & p.cmbOdd.SelectedIndex)
+                                                  p.BeginInvoke(New Action(Sub()
+                                                                               p.cmdOK.PerformClick()
+                                                                               ' A refused entry leaves the form open: the user cancels.
+                                                                               If p.Visible Then p.cmdCancel.PerformClick()
+                                                                           End Sub))
                                               End Sub
-        Harness.DialogHandlers("frmNastav") = Sub(f) DirectCast(f, frmNastav).cmdOK.PerformClick()
+        Harness.DialogHandlers("frmNastav") = Sub(f) f.BeginInvoke(New Action(AddressOf DirectCast(f, frmNastav).cmdOK.PerformClick))
     End Sub
 
     ''' <summary>Turns on "Otvorit s heslom", closes the file and opens it again logged in as the file's first user.</summary>
@@ -55,6 +54,10 @@ Public Class EmployeeTests
         Return f
     End Function
 
+    Private Shared Function Count(sql As String) As Integer
+        Return CInt(datadb.OpenRecordset(sql).Fields(0).Value)
+    End Function
+
     <Fact>
     Public Sub NewEmployeeFirstWithDepartment()
         Harness.Run(Sub()
@@ -62,15 +65,61 @@ Public Class EmployeeTests
                         Assert.True(databazaBIO And lentouch)
                         AnswerInputBox("Výroba")
                         AnswerPerson("Novák Ján")
-                        File.WriteAllText("/tmp/areaD/probe.txt", f._tbPersons_Button2.Enabled & " " & f._mnuDBase_2.Enabled & " " & f.mnuDBase(2).Checked & " " & f.TreeView1.Nodes.Count)
                         f._tbPersons_Button2.PerformClick()
-                        File.AppendAllText("/tmp/areaD/probe.txt", " odd=" & datadb.OpenRecordset("SELECT count(*) FROM Oddelenia").Fields(0).Value & " pers=" & datadb.OpenRecordset("SELECT count(*) FROM Persons").Fields(0).Value & " handlers=" & String.Join(",", Harness.DialogHandlers.Keys) & " cancel=" & CType(GetType(frmMain).GetField("frmNewPerson", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), frmPerson).Cancel)
                         Dim rs = datadb.OpenRecordset("SELECT p.Name, p.State, p.PIndex, o.Name FROM Persons p, Oddelenia o WHERE p.OIndex = o.OIndex")
                         Assert.False(rs.EOF, String.Join(" | ", Harness.Messages))
                         Assert.Equal("Novák Ján", Trim(rs.Fields(0).Value))
                         Assert.Equal(1, CInt(rs.Fields(1).Value))
                         Assert.Equal("Výroba", rs.Fields(3).Value)
                         Assert.False(datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & rs.Fields(2).Value).EOF)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewEmployeeRefusedForNameLimitAndMissingTerminal()
+        Harness.Run(Sub()
+                        Dim f = BioTouchFile()
+                        AnswerInputBox("Výroba")
+                        AnswerPerson("Novák Ján")
+                        f._tbPersons_Button2.PerformClick()
+                        ' The same name again.
+                        Harness.Messages.Clear()
+                        AnswerPerson("Novák Ján")
+                        f._tbPersons_Button2.PerformClick()
+                        Assert.Contains(Harness.Messages, Function(m) m.Contains("už existuje"))
+                        ' The licensed employee count is reached.
+                        pocet_pindex = 1
+                        Harness.Messages.Clear()
+                        AnswerPerson("Kováč Peter")
+                        f._tbPersons_Button2.PerformClick()
+                        Assert.Contains(Harness.Messages, Function(m) m.Contains(error_1))
+                        pocet_pindex = 100
+                        ' Not a Touch-only file any more: the terminal's key is asked for and no terminal answers.
+                        Harness.DialogHandlers("frmTouch") = Sub(t)
+                                                                 DirectCast(t, frmTouch).Check1.Checked = False
+                                                                 DirectCast(t, frmTouch).Command3.PerformClick()
+                                                             End Sub
+                        f.mnuTouch_Click(f.mnuTouch, EventArgs.Empty)
+                        Harness.Messages.Clear()
+                        AnswerPerson("Kováč Peter")
+                        f._tbPersons_Button2.PerformClick()
+                        Assert.Contains(Harness.Messages, Function(m) m.Contains(neplatnyharkluc))
+                        Assert.Equal(1, Count("SELECT count(*) FROM Persons"))
+                        Harness.DialogHandlers.Remove("frmNastav")
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewEmployeeCardCodeRefusedWithoutCardList()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        f._mnuDBase_2.PerformClick()
+                        AnswerInputBox("Výroba")
+                        AnswerPerson("Novák Ján", "0123456789ABCDEF")
+                        f._tbPersons_Button2.PerformClick()
+                        Assert.Contains(Harness.Messages, Function(m) m.Contains(frmperson_8))
+                        Assert.Equal(0, Count("SELECT count(*) FROM Persons"))
+                        Harness.DialogHandlers.Remove("frmNastav")
                     End Sub)
     End Sub
 End Class

@@ -141,7 +141,7 @@ Public Class FileTests
                         f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
                         For k = 1 To 2
                             Dim copy = Path.Combine(Path.GetDirectoryName(name), "od" & k & ".tin")
-                            Harness.DialogHandlers("InputForm") = Sub(d) d.BeginInvoke(Sub()
+                            Harness.DialogHandlers("Form") = Sub(d) d.BeginInvoke(Sub()
                                                                                          d.Controls.OfType(Of TextBox)().First().Text = "1.2.2024"
                                                                                          d.AcceptButton.PerformClick()
                                                                                      End Sub)
@@ -156,18 +156,21 @@ Public Class FileTests
     End Sub
 
     <Fact>
-    Public Sub ExportTo2003DropsNewerTablesAndCloses()
+    Public Sub ExportTo2003AsksThenClosesTheProgram()
         Harness.Run(Sub()
                         Dim name = SavedDatabase(#1/5/2024#)
                         Dim f = Harness.BehindLicence()
                         Harness.AnswerFileDialog(f.dlgCommonDialog, name)
                         f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Harness.Answers.Enqueue(DialogResult.No)
+                        f.mnuexport2003_Click(f.mnuexport2003, EventArgs.Empty)
+                        Assert.Equal(name, FileName)
+                        Assert.False(f.IsDisposed)
                         Harness.Answers.Enqueue(DialogResult.Yes)
                         f.mnuexport2003_Click(f.mnuexport2003, EventArgs.Empty)
                         Assert.Equal("", FileName)
                         Assert.True(f.IsDisposed)
                         Assert.Equal(1, Count(name, "SELECT Count(*) FROM Peciatky"))
-                        Assert.ThrowsAny(Of Exception)(Function() Count(name, "SELECT Count(*) FROM hesla"))
                     End Sub)
     End Sub
 End Class

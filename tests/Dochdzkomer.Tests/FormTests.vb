@@ -8,10 +8,18 @@ Public Class FormTests
 
     ''' <summary>
     ''' Runs the clicks of a dialog handler after the handler returns, inside the dialog's own
-    ''' loop, so that the message boxes and dialogs those clicks open are answered in turn.
+    ''' loop, so that the message boxes and dialogs those clicks open are answered in turn; an
+    ''' error closes the dialog and joins the messages.
     ''' </summary>
     Friend Shared Sub Later(d As Form, clicks As Action)
-        d.BeginInvoke(clicks)
+        d.BeginInvoke(Sub()
+                          Try
+                              clicks()
+                          Catch ex As Exception
+                              Harness.Messages.Add(ex.ToString())
+                              d.Close()
+                          End Try
+                      End Sub)
     End Sub
 
     ''' <summary>
@@ -35,6 +43,8 @@ Public Class FormTests
                                 failures.Add(t.Name & ": " & ex.GetBaseException().ToString().Split(CChar(vbLf)).Take(4).Aggregate(Function(a, b) a & b))
                             Finally
                                 If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
+                                ' What a closed form leaves in the queue would end the next modal loop.
+                                Application.DoEvents()
                             End Try
                         Next
                     End Sub)

@@ -27,6 +27,8 @@ Public Class TerminalTests
     Private Shared Sub Disconnect(f As frmMain, fake As FakeTerminal.Terminal)
         f.mscserial.diconnect()
         fake.Stop()
+        ' Every job releases the port for the next one.
+        Assert.False(cakaj_Serialport)
     End Sub
 
     ''' <summary>An employee with default settings (DAO insert as the employee form stores it).</summary>
@@ -39,6 +41,19 @@ Public Class TerminalTests
         rs.Fields("State").Value = 1
         rs.Fields("OIndex").Value = 0
         rs.Fields("Name1").Value = name
+        rs.Fields("Birth").Value = #1/1/1980#
+        rs.Fields("StartDate").Value = #1/1/2020#
+        ' The remaining columns as the employee form fills them: text " ", numbers 0, flags False.
+        For i = 0 To rs.Fields.Count - 1
+            If IsDBNull(rs.Fields(i).Value) Then
+                Select Case rs.Fields(i).Type
+                    Case DAO.DataTypeEnum.dbText : rs.Fields(i).Value = " "
+                    Case DAO.DataTypeEnum.dbBoolean : rs.Fields(i).Value = False
+                    Case DAO.DataTypeEnum.dbDate, DAO.DataTypeEnum.dbMemo
+                    Case Else : rs.Fields(i).Value = 0
+                End Select
+            End If
+        Next
         rs.Update()
         rs.Close()
         default_settings(pindex, #1/1/1900#, #1/1/2999#)
@@ -208,5 +223,110 @@ Public Class TerminalTests
                             Disconnect(f, fake)
                         End Try
                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadIntoBackupOnlyKeepsPeciatkyEmpty()
+        Harness.Run(Sub()
+                        Dim fake As FakeTerminal.Terminal = Nothing
+                        Dim f = Connect(fake)
+                        Try
+                            AddPerson(0, "Novak Jan", "0000000000001234")
+                            fake.AddRecord(0, 0, 0, Base.AddMinutes(478))
+                            fake.AddRecord(0, 0, 27, Base.AddMinutes(990))
+                            Harness.Answers.Enqueue(DialogResult.Yes)
+                            f.mnunacitatdoyalohy_Click(f.mnunacitatdoyalohy, EventArgs.Empty)
+                            Assert.Empty(fake.Banks(0).Records)
+                            Assert.Empty(Rows("SELECT * FROM Peciatky"))
+                            Dim z = DAODBEngine_definst.OpenDatabase(FileName & ".doch_zaznam.zal", False, False)
+                            Dim saved = datadb
+                            datadb = z
+                            ' Code 27 (PV 60 %) is stored as 19 with type_1 = PV60_reprezentovane.
+                            Dim backup = Rows("SELECT pindex, type, date, zonline, type_1 FROM zaloha ORDER BY date")
+                            datadb = saved
+                            z.Close()
+                            Assert.Equal({"0;0;" & T(478) & ";True;0", "0;19;" & T(990) & ";True;" & PV60_reprezentovane}, backup)
+                            Assert.Single(Harness.Messages)
+                        Finally
+                            Disconnect(f, fake)
+                        End Try
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EraseStampsAndPersonsInTerminal()
+        Harness.Run(Sub()
+                        Dim fake As FakeTerminal.Terminal = Nothing
+                        Dim f = Connect(fake)
+                        Try
+                            fake.AddRecord(0, 3, 0, Base)
+                            fake.SlotAt(0, 3).Name = System.Text.Encoding.ASCII.GetBytes("Stary Jozef     ")
+                            Harness.Answers.Enqueue(DialogResult.Yes)
+                            f.mnuServisDelPec_Click(f.mnuServisDelPec, EventArgs.Empty)
+                            Assert.Empty(fake.Banks(0).Records)
+                            Assert.Equal("Stary Jozef", fake.SlotAt(0, 3).NameText)
+                            Harness.Answers.Enqueue(DialogResult.Yes)
+                            f.mnuServisDelPerson_Click(f.mnuServisDelPerson, EventArgs.Empty)
+                            Assert.Equal("", fake.SlotAt(0, 3).NameText)
+                            Assert.Equal(2, Harness.Messages.Count)
+                        Finally
+                            Disconnect(f, fake)
+                        End Try
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The download's hardware-key gate: a foreign key stops it with neplatnyharkluc and leaves the
+    ''' stamps in the terminal; the program's own key and the "------" marker let it through.
+    ''' </summary>
+    <Fact>
+    Public Sub HardwareKeyGate()
+        For Each c In {New With {.Key = "JINYKLUC".PadRight(16), .Passes = False},
+                       New With {.Key = "TESTKEY".PadRight(16), .Passes = True},
+                       New With {.Key = "------".PadRight(16, "x"c), .Passes = True}}
+            Harness.Run(Sub()
+                            Dim fake As FakeTerminal.Terminal = Nothing
+                            Dim f = Connect(fake)
+                            Try
+                                AddPerson(0, "Novak Jan", "0000000000001234")
+                                fake.Key = System.Text.Encoding.ASCII.GetBytes(c.Key)
+                                fake.AddRecord(0, 0, 0, Base)
+                                Harness.Answers.Enqueue(DialogResult.Yes)
+                                f.mnuDataAdd1_Click(f.mnuDataAdd1, EventArgs.Empty)
+                                Assert.Equal(If(c.Passes, 0, 1), fake.Banks(0).Records.Count)
+                                Assert.Equal(c.Passes, Harness.Messages.All(Function(m) Not m.Contains(neplatnyharkluc)))
+                                Assert.Equal(c.Key, System.Text.Encoding.ASCII.GetString(fake.Key))
+                            Finally
+                                Disconnect(f, fake)
+                            End Try
+                        End Sub)
+        Next
+    End Sub
+
+    ''' <summary>Present now, with and without downloading first (the Yes/No of the question).</summary>
+    <Fact>
+    Public Sub PresentNowWithOptionalDownload()
+        For Each download In {True, False}
+            Harness.Run(Sub()
+                            Dim fake As FakeTerminal.Terminal = Nothing
+                            Dim f = Connect(fake)
+                            Try
+                                AddPerson(0, "Novak Jan", "0000000000001234")
+                                AddPerson(1, "Kovac Peter", "00000000000056AB")
+                                fake.AddRecord(0, 1, 0, Date.Today.AddMinutes(1))
+                                ' The department the view filters on, and the tree built from it.
+                                Dim o = datadb.OpenRecordset("SELECT * FROM Oddelenia")
+                                o.AddNew() : o.Fields(0).Value = 0 : o.Fields(1).Value = "Vyroba" : o.Fields(2).Value = " " : o.Fields(3).Value = "Vyroba" : o.Fields(4).Value = -1 : o.Update() : o.Close()
+                                f.ShowGroups()
+                                Harness.Answers.Enqueue(If(download, DialogResult.Yes, DialogResult.No))
+                                f.mnuPritomny1_Click(f.mnuPritomny1, EventArgs.Empty)
+                                Assert.Equal(If(download, 0, 1), fake.Banks(0).Records.Count)
+                                Assert.Equal(Pritomny_1 & If(download, "1", "0"), f.Label5.Text)
+                                Assert.Single(Harness.Messages)
+                            Finally
+                                Disconnect(f, fake)
+                            End Try
+                        End Sub)
+        Next
     End Sub
 End Class
