@@ -31,13 +31,13 @@ Module Module4
 
         rs = datadb.OpenRecordset("SELECT * FROM Sviatky ORDER BY datum", dao.RecordsetTypeEnum.dbOpenDynaset)
 
-        ' MoveLast fills the dynaset so AbsolutePosition + 1 is the row count. On an empty Sviatky
-        ' table MoveLast raises an error.
-        rs.MoveLast()
+        ' MoveLast fills the dynaset so AbsolutePosition + 1 is the row count (0 when empty).
+        If Not rs.EOF Then rs.MoveLast()
         pocet = rs.AbsolutePosition + 1
         With frmSviatky.grdSviatky
-            ' Row 0 is the fixed header, so the grid needs one row more than there are holidays.
-            .Rows = pocet + 1
+            ' Row 0 is the fixed header, so the grid needs one row more than there are holidays, and
+            ' at least one row below it.
+            .Rows = Math.Max(pocet, 1) + 1
             .Cols = 2
             .FixedRows = 1
             .ColAlignment(0) = 1
@@ -49,7 +49,7 @@ Module Module4
             .Text = sviatkydatum
             .Col = 1
             .Text = sviatkypopis
-            rs.MoveFirst()
+            If pocet > 0 Then rs.MoveFirst()
             For i = 1 To pocet
                 .Row = i
                 .Col = 0

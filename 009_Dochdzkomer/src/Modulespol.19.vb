@@ -164,7 +164,7 @@ Partial Module Modulespol
         datadb.Close()
     End Sub
     Private Sub OpenFile_2428(ByVal hlavny As Boolean)
-        frmMain.mnuzmenitheslo.Enabled = hlavny
+        frmMain.mnuzmenitheslo.Enabled = hlavny Or pouzzmena
     End Sub
     Private Function OpenFile_2432() As Boolean
         Return frmMain.mnusheslom.Checked

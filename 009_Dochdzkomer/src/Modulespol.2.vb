@@ -567,22 +567,20 @@ chyba:
     End Sub
 
     Public Sub nacitpouz()
-        Dim pocet As Object
-        Dim ide_pouz_zmen As Object
 
         On Error GoTo chyba
 
-        pocet = datadb.Properties("pocet").Value
+        pouzpoc = datadb.Properties("pocet").Value
         If datadb.Properties("zmenit").Value = 1 Then
-            ide_pouz_zmen = True
+            pouzzmena = True
         Else
-            ide_pouz_zmen = False
+            pouzzmena = False
         End If
         Exit Sub
 
 chyba:
-        pocet = 0
-        ide_pouz_zmen = True
+        pouzpoc = 0
+        pouzzmena = True
         datadb.Properties.Append(datadb.CreateProperty("pocet", DAO.DataTypeEnum.dbInteger, 0))
         datadb.Properties.Append(datadb.CreateProperty("zmenit", DAO.DataTypeEnum.dbInteger, 1))
     End Sub

@@ -574,6 +574,7 @@ vypocetcasu:
         Zmenavtabulke_1_1(Zmenavtabulke_1) = Now
         Zmenavtabulke_1_2(Zmenavtabulke_1) = SelectedName
         Zmenavtabulke_1_3(Zmenavtabulke_1) = zmenadatum
+        Zmenavtabulke_1_4(Zmenavtabulke_1) = zmenavtabulke
         Zmenavtabulke_1 = Zmenavtabulke_1 + 1
     End Sub
 End Class

@@ -226,7 +226,9 @@ porouch3:
 
         Debug.Print(ttt.Fields("name").Value)
 
-        Call NewPerson(ttt, Nothing)
+        ' The employee card lists the departments of the tree, so the current ones are shown first.
+        ShowGroups(Nothing, 2)
+        If Not NewPerson(ttt, Nothing) Then ShowGroups() : TreeView1_AfterSelect(TreeView1, Nothing)
 
 	End Sub
     Public Sub mnusluz_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnusluz.Click

@@ -163,4 +163,119 @@ Public Class FormTests
                         s.Dispose()
                     End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Terminál TOUCH: a terminal file added in frmTouch lands in table Touch and lentouch in the
+    ''' properties; a file that is no terminal database is reported by the persons' sync.
+    ''' </summary>
+    <Fact>
+    Public Sub TouchSetupKeepsTheTerminalList()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        Dim terminal = Path.Combine(Harness.NewFolder(), "touch1.tin")
+                        Harness.DialogHandlers("frmTouch") = Sub(d)
+                                                                 Dim n = DirectCast(d, frmTouch)
+                                                                 Later(d, Sub()
+                                                                              Harness.AnswerFileDialog(n.OpenFileDialog1, terminal)
+                                                                              n.Command1.PerformClick()
+                                                                              n.Check1.Checked = True
+                                                                              n.Command3.PerformClick()
+                                                                          End Sub)
+                                                             End Sub
+                        f.mnuTouch_Click(f.mnuTouch, EventArgs.Empty)
+                        Dim rs = datadb.OpenRecordset("SELECT Subor FROM Touch")
+                        Assert.Equal(terminal, rs.Fields(0).Value)
+                        rs.Close()
+                        Assert.True(CBool(datadb.Properties("lentouch").Value))
+                        Assert.Contains("TOUCH", Assert.Single(Harness.Messages))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Automatický štart: frmAutom hands frmMain the file and the time lines it writes to
+    ''' doch.ini; a time that is no time is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub AutomaticStartListReachesMain()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        Harness.DialogHandlers("frmAutom") = Sub(d)
+                                                                 Dim n = DirectCast(d, frmAutom)
+                                                                 Later(d, Sub()
+                                                                              n.Text1.Text = FileName
+                                                                              n.Text2.Text = "7:30"
+                                                                              n._Check1_0.Checked = True
+                                                                              n._Check1_7.Checked = True
+                                                                              n.Command2.PerformClick()
+                                                                              n.Text2.Text = "nie"
+                                                                              n.Command2.PerformClick()
+                                                                              n.Command4.PerformClick()
+                                                                          End Sub)
+                                                             End Sub
+                        f.mnuAutom_Click(f.mnuAutom, EventArgs.Empty)
+                        Assert.Single(Harness.Messages)
+                        Assert.Equal(FileName, frmautom_ktory_subor)
+                        Assert.Equal(1, frmautom_pocet)
+                        Assert.Equal("07:30 10000001", frmautom_jednotlive(1))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Prenos odpracovaného času: frmprenos keeps its settings in the database properties and
+    ''' shows them again next time.
+    ''' </summary>
+    <Fact>
+    Public Sub WorkedTimeTransferSettingsAreKept()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        Harness.DialogHandlers("frmprenos") = Sub(d)
+                                                                  Dim n = DirectCast(d, frmprenos)
+                                                                  n.Check1.Checked = True
+                                                                  n._Option1_2.Checked = True
+                                                                  n.Text1.Text = "15"
+                                                                  n.OKButton.PerformClick()
+                                                              End Sub
+                        f.mnuPrenos_odpr_casu_Click(f.mnuPrenos_odpr_casu, EventArgs.Empty)
+                        Assert.True(CBool(datadb.Properties("prenostreba").Value))
+                        Assert.Equal(2, CInt(datadb.Properties("prenosako").Value))
+                        Assert.Equal(15, CInt(datadb.Properties("prenospoko").Value))
+                        Dim videne = ""
+                        Harness.DialogHandlers("frmprenos") = Sub(d)
+                                                                  Dim n = DirectCast(d, frmprenos)
+                                                                  videne = n.Check1.Checked & " " & n._Option1_2.Checked & " " & n.Text1.Text
+                                                                  n.CancelButton_Renamed.PerformClick()
+                                                              End Sub
+                        f.mnuPrenos_odpr_casu_Click(f.mnuPrenos_odpr_casu, EventArgs.Empty)
+                        Assert.Equal("True True 15", videne)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The other job forms (their jobs are tested with the jobs) open from their menu items.
+    ''' </summary>
+    <Fact>
+    Public Sub JobFormsOpenFromTheirMenus()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        Dim otvorene As New List(Of String)
+                        Dim zavri = Sub(d As Form, tlacidlo As String)
+                                        otvorene.Add(d.GetType().Name)
+                                        DirectCast(d.GetType().GetField("_" & tlacidlo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d), Button).PerformClick()
+                                    End Sub
+                        Harness.DialogHandlers("frmDovod") = Sub(d) zavri(d, "Command7")
+                        f.mnuDovodOchodu_Click(f.mnuDovodOchodu, EventArgs.Empty)
+                        Harness.DialogHandlers("Frmprepocet") = Sub(d) zavri(d, "CancelButton_Renamed")
+                        f.mnuprepocet_Click(f.mnuprepocet, EventArgs.Empty)
+                        Harness.DialogHandlers("Frmzobrazprip") = Sub(d) zavri(d, "cmdZrus")
+                        f.mnuzobraysumar_Click(f.mnuzobraysumar, EventArgs.Empty)
+                        Harness.DialogHandlers("PrevedenieOpravy") = Sub(d) zavri(d, "cmdZrus")
+                        f.mnuPrevedenieOpravy_Click(f.mnuPrevedenieOpravy, EventArgs.Empty)
+                        f.mnuzmeny_Click(f.mnuzmeny, EventArgs.Empty)
+                        Dim z = Global.Dochádzkomer.My.MyProject.Forms.Frmzmeny
+                        If z.Visible Then otvorene.Add("Frmzmeny")
+                        z.Command2.PerformClick()
+                        Assert.Equal({"frmDovod", "Frmprepocet", "Frmzobrazprip", "PrevedenieOpravy", "Frmzmeny"}, otvorene)
+                        Assert.Empty(Harness.Messages)
+                    End Sub)
+    End Sub
 End Class
