@@ -14,7 +14,7 @@ Public Class BulkTests
     End Function
 
     ''' <summary>Runs Úpravy → Vlož záznamy: period, times, weekdays Mon..Sun as given, people checked by position.</summary>
-    Private Shared Sub Insert(f As frmMain, od As String, doo As String, t1 As String, t2 As String, days As String, people As Integer())
+    Friend Shared Sub Insert(f As frmMain, od As String, doo As String, t1 As String, t2 As String, days As String, people As Integer())
         Harness.DialogHandlers("frmVloz") = Sub(x)
                                                  Dim v = DirectCast(x, frmVloz)
                                                  v.Text1.Text = od : v.Text2.Text = doo
@@ -45,7 +45,10 @@ Public Class BulkTests
                                                       v.lstPersons.SetItemChecked(p, True)
                                                   Next
                                                   Harness.Answers.Enqueue(DialogResult.Yes)
-                                                  v.BeginInvoke(Sub() v.OKButton.PerformClick())
+                                                  v.BeginInvoke(Sub()
+                                                                    v.OKButton.PerformClick()
+                                                                    If v.DialogResult = DialogResult.None Then v.CancelButton_Renamed.PerformClick()
+                                                                End Sub)
                                               End Sub
         f.mnuVymaz_Click(f.mnuVymaz, EventArgs.Empty)
     End Sub

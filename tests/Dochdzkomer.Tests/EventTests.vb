@@ -5,59 +5,100 @@ Imports Dochádzkomer
 ' Issue 18: the events the owner lists reach their handlers in the running forms.
 Public Class EventTests
 
+    ''' <summary>Raises a control's event as a user's action would (the protected On… method).</summary>
+    Private Shared Sub Raise(target As Object, onMethod As String)
+        target.GetType().GetMethod(onMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(target, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Frmexport: choosing a department in TreeView1 lists its employees in List2, all ticked;
+    ''' chkVsetci unticks and ticks them all.
+    ''' </summary>
     <Fact>
     Public Sub Frmexport_TreeView1AfterSelect_and_chkVsetci()
-        Dim cesta As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".tin")
-        datadb = New DAO.DBEngine().CreateDatabase(cesta)
-        datadb.Execute("create table Persons (PIndex integer, Name text, Name1 text, OIndex integer)")
-        datadb.Execute("insert into Persons values (1, 'Novák', 'Novák', 1)")
-        datadb.Execute("insert into Persons values (2, 'Kováč', 'Kováč', 1)")
-        datadb.Execute("insert into Persons values (3, 'Iný', 'Iný', 2)")
-        Global.Dochádzkomer.My.MyProject.Forms.frmMain.mnuDBase(2).Checked = True
-        Dim f As New Frmexport()
-        Dim h As IntPtr = f.Handle
-        Dim n As TreeNode = f.TreeView1.Nodes.Add("Oddelenie 1")
-        n.Tag = "oddel: OIndex=1"
-        f.TreeView1.SelectedNode = n
-        Assert.Equal(2, f.List2.Items.Count)
-        Assert.Equal(2, f.List2.CheckedItems.Count)
-        f.chkVsetci.CheckState = CheckState.Unchecked
-        Assert.Equal(0, f.List2.CheckedItems.Count)
-        f.Dispose()
-        datadb.Close()
+        Harness.Run(Sub()
+                        Harness.NewDatabaseFile()
+                        datadb.Execute("INSERT INTO Oddelenia (OIndex, Name, Name1, Parent) VALUES (1, 'Výroba', 'VYROBA', -1)")
+                        datadb.Execute("INSERT INTO Oddelenia (OIndex, Name, Name1, Parent) VALUES (2, 'Sklad', 'SKLAD', -1)")
+                        datadb.Execute("INSERT INTO Persons (PIndex, Name, Name1, OIndex, State) VALUES (1, 'Novák', 'NOVAK', 1, 1)")
+                        datadb.Execute("INSERT INTO Persons (PIndex, Name, Name1, OIndex, State) VALUES (2, 'Kováč', 'KOVAC', 1, 1)")
+                        datadb.Execute("INSERT INTO Persons (PIndex, Name, Name1, OIndex, State) VALUES (3, 'Iný', 'INY', 2, 1)")
+                        Dim f As New Frmexport()
+                        f.Show()
+                        Dim uzly = f.TreeView1.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)().Concat({n}))
+                        f.TreeView1.SelectedNode = uzly.First(Function(n) n.Text = "Výroba")
+                        Assert.Equal({"Kováč", "Novák"}, f.List2.Items.Cast(Of Object)().Select(Function(x) CStr(x)).ToArray())
+                        Assert.Equal(2, f.List2.CheckedItems.Count)
+                        f.chkVsetci.CheckState = CheckState.Unchecked
+                        Assert.Equal(0, f.List2.CheckedItems.Count)
+                        f.chkVsetci.CheckState = CheckState.Checked
+                        Assert.Equal(2, f.List2.CheckedItems.Count)
+                        f.Close()
+                        Application.DoEvents()
+                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' frmMain: a language item loads its .lng (a missing one is reported and the Slovak texts
+    ''' load instead, as nastavjak does) and ticks itself alone; the split buttons' DropDownOpened
+    ''' sets _DropDownOpened; _cmdControl_5 asks about the present employees, _cmdControl_6
+    ''' reports the missing leaflet.
+    ''' </summary>
     <Fact>
-    Public Sub frmMain_language_items_and_toolbar_dropdowns()
-        Dim m As New frmMain()
-        m.mnuanglicky.PerformClick()
-        Assert.True(m.mnuanglicky.Checked)
-        Assert.False(m.mnuslov.Checked)
-        m.mnuFínsky.PerformClick()
-        Assert.True(m.mnuFínsky.Checked)
-        Assert.False(m.mnuanglicky.Checked)
-        ' A split button's drop-down sets the flag that keeps the button's own Click out.
-        Dim flag As FieldInfo = GetType(frmMain).GetField("_DropDownOpened", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim otvor As MethodInfo = GetType(ToolStripDropDownItem).GetMethod("OnDropDownOpened", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each b As ToolStripSplitButton In {m._tbToolbar_Button30, m._tbToolbar_Button36, m._tbToolbar_Button39, m._tbToolbar_Button47, m._tbToolbar_Button48, m._tbToolbar_Button50}
-            flag.SetValue(m, False)
-            otvor.Invoke(b, New Object() {EventArgs.Empty})
-            Assert.True(CBool(flag.GetValue(m)), b.Name)
-        Next
-        ' _cmdControl_5 and _cmdControl_6 reach cmdControl_Click through the control array.
-        Assert.Equal(5S, m.cmdControl.GetIndex(m._cmdControl_5))
-        Assert.Equal(6S, m.cmdControl.GetIndex(m._cmdControl_6))
-        m.Dispose()
+    Public Sub frmMain_language_items_toolbar_dropdowns_and_buttons()
+        Harness.Run(Sub()
+                        Dim m = Harness.NewDatabaseFile()
+                        Dim polozky = {m.mnuanglicky, m.mnuNemecký, m.mnuFrancúzsky, m.mnuMaďarský, m.mnuTalianský, m.mnuŠpanielsky, m.mnuHolanský, m.mnuDánsky, m.mnuŠvédsky, m.mnuFínsky}
+                        Dim subory = {"GB2", "DE2", "FR2", "HU2", "IT2", "ES2", "NL2", "DK2", "SW2", "FI2"}
+                        For i = 0 To polozky.Length - 1
+                            Dim lng = Path.Combine(Harness.ProgramDir, subory(i) & ".lng")
+                            Dim bol = File.Exists(lng)
+                            Harness.SetField(m, "pocet_nast", 0S)
+                            Harness.Messages.Clear()
+                            Modulespol.Text1 = ""
+                            polozky(i).PerformClick()
+                            Assert.True(polozky(i).Checked, subory(i))
+                            Assert.Equal(1, polozky.Count(Function(p) p.Checked))
+                            Assert.False(m.mnuslov.Checked)
+                            Assert.Equal({": Zlý formát  Musíte znovu spustiť program"}, Harness.Messages)
+                            Assert.NotEqual("", Modulespol.Text1)
+                            If Not bol Then File.Delete(lng)
+                        Next
+                        Harness.SetField(m, "pocet_nast", 0S)
+                        m.mnuslov.PerformClick()
+                        Assert.True(m.mnuslov.Checked)
+
+                        Dim flag = GetType(frmMain).GetField("_DropDownOpened", BindingFlags.NonPublic Or BindingFlags.Instance)
+                        For Each b In {m._tbToolbar_Button30, m._tbToolbar_Button36, m._tbToolbar_Button39, m._tbToolbar_Button47, m._tbToolbar_Button48, m._tbToolbar_Button50}
+                            flag.SetValue(m, False)
+                            Raise(b, "OnDropDownOpened")
+                            Assert.True(CBool(flag.GetValue(m)), b.Name)
+                        Next
+
+                        Harness.Messages.Clear()
+                        Harness.Answers.Enqueue(DialogResult.No)
+                        Raise(m._cmdControl_5, "OnClick")
+                        Assert.Equal(": " & mnuPritomny_text(1), Assert.Single(Harness.Messages))
+                        Assert.StartsWith(Pritomny_1, m.Label5.Text)
+                        Harness.Messages.Clear()
+                        Raise(m._cmdControl_6, "OnClick")
+                        Assert.Single(Harness.Messages)
+                    End Sub)
     End Sub
 
+    ''' <summary>frmNastav: showing the form puts the language texts on it.</summary>
     <Fact>
     Public Sub frmNastav_VisibleChanged_puts_language_texts()
-        nastavcpt = "Nastavenie pracovného úväzku (test)"
-        frmNastav_combo5_1 = "dňoch"
-        frmNastav_combo5_2 = "hodinách"
-        Dim f As New frmNastav()
-        f.Show()
-        Assert.Equal(nastavcpt, f.Text)
-        f.Close()
+        Harness.Run(Sub()
+                        Harness.NewDatabaseFile()
+                        Dim povodny = nastavcpt
+                        nastavcpt = "Úväzok (skúška)"
+                        Dim f As New frmNastav()
+                        f.Show()
+                        nastavcpt = povodny
+                        Assert.Equal("Úväzok (skúška)", f.Text)
+                        f.Close()
+                        Application.DoEvents()
+                    End Sub)
     End Sub
 End Class

@@ -48,6 +48,7 @@ Public Class ExportTests
     ''' <summary>A fresh database with two employees, Adam and Beata, imported from a workbook.</summary>
     Friend Shared Function TwoPeople() As frmMain
         Dim f = Harness.NewDatabaseFile()
+        f.SDatabase = 2 ' current employees, as doch.ini sets it at start
         Import(f, {({"meno", "kod", "oddelenie"}), ({"Adam", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
         Return f
     End Function

@@ -48,8 +48,14 @@ Friend Module Harness
                          done.Set()
                      End Try
                  End Sub)
-        If Not done.Wait(TimeSpan.FromMinutes(3)) Then
-            Throw New TimeoutException("the program's code did not return; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.GetType().Name & If(x.Modal, "(modal)", ""))) & "; messages: " & String.Join(" | ", Messages))
+        If Not done.Wait(TimeSpan.FromSeconds(90)) Then
+            Dim open = Application.OpenForms.Cast(Of Form)().ToList()
+            ' Close what hangs, so that the UI thread is free for the next test.
+            For Each x In open.Where(Function(o) o.Modal)
+                x.BeginInvoke(Sub() x.DialogResult = DialogResult.Cancel)
+            Next
+            done.Wait(TimeSpan.FromSeconds(20))
+            Throw New TimeoutException("the program's code did not return; open: " & String.Join(", ", open.Select(Function(x) x.GetType().Name & If(x.Modal, "(modal)", ""))) & "; messages: " & String.Join(" | ", Messages))
         End If
         If failure IsNot Nothing Then Throw New Exception(failure.ToString() & vbLf & "messages: " & String.Join(" | ", Messages), failure)
     End Sub
