@@ -156,10 +156,9 @@ Partial Module moddennypraccas
         End If
     End Function
     Function convert_odchod(ByVal x1 As Byte, ByRef X2 As Byte) As Byte
-        ' Codes 192 to 255 pass through unchanged and leave X2 as the caller set it. Every other
-        ' code resets X2 to 0.
-        If x1 >= 192 And x1 <= 255 Then convert_odchod = x1 : Exit Function
+        ' Codes 192 to 255 pass through unchanged. Every code resets X2 to 0 first.
         X2 = 0
+        If x1 >= 192 And x1 <= 255 Then convert_odchod = x1 : Exit Function
         ' Some device codes are renumbered: 6→4, 13→17, 15→13, 17→15, 29→27. Unlisted codes such
         ' as 8 or 31 return 0.
         Select Case x1

@@ -46,6 +46,7 @@ namespace DAO
 
         internal static string PathOf(string folder, string table)
         {
+            table = table.TrimEnd(); // trailing blanks of a table name are not part of it (names cut with Left(…, 8) keep them)
             string n = table.EndsWith(".dbf", StringComparison.OrdinalIgnoreCase) ? table : table + ".dbf";
             foreach (var f in Directory.GetFiles(folder))
                 if (string.Equals(Path.GetFileName(f), n, StringComparison.OrdinalIgnoreCase)) return f;

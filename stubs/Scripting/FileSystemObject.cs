@@ -51,6 +51,14 @@ namespace Scripting
         public TextStream OpenTextFile(string FileName, IOMode IOMode = IOMode.ForReading, bool Create = false, Tristate Format = Tristate.TristateFalse)
         {
             if (!Create && !System.IO.File.Exists(FileName)) throw new FileNotFoundException("File not found", FileName);
+            // Windows names are case-blind: a file that is there under other case is opened, not made anew.
+            if (Create && !System.IO.File.Exists(FileName))
+            {
+                string p = FileName.Replace('\\', Path.DirectorySeparatorChar), dir = Path.GetDirectoryName(p);
+                if (Directory.Exists(dir))
+                    foreach (string f in Directory.GetFiles(dir))
+                        if (string.Equals(Path.GetFileName(f), Path.GetFileName(p), StringComparison.OrdinalIgnoreCase)) FileName = f;
+            }
             return new TextStream(FileName, IOMode, Format);
         }
 

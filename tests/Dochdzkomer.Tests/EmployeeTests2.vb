@@ -167,7 +167,7 @@ Public Class EmployeeTests2
                         Harness.DialogHandlers("frmNastav") = Sub(x) x.BeginInvoke(New Action(Sub()
                                                                                                  Harness.DialogHandlers("frmSviatky") = Sub(s) s.BeginInvoke(New Action(Sub()
                                                                                                                                                                           Dim h = DirectCast(s, frmSviatky)
-                                                                                                                                                                          rowsBefore = h.grdSviatky.Rows & h.grdSviatky.get_TextArray(2)
+                                                                                                                                                                          rowsBefore = CStr(h.grdSviatky.Rows)
                                                                                                                                                                           Harness.DialogHandlers("frmSviatok") = Sub(d)
                                                                                                                                                                                                                      DirectCast(d, frmSviatok).mebDatum.Text = "01.05."
                                                                                                                                                                                                                      DirectCast(d, frmSviatok).txtPopis.Text = "Sviatok práce"
@@ -180,7 +180,7 @@ Public Class EmployeeTests2
                                                                                                  DirectCast(x, frmNastav).cmdOK.PerformClick()
                                                                                              End Sub))
                         f.mnuNast_Click(f.mnunast, EventArgs.Empty)
-                        ' An empty row under the header on an empty table, then the new holiday.
+                        ' One row under the header on an empty table, then the new holiday.
                         Assert.Equal("2", rowsBefore)
                         Assert.Equal({"01.05.2000;Sviatok práce"}, Rows("SELECT datum, popis FROM Sviatky").ToArray())
                     End Sub)

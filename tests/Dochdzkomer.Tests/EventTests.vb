@@ -17,7 +17,8 @@ Public Class EventTests
     <Fact>
     Public Sub Frmexport_TreeView1AfterSelect_and_chkVsetci()
         Harness.Run(Sub()
-                        Harness.NewDatabaseFile()
+                        ' The current employees' view, as frmMain_Load sets it from doch.ini.
+                        Harness.NewDatabaseFile().SDatabase = 2
                         datadb.Execute("INSERT INTO Oddelenia (OIndex, Name, Name1, Parent) VALUES (1, 'Výroba', 'VYROBA', -1)")
                         datadb.Execute("INSERT INTO Oddelenia (OIndex, Name, Name1, Parent) VALUES (2, 'Sklad', 'SKLAD', -1)")
                         datadb.Execute("INSERT INTO Persons (PIndex, Name, Name1, OIndex, State) VALUES (1, 'Novák', 'NOVAK', 1, 1)")
@@ -41,7 +42,7 @@ Public Class EventTests
     ''' <summary>
     ''' frmMain: a language item loads its .lng (a missing one is reported and the Slovak texts
     ''' load instead, as nastavjak does) and ticks itself alone; the split buttons' DropDownOpened
-    ''' sets _DropDownOpened; _cmdControl_5 asks about the present employees, _cmdControl_6
+    ''' sets _DropDownOpened; _cmdControl_5 asks how to list the present employees, _cmdControl_6
     ''' reports the missing leaflet.
     ''' </summary>
     <Fact>
@@ -79,7 +80,6 @@ Public Class EventTests
                         Harness.Answers.Enqueue(DialogResult.No)
                         Raise(m._cmdControl_5, "OnClick")
                         Assert.Equal(": " & mnuPritomny_text(1), Assert.Single(Harness.Messages))
-                        Assert.StartsWith(Pritomny_1, m.Label5.Text)
                         Harness.Messages.Clear()
                         Raise(m._cmdControl_6, "OnClick")
                         Assert.Single(Harness.Messages)

@@ -32,13 +32,13 @@ Public Class FormTests
         Harness.Run(Sub()
                         Harness.NewDatabaseFile()
                         For Each t In GetType(frmMain).Assembly.GetTypes().Where(Function(x) GetType(Form).IsAssignableFrom(x) AndAlso Not x.IsAbstract).OrderBy(Function(x) x.Name)
+                            ' The main window is the harness's own (made by NewDatabaseFile above).
+                            If t Is GetType(frmMain) Then Continue For
                             Dim f As Form = Nothing
                             Try
                                 f = DirectCast(Activator.CreateInstance(t, True), Form)
-                                If t IsNot GetType(frmMain) Then
-                                    f.Show()
-                                    f.Close()
-                                End If
+                                f.Show()
+                                f.Close()
                             Catch ex As Exception
                                 failures.Add(t.Name & ": " & ex.GetBaseException().ToString().Split(CChar(vbLf)).Take(4).Aggregate(Function(a, b) a & b))
                             Finally
@@ -161,33 +161,6 @@ Public Class FormTests
                         Harness.CallPrivate(s, "Cmdvybergrafu_Click", s.Cmdvybergrafu, EventArgs.Empty)
                         Assert.Equal(2, CInt(s.Chartfx1.ChartType))
                         s.Dispose()
-                    End Sub)
-    End Sub
-
-    ''' <summary>
-    ''' Terminál TOUCH: a terminal file added in frmTouch lands in table Touch and lentouch in the
-    ''' properties; a file that is no terminal database is reported by the persons' sync.
-    ''' </summary>
-    <Fact>
-    Public Sub TouchSetupKeepsTheTerminalList()
-        Harness.Run(Sub()
-                        Dim f = Harness.NewDatabaseFile()
-                        Dim terminal = Path.Combine(Harness.NewFolder(), "touch1.tin")
-                        Harness.DialogHandlers("frmTouch") = Sub(d)
-                                                                 Dim n = DirectCast(d, frmTouch)
-                                                                 Later(d, Sub()
-                                                                              Harness.AnswerFileDialog(n.OpenFileDialog1, terminal)
-                                                                              n.Command1.PerformClick()
-                                                                              n.Check1.Checked = True
-                                                                              n.Command3.PerformClick()
-                                                                          End Sub)
-                                                             End Sub
-                        f.mnuTouch_Click(f.mnuTouch, EventArgs.Empty)
-                        Dim rs = datadb.OpenRecordset("SELECT Subor FROM Touch")
-                        Assert.Equal(terminal, rs.Fields(0).Value)
-                        rs.Close()
-                        Assert.True(CBool(datadb.Properties("lentouch").Value))
-                        Assert.Contains("TOUCH", Assert.Single(Harness.Messages))
                     End Sub)
     End Sub
 

@@ -97,6 +97,9 @@ Friend Module Harness
     Public Function BehindLicence(Optional users As Short = 5, Optional employees As Short = 100) As frmMain
         Messages.Clear()
         Answers.Clear()
+        ' Each test starts with a new main window and terminal link, as a new start of the program.
+        Global.Dochádzkomer.My.MyProject.Forms.frmMain = Nothing
+        Global.Dochádzkomer.My.MyProject.Forms.mscserial = Nothing
         Dim f = Global.Dochádzkomer.My.MyProject.Forms.frmMain
         TempPath = Path.Combine(Path.GetTempPath(), "TMPDOCH1") & "\"
         Directory.CreateDirectory(TempPath)
