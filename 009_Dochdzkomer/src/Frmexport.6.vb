@@ -50,7 +50,7 @@ Partial Friend Class Frmexport
         rs.MoveFirst()
         ' A null department value becomes 0 and the stored value "-143" becomes an empty string.
         ' Any other value is exported as stored.
-        intcislo = IIf(IsDBNull(rs.Fields(2).Value), 0, IIf(rs.Fields(2).Value = "-143", "", rs.Fields(2).Value))
+        intcislo = If(IsDBNull(rs.Fields(2).Value), 0, IIf(rs.Fields(2).Value = "-143", "", rs.Fields(2).Value))
         rs.Close()
         ' exportpam rows are matched to categories purely by position, one MoveNext at a time. The
         ' rows must therefore come back in the expected order. At least 53 rows are needed,

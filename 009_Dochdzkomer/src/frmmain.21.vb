@@ -197,11 +197,11 @@ Partial Friend Class frmMain
 			.WriteLine("dovolenkanulove=" & CStr(frmzobrazdovolenkanulove))
 			.WriteLine("dovolenkanulov2=" & CStr(frmzobrazdovolenkanulove2))
 			.WriteLine("pocetcitaciek  =" & CStr(frmcitackypocet))
-			.WriteLine("robfotky       =" & IIf(robfotky = True, "1", "0"))
-			.WriteLine("ulozfotky      =" & ulozfotky)
 			For i = 1 To frmcitackypocet
 				.WriteLine(nazovcit(i))
 			Next 
+			.WriteLine("robfotky       =" & IIf(robfotky = True, "1", "0"))
+			.WriteLine("ulozfotky      =" & ulozfotky)
 			
 			.WriteLine("Zobrazvsummar  = ")
 			For i = 0 To 5

@@ -23,7 +23,7 @@ Public Class ExportTests2
     End Sub
 
     ''' <summary>Reads a .dbf file: the field names, then each record's trimmed values, joined by "|".</summary>
-    Private Shared Function ReadDbf(file As String) As List(Of String)
+    Friend Shared Function ReadDbf(file As String) As List(Of String)
         Dim b = IO.File.ReadAllBytes(file)
         Dim count = BitConverter.ToInt32(b, 4), hlen = BitConverter.ToUInt16(b, 8), rlen = BitConverter.ToUInt16(b, 10)
         Dim enc = Encoding.GetEncoding(1250)

@@ -1,0 +1,58 @@
+Imports System.Windows.Forms
+Imports Dochádzkomer
+
+''' <summary>Job 22: a person's stamps corrected through frmNewPec and the grid editors.</summary>
+Public Class CorrectionTests
+    ''' <summary>The person view of employee 1 with one stamp today, its row selected.</summary>
+    Private Shared Function PersonView() As frmMain
+        Dim f = ViewTests.NewDatabaseWithEmployee()
+        For i = 0 To 200   ' as frmMain_Load sets them before the licence check
+            module_denny_prac_cas_nova.zaznamyP(i) = New module_denny_prac_cas_nova.Tzaznam
+        Next
+        ViewTests.Stamps(Today.AddHours(7), Today.AddHours(15.5))
+        f._mnuDBase_2.PerformClick()
+        frmprezakoe = True
+        f.dbgPersons.Row = 0
+        f.dbgPersons_DblClick(f.dbgPersons, EventArgs.Empty)
+        f.dbgDoch.Row = 1
+        Return f
+    End Function
+
+    Private Shared Function Rows(sql As String) As List(Of String)
+        Dim r As New List(Of String)
+        Dim rs = datadb.OpenRecordset(sql)
+        Do While Not rs.EOF
+            r.Add(String.Join(";", Enumerable.Range(0, rs.Fields.Count).Select(Function(i) CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return r
+    End Function
+
+    <Fact>
+    Public Sub NewPecAddsAStampToTheDay()
+        Harness.Run(Sub()
+                        Dim f = PersonView()
+                        f.Toolbar1.Items(3).PerformClick()   ' Vlož
+                        Dim d = Global.Dochádzkomer.My.MyProject.Forms.frmNewPec
+                        Assert.True(d.Visible)
+                        Application.DoEvents()
+                        Assert.True(d.Visible, d.IsHandleCreated & " " & d.Combo5.Text & " " & d.Owner?.Name & " " & f.Enabled & " " & f.Toolbar1.Items(3).Enabled & " " & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.Name & x.Visible)))
+                        Assert.Equal(Today.Day & "." & Today.Month & "." & Today.Year, d.Combo5.Text)
+                        Assert.Equal("07:00  -  15:30", d.dbgDoch.get_TextArray(d.dbgDoch.Cols + 1))
+                        ' Pridať, then the new row's times typed in its editor and confirmed with Enter.
+                        d.cmdPridat.PerformClick()
+                        d.dbgDoch.Row = 2 : d.dbgDoch.Col = 1
+                        Harness.CallPrivate(d, "dbgDoch_DblClick", d.dbgDoch, EventArgs.Empty)
+                        Assert.True(d.TextFix1.Visible)
+                        d.TextFix1.Text = "16:00  -  18:00"
+                        d.editkeycode(d.dbgDoch, d.TextFix1, 13, 0, 0)
+                        Assert.Equal("16:00  -  18:00", d.dbgDoch.get_TextArray(2 * d.dbgDoch.Cols + 1))
+                        d.cmdOk.PerformClick()
+                        Assert.False(d.Visible)
+                        Assert.Equal({"07:00;15:30", "16:00;18:00"}, Rows("SELECT Format(Time1, 'hh:nn'), Format(Time2, 'hh:nn') FROM Peciatky WHERE PIndex = 1 ORDER BY Time1").ToArray())
+                        Assert.True(f.Enabled)
+                        Assert.Contains("16:00  -  18:00", ViewTests.AllRows(f.dbgDoch))
+                    End Sub)
+    End Sub
+End Class
