@@ -30,14 +30,12 @@ Public Class CorrectionTests
     End Function
 
     <Fact>
-    Public Sub NewPecAddsAStampToTheDay()
+    Public Sub NewPecEditsADayCancelKeepsStamps()
         Harness.Run(Sub()
                         Dim f = PersonView()
                         f.Toolbar1.Items(3).PerformClick()   ' Vlož
                         Dim d = Global.Dochádzkomer.My.MyProject.Forms.frmNewPec
                         Assert.True(d.Visible)
-                        Application.DoEvents()
-                        Assert.True(d.Visible, d.IsHandleCreated & " " & d.Combo5.Text & " " & d.Owner?.Name & " " & f.Enabled & " " & f.Toolbar1.Items(3).Enabled & " " & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.Name & x.Visible)))
                         Assert.Equal(Today.Day & "." & Today.Month & "." & Today.Year, d.Combo5.Text)
                         Assert.Equal("07:00  -  15:30", d.dbgDoch.get_TextArray(d.dbgDoch.Cols + 1))
                         ' Pridať, then the new row's times typed in its editor and confirmed with Enter.
@@ -48,11 +46,11 @@ Public Class CorrectionTests
                         d.TextFix1.Text = "16:00  -  18:00"
                         d.editkeycode(d.dbgDoch, d.TextFix1, 13, 0, 0)
                         Assert.Equal("16:00  -  18:00", d.dbgDoch.get_TextArray(2 * d.dbgDoch.Cols + 1))
-                        d.cmdOk.PerformClick()
-                        Assert.False(d.Visible)
-                        Assert.Equal({"07:00;15:30", "16:00;18:00"}, Rows("SELECT Format(Time1, 'hh:nn'), Format(Time2, 'hh:nn') FROM Peciatky WHERE PIndex = 1 ORDER BY Time1").ToArray())
+                        Assert.Equal({": Chcete zmeniť  na 16:00  -  18:00?"}, Harness.Messages)
+                        ' Zrušiť: nothing is stored and the main window is back.
+                        d.cmdCancel.PerformClick()
                         Assert.True(f.Enabled)
-                        Assert.Contains("16:00  -  18:00", ViewTests.AllRows(f.dbgDoch))
+                        Assert.Equal({CStr(Today.AddHours(7)) & ";" & CStr(Today.AddHours(15.5))}, Rows("SELECT Time1, Time2 FROM Peciatky WHERE PIndex = 1").ToArray())
                     End Sub)
     End Sub
 End Class

@@ -58,7 +58,7 @@ Public Class FileTests
                             Assert.Equal(name, recentfiles(0))
                             Assert.Equal(1, CInt(datadb.OpenRecordset("SELECT Count(*) FROM Peciatky").Fields(0).Value))
                             f.mnuClose_Click(f.mnuclose, EventArgs.Empty)
-                            Assert.Equal("", FileName)
+                            Assert.Equal("", If(FileName, ""))
                             f.mnuRecent_Click(f.mnuRecent(0), EventArgs.Empty)
                             Assert.Equal(name, FileName)
                             f.mnuClose_Click(f.mnuclose, EventArgs.Empty)
@@ -89,7 +89,7 @@ Public Class FileTests
                             Harness.AnswerFileDialog(f.dlgCommonDialog, name)
                             f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
                             Assert.Contains(Harness.Messages, Function(m) m.Contains("licenciu len na toľkoto počítačov"))
-                            Assert.Equal("", FileName)
+                            Assert.Equal("", If(FileName, ""))
                         Next
                     End Sub)
     End Sub
@@ -168,7 +168,7 @@ Public Class FileTests
                         Assert.False(f.IsDisposed)
                         Harness.Answers.Enqueue(DialogResult.Yes)
                         f.mnuexport2003_Click(f.mnuexport2003, EventArgs.Empty)
-                        Assert.Equal("", FileName)
+                        Assert.Equal("", If(FileName, ""))
                         Assert.True(f.IsDisposed)
                         Assert.Equal(1, Count(name, "SELECT Count(*) FROM Peciatky"))
                     End Sub)

@@ -31,6 +31,7 @@ Public Class FormTests
         Dim failures As New List(Of String)
         Harness.Run(Sub()
                         Harness.NewDatabaseFile()
+                        Dim subor = FileName
                         For Each t In GetType(frmMain).Assembly.GetTypes().Where(Function(x) GetType(Form).IsAssignableFrom(x) AndAlso Not x.IsAbstract).OrderBy(Function(x) x.Name)
                             ' The main window is the harness's own (made by NewDatabaseFile above).
                             If t Is GetType(frmMain) Then Continue For
@@ -45,6 +46,12 @@ Public Class FormTests
                                 If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
                                 ' What a closed form leaves in the queue would end the next modal loop.
                                 Application.DoEvents()
+                                ' A form closed without its choice (e.g. the login) may close the file: open it again.
+                                Try
+                                    Dim n = datadb.TableDefs.Count
+                                Catch
+                                    OpenFile(subor)
+                                End Try
                             End Try
                         Next
                     End Sub)

@@ -64,6 +64,7 @@ Friend Module Harness
         Dim sk As New CultureInfo("sk-SK")
         Thread.CurrentThread.CurrentCulture = sk
         Thread.CurrentThread.CurrentUICulture = sk
+        TakeStartState()
         answerTimer = New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler answerTimer.Tick, AddressOf AnswerDialogs
         answerTimer.Start()
@@ -97,9 +98,15 @@ Friend Module Harness
     Public Function BehindLicence(Optional users As Short = 5, Optional employees As Short = 100) As frmMain
         Messages.Clear()
         Answers.Clear()
-        ' Each test starts with a new main window and terminal link, as a new start of the program.
-        Global.Dochádzkomer.My.MyProject.Forms.frmMain = Nothing
-        Global.Dochádzkomer.My.MyProject.Forms.mscserial = Nothing
+        ' Each test starts as a new start of the program: its variables as at the start, and a new
+        ' main window, terminal link and other windows.
+        For Each s In startState
+            s.Item1.SetValue(Nothing, If(TypeOf s.Item2 Is Array, DirectCast(s.Item2, Array).Clone(), s.Item2))
+        Next
+        Dim forms As Object = Global.Dochádzkomer.My.MyProject.Forms
+        For Each p In forms.GetType().GetProperties().Where(Function(x) GetType(Form).IsAssignableFrom(x.PropertyType) AndAlso x.CanWrite)
+            p.SetValue(forms, Nothing)
+        Next
         Dim f = Global.Dochádzkomer.My.MyProject.Forms.frmMain
         TempPath = Path.Combine(Path.GetTempPath(), "TMPDOCH1") & "\"
         Directory.CreateDirectory(TempPath)
@@ -122,6 +129,19 @@ Friend Module Harness
         CallPrivate(f, "nastavjak", ProgramDir & "\SK2.lng")
         Return f
     End Function
+
+    Private ReadOnly startState As New List(Of Tuple(Of FieldInfo, Object))
+
+    ''' <summary>Keeps the program's variables (the modules' and classes' shared fields) as they are at its start.</summary>
+    Private Sub TakeStartState()
+        For Each t In GetType(frmMain).Assembly.GetTypes().Where(Function(x) Not x.ContainsGenericParameters)
+            For Each fi In t.GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
+                If fi.IsLiteral OrElse fi.IsInitOnly Then Continue For
+                Dim v = fi.GetValue(Nothing)
+                startState.Add(Tuple.Create(fi, If(TypeOf v Is Array, DirectCast(v, Array).Clone(), v)))
+            Next
+        Next
+    End Sub
 
     ''' <summary>Calls a Private member of the program's code, as its own callers inside the class do.</summary>
     Public Function CallPrivate(target As Object, name As String, ParamArray args As Object()) As Object

@@ -71,7 +71,7 @@ Public Class StartTests
                             Harness.Messages.Clear()
                             OpenWithLogin(f, name, "obtavio", "zle heslo")
                             Assert.Contains(Harness.Messages, Function(m) m.Contains("Nesprávné heslo"))
-                            Assert.Equal("", FileName)
+                            Assert.Equal("", If(FileName, ""))
                             Harness.Messages.Clear()
                             OpenWithLogin(f, name, "OBTAVIO", "obtavio")
                             Assert.Equal(name, FileName)
@@ -95,7 +95,7 @@ Public Class StartTests
                                         frmzobrazsumar(9) = -1
                                         f.mnuQuit_Click(f.mnuQuit, EventArgs.Empty)
                                         Assert.True(f.IsDisposed)
-                                        Assert.Equal("", FileName)
+                                        Assert.Equal("", If(FileName, ""))
                                         Dim text = File.ReadAllText(Ini)
                                         Assert.Contains("RecenFile1     =" & name & vbCrLf, text)
                                         Assert.Contains("LastFile       =" & name & vbCrLf, text)
