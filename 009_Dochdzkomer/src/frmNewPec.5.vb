@@ -65,7 +65,7 @@ l0:
                     zaznamy(x).odchod = CDate(DateValue(CStr(ax)) & " " & TimeValue(wid1(s, 11, 5)))
 
                     zaznamy(x).typ_odchodu = GetOdchodTypeInt((.TextArray(ii * pc + 3)), idx)
-                    zaznamy(x).typ_odchodu1 = idx
+                    zaznamy(x).typ_odchodu1 = IIf(idx < 0, 0, idx)
                     zaznamy(x).pindex = SelectedIndex
                     zaznamy(x).co = CByte(cf)
 

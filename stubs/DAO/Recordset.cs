@@ -344,8 +344,10 @@ namespace DAO
             dirty = new bool[buf.Length];
             for (int i = 0; i < buf.Length; i++)
             {
-                Field tf;
+                Field tf = null;
                 buf[i] = tableCols != null && tableCols.TryGetValue(FieldObjects[i].name, out tf) ? tf.DefaultFor() : DBNull.Value;
+                // Jet numbers a counter column at AddNew already, so its value can be read before Update.
+                if ((object)tf != null && tf.attributes == 17) buf[i] = Convert.ToInt32(db.Scalar("SELECT IFNULL(MAX(" + Jet.Quote(tf.name) + "), 0) + 1 FROM " + Jet.Quote(table)));
             }
             edit = 2;
         }

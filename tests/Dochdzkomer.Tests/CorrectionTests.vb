@@ -53,4 +53,29 @@ Public Class CorrectionTests
                         Assert.Equal({CStr(Today.AddHours(7)) & ";" & CStr(Today.AddHours(15.5))}, Rows("SELECT Time1, Time2 FROM Peciatky WHERE PIndex = 1").ToArray())
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub NewPecAddsAStampToTheDay()
+        Harness.Run(Sub()
+                        Dim f = PersonView()
+                        f.Toolbar1.Items(3).PerformClick()   ' Vlož
+                        Dim d = Global.Dochádzkomer.My.MyProject.Forms.frmNewPec
+                        d.cmdPridat.PerformClick()
+                        d.dbgDoch.Row = 2 : d.dbgDoch.Col = 1
+                        Harness.CallPrivate(d, "dbgDoch_DblClick", d.dbgDoch, EventArgs.Empty)
+                        d.TextFix1.Text = "16:00  -  18:00"
+                        d.editkeycode(d.dbgDoch, d.TextFix1, 13, 0, 0)
+                        ' OK asks each row's departure day (an InputBox per row); both end today.
+                        Dim answer As Action(Of Form) = Nothing
+                        answer = Sub(b)
+                                     b.Controls.OfType(Of TextBox)().First().Text = CStr(Today.Date)
+                                     b.DialogResult = DialogResult.OK
+                                     Harness.DialogHandlers("Form") = answer
+                                 End Sub
+                        Harness.DialogHandlers("Form") = answer
+                        d.cmdOk.PerformClick()
+                        Harness.DialogHandlers.Remove("Form")
+                        Assert.Equal({CStr(Today.AddHours(7)) & ";" & CStr(Today.AddHours(15.5)), CStr(Today.AddHours(16)) & ";" & CStr(Today.AddHours(18))}, Rows("SELECT Time1, Time2 FROM Peciatky WHERE PIndex = 1 ORDER BY Time1").ToArray())
+                    End Sub)
+    End Sub
 End Class
