@@ -9,7 +9,7 @@ Public Class TerminalTests
     ''' New database plus a fake terminal on a free loopback port; points the program's server mode
     ''' at it as doch.ini would (Server, Port1, then SerialPort = 100 through the Serialport property).
     ''' </summary>
-    Private Shared Function Connect(ByRef fake As FakeTerminal.Terminal) As frmMain
+    Friend Shared Function Connect(ByRef fake As FakeTerminal.Terminal) As frmMain
         Dim f = Harness.NewDatabaseFile()
         fake = New FakeTerminal.Terminal()
         fake.Start(0)
@@ -24,7 +24,7 @@ Public Class TerminalTests
         Return f
     End Function
 
-    Private Shared Sub Disconnect(f As frmMain, fake As FakeTerminal.Terminal)
+    Friend Shared Sub Disconnect(f As frmMain, fake As FakeTerminal.Terminal)
         f.mscserial.diconnect()
         fake.Stop()
         ' Every job releases the port for the next one.
