@@ -31,6 +31,8 @@ Partial Friend Class Frmexport
             osoba = dotaz.OpenRecordset()
             If Not prvykrat Then spocitaj()
             novy_zamestnanec(osoba.Fields(0).Value, posldatum1)
+            ' zapis3 writes the change since its last call, so each person starts from zero, not from the previous person's totals.
+            vynuluj()
             poslednemeno = osoba.Fields(0).Value
             poslcislo = poslednemeno
             osoba.Close()

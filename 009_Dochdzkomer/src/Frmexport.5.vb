@@ -65,15 +65,15 @@ Partial Class Frmexport
                         ' employee's row for this total carries the same text.
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        ' With field 2 false, the total column stays unassigned on the new row and
+                        ' With field 3 (Hodiny) false, the total column stays unassigned on the new row and
                         ' the row is still written.
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.Sum
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.Sum
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        ' Field 3 gates the day count from tsxdni in the same way field 2 gates
+                        ' Field 2 (Dni) gates the day count from tsxdni in the same way field 3 gates
                         ' the total.
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.Sum
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.Sum
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -97,11 +97,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.HVRS
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.HVRS
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.HVRS
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.HVRS
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -122,11 +122,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.smena1
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.smena1
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.smena1
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.smena1
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -147,11 +147,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.Smena2
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.Smena2
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.Smena2
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.Smena2
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -172,11 +172,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.Smena3
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.Smena3
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.Smena3
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.Smena3
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -197,11 +197,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.SC
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.SC
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.SC
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.SC
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -222,11 +222,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.NC
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.NC
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.NC
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.NC
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -247,11 +247,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.NV
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.NV
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.NV
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.NV
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -272,11 +272,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.RD
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.RD
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.RD
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.RD
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -297,11 +297,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.PN
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.PN
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.PN
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.PN
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -322,11 +322,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.OCR
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.OCR
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.OCR
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.OCR
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -347,11 +347,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.NVO
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.NVO
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.NVO
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.NVO
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -372,11 +372,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.NVN
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.NVN
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.NVN
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.NVN
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -397,11 +397,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.NL
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.NL
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.NL
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.NL
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -422,11 +422,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.IN_Renamed
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.IN_Renamed
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.IN_Renamed
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.IN_Renamed
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -641,11 +641,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.MD
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.MD
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.MD
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.MD
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -666,11 +666,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.pohotovost
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.pohotovost
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.pohotovost
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.pohotovost
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -691,11 +691,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.PN2
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.PN2
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.PN2
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.PN2
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -854,11 +854,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.nlpv
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.nlpv
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.nlpv
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.nlpv
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -879,11 +879,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.nlnpv
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.nlnpv
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.nlnpv
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.nlnpv
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -904,11 +904,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.rppv
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.rppv
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.rppv
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.rppv
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -929,11 +929,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.rpnpv
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.rpnpv
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.rpnpv
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.rpnpv
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -954,11 +954,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.zpdpv
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.zpdpv
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.zpdpv
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.zpdpv
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -979,11 +979,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.zpdnpv
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.zpdnpv
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.zpdnpv
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.zpdnpv
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -1005,11 +1005,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.pn3
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.pn3
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.pn3
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.pn3
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -1030,11 +1030,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.Pohotovostdoma
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.Pohotovostdoma
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.Pohotovostdoma
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.Pohotovostdoma
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7
@@ -1054,11 +1054,11 @@ Partial Class Frmexport
                     Case 1
                         rsw.Fields(i).Value = rs1.Fields(0).Value
                     Case 2
-                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxsum.pracovne
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.pracovne
                     Case 3
                         rsw.Fields(i).Value = Oddelenie
                     Case 5
-                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxdni.pracovne
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.pracovne
                     Case 6
                         rsw.Fields(i).Value = nesuc
                     Case 7

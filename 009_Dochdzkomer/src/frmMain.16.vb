@@ -277,7 +277,10 @@ Partial Friend Class frmMain
             End If
 
             zaznamy(tchindex).smena = ch
-            zaznamy(tchindex).typ_odchodu = CType(GetOdchodTypeInt(dbgDoch.TextArray(dbgDoch.Row * cols + 3), zaznamy(tchindex).typ_odchodu1), Byte)
+            Dim dovod As Short
+            zaznamy(tchindex).typ_odchodu = CType(GetOdchodTypeInt(dbgDoch.TextArray(dbgDoch.Row * cols + 3), dovod), Byte)
+            ' A leaving kind with no reason of its own (-1) is stored as 0.
+            zaznamy(tchindex).typ_odchodu1 = IIf(dovod < 0, 0, dovod)
             ' The edited record is always stored with co set to 1.
             zaznamy(tchindex).co = CType(1, Byte)
             rspeciatky1.Close()

@@ -98,6 +98,8 @@ Partial Friend Class frmMain
 				' anything else selects CreatedQuerynom.
 				If lastx1 = -1 Then DataSQL = frmprez1.CreatedQuery Else DataSQL = frmprez1.CreatedQuerynom
 				Refresh()
+				' Hore repeats this view, so it keeps this period's caption.
+				LastLabel = frmprez1.CreatedLabel
 				ShowDataCerp(LastType, CStr(frmprez1.CreatedLabel), lastx1, Last_podmienka)
 			End If
 

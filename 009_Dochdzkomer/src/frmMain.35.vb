@@ -278,6 +278,22 @@ odel_e:
 		endt = seekp + ff
 Skocteraku: 
 		
+		' The stamps and settings go with the person to the archive index, where reinstating
+		' and deleting for good look for them.
+		Dim qd As DAO.QueryDef
+		For Each tabulka As String In New String() {"Peciatky", "Settings"}
+			qd = datadb.CreateQueryDef("", "PARAMETERS pStary Long; SELECT PIndex FROM " & tabulka & " WHERE PIndex = pStary")
+			qd.Parameters("pStary").Value = PRS.Fields(9).value
+			oRS = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
+			Do Until oRS.EOF
+				oRS.Edit()
+				oRS.Fields(0).value = newState
+				oRS.Update()
+				oRS.MoveNext()
+			Loop
+			oRS.Close()
+		Next
+		
 		PRS.Edit()
 		PRS.Fields(4).value = DateDeleted
 		PRS.Fields(9).value = newState

@@ -506,7 +506,7 @@ Partial Friend Class frmMain
         dbgDoch.TextArray(zaciatokriadka + 2 + 6 + 57) = mnuspolsumar_28
         dbgDoch.TextArray(zaciatokriadka + 2 + 6 + 58) = mnuspolsumar_28
 
-        For forward = 63 + 2 * meno2 To dbgDoch.Cols - 1
+        For forward = 63 + 2 * meno2 To dbgDoch.Cols - 3
             dbgDoch.TextArray(zaciatokriadka + 2 + forward) = mnuspolsumar_29 & dbgDoch.TextArray(zaciatokriadka + 2 + forward)
         Next forward
 

@@ -156,6 +156,8 @@ err_:
         GskupinaRS.Close()
 
         frmnovyzam.ShowDialog()
+        ' frmPerson ends itself with Hide, after which Mono leaves this window disabled.
+        Me.Enabled = True
         Me.Refresh()
 
         ' Cancel skips saving and the terminal, but the grid is still reloaded.

@@ -80,6 +80,8 @@ Partial Class frmOsobne2
         Me.dbgOsobne.Location = New System.Drawing.Point(0, 0)
         Me.dbgOsobne.Name = "dbgOsobne"
         Me.dbgOsobne.OcxState = CType(resources.GetObject("dbgOsobne.OcxState"), System.Windows.Forms.AxHost.State)
+        ' Name, personal number, start, leaving, birth and notes 1-5: the ten columns stood in the lost OcxState.
+        Me.dbgOsobne.Cols = 10
         Me.dbgOsobne.Size = New System.Drawing.Size(677, 241)
         Me.dbgOsobne.TabIndex = 5
         '

@@ -41,10 +41,9 @@ L0:
                     presGrid.Col = g
                     If presGrid.Text = "X" Then
                         SelPersRSQ.Edit()
-                        ' The department name comes from frmGroup.MSFlexGrid1 cell (Col-1)*2, the
-                        ' first column of row Col-1 when that grid has two columns. Apostrophes
-                        ' are doubled so a name like O'Neil keeps the criteria valid.
-                        GroupsRSQ.FindFirst("Name = '" & Replace(frmGroup.MSFlexGrid1.get_TextArray((presGrid.Col - 1) * 2), "'", "''") & "'")
+                        ' The department name is the column's header. Apostrophes are doubled so a
+                        ' name like O'Neil keeps the criteria valid.
+                        GroupsRSQ.FindFirst("Name = '" & Replace(presGrid.get_TextArray(presGrid.Col), "'", "''") & "'")
                         ' Field 12 of the person receives field 0 of the department record found
                         ' by name.
                         SelPersRSQ.Fields(12).Value = GroupsRSQ.Fields(0).Value

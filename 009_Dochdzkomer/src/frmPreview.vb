@@ -542,6 +542,8 @@ ErrHandler:
 			psyrka = PrintDocument1.DefaultPageSettings.PrintableArea.Width
 			Pvyska = PrintDocument1.DefaultPageSettings.PrintableArea.Height
 		End If
+		' Mono reports no printable area (0 x 0); the page within its margins stands in for it.
+		If psyrka = 0 Then psyrka = PrintDocument1.DefaultPageSettings.Bounds.Width : Pvyska = PrintDocument1.DefaultPageSettings.Bounds.Height
 		
 		' Regenerating the preview calls PrintPage again, starting from the now empty page list.
 		PrintPreviewControl1.InvalidatePreview()
@@ -567,6 +569,7 @@ ErrHandler:
 		PrintDocument1.DefaultPageSettings.Landscape = Not Printer_Orientation_portriat
 		psyrka = PrintDocument1.DefaultPageSettings.PrintableArea.Width
 		Pvyska = PrintDocument1.DefaultPageSettings.PrintableArea.Height
+		If psyrka = 0 Then psyrka = PrintDocument1.DefaultPageSettings.Bounds.Width : Pvyska = PrintDocument1.DefaultPageSettings.Bounds.Height
 		
         PrewI = 0
         frmMain.dbgDoch.Redraw = False

@@ -398,7 +398,7 @@ pitie_hen:
     ''' nastrs: worked hours rounded to the interval in field 14 (VP22, and VP8 to VP10 by shift),
     ''' the part inside the planned shift (VP23), the rest as overtime (VP19, VP28), and the hours
     ''' inside the afternoon (VP26) and night (VP27) windows, on Saturday (VP29), Sunday (VP30) and
-    ''' holidays (VP31). An open record gets zeros.
+    ''' holidays (VP31), and a late arrival (VP32). An open record gets zeros.
     ''' </summary>
     Public Sub VypocitajPeciatku(ByRef rs As DAO.Recordset, ByRef nastrs As DAO.Recordset)
         Dim t1, t2, dt As Date
@@ -419,6 +419,10 @@ pitie_hen:
         End Select
         VP23 = Prekryv(t1, t2, nastrs.Fields(7 + sm).Value, nastrs.Fields(10 + sm).Value, dt)
         If VP23 > VP22 Then VP23 = VP22
+        ' An arrival after the start of the planned shift on a working day (the working-day test of
+        ' Vypocitaj_sumar), not a holiday, is a late arrival (OnesPrichod); PrestToltPec carries the
+        ' day's first one on to the rows after a break.
+        If Not IsDBNull(nastrs.Fields(7 + sm).Value) AndAlso t1 > dt.Add(TimeValue(nastrs.Fields(7 + sm).Value).TimeOfDay) AndAlso (((Weekday(dt) >= 2 And Weekday(dt) <= 6) And Not nastrs.Fields(82).Value) Or (nastrs.Fields(82).Value And nastrs.Fields(50 + Weekday(dt, FirstDayOfWeek.Monday)).Value)) AndAlso Not zisti_ci_je_sviatok(dt) Then VP32 = 1
         VP19 = VP22 - VP23 ' Nadcas
         VP28 = VP19
         ' A night window opened the evening before also covers early-morning work.

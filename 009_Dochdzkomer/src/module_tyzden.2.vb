@@ -606,8 +606,6 @@ vproce:
                     End Select
                 End If
             End If
-            ' VP32 is set only for the duration of a code 10 write and must not carry over.
-            VP32 = 0
 			' Clears by type rather than by oindex, because the write may have moved oindex to an
 			' overflow code. For types 13 and 15, both the base and the overflow variables are
 			' cleared.

@@ -1,11 +1,13 @@
 // Stand-in for the attendance terminal (a device, not software the program links): a fake
 // terminal that listens on loopback TCP and answers the requests Dochádzkomer sends through
-// its server mode (doch.ini SerialPort > 10, Server, Port1). Each request is 'b' (62h), an
+// its server mode (doch.ini SerialPort > 10, Server, Port1), or on a serial device (StartSerial,
+// e.g. one end of a socat pty pair whose other end the program opens as COMn). Each request is 'b' (62h), an
 // opcode and its arguments; each reply is 'b', the opcode and the payload, computed from the
 // terminal's state (names, codes, records, clock, bells, display, key) and the request.
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.IO.Ports;
 using System.Net;
 using System.Net.Sockets;
 using System.Threading;
@@ -85,6 +87,7 @@ namespace FakeTerminal
         public DateTime Clock { get { return DateTime.Now + ClockOffset; } }
 
         TcpListener listener;
+        SerialPort serial;
         Thread acceptThread;
         readonly List<TcpClient> clients = new List<TcpClient>();
         volatile bool running;
@@ -314,10 +317,30 @@ namespace FakeTerminal
             acceptThread.Start();
         }
 
+        /// <summary>Serves the requests arriving on a serial device at 9600 baud, 8N1.</summary>
+        public void StartSerial(string device)
+        {
+            var p = new SerialPort(device, 9600, Parity.None, 8, StopBits.One);
+            p.Open();
+            serial = p;
+            running = true;
+            acceptThread = new Thread(() => Serve(p.BaseStream, us => SerialData(p, us))) { IsBackground = true, Name = "FakeTerminal" };
+            acceptThread.Start();
+        }
+
+        static bool SerialData(SerialPort p, int us)
+        {
+            for (var w = System.Diagnostics.Stopwatch.StartNew(); w.Elapsed.TotalMilliseconds * 1000 < us; Thread.Sleep(1))
+                if (p.BytesToRead > 0) return true;
+            return false;
+        }
+
         public void Stop()
         {
             running = false;
-            try { listener.Stop(); } catch (Exception) { }
+            if (acceptThread != null && serial != null) acceptThread.Join(1000);
+            if (serial != null) serial.Close();
+            if (listener != null) try { listener.Stop(); } catch (Exception) { }
             lock (clients) { foreach (var c in clients) c.Close(); clients.Clear(); }
             if (acceptThread != null) acceptThread.Join(1000);
         }
@@ -330,19 +353,19 @@ namespace FakeTerminal
                 try { c = listener.AcceptTcpClient(); } catch (Exception) { return; }
                 c.NoDelay = true;
                 lock (clients) clients.Add(c);
-                new Thread(() => Serve(c)) { IsBackground = true }.Start();
+                new Thread(() => { using (c) Serve(c.GetStream(), us => c.Client.Poll(us, SelectMode.SelectRead)); lock (clients) clients.Remove(c); }) { IsBackground = true }.Start();
             }
         }
 
         // A request ends when its opcode's length is reached; the variable ones (09, 0B, 0D) end
-        // at their longest form or after 30 ms of silence.
-        void Serve(TcpClient c)
+        // at their longest form or after 30 ms of silence. dataWithin(us) tells whether bytes
+        // (or the end of the stream) arrive within us microseconds.
+        void Serve(Stream ns, Func<int, bool> dataWithin)
         {
             var buf = new List<byte>();
             var chunk = new byte[512];
             try
             {
-                NetworkStream ns = c.GetStream();
                 while (running)
                 {
                     if (buf.Count > 0 && buf[0] != 0x62) { buf.RemoveAt(0); continue; }
@@ -358,8 +381,9 @@ namespace FakeTerminal
                         continue;
                     }
                     bool waitSilence = buf.Count >= 2 && need <= 0;
-                    if (waitSilence && !c.Client.Poll(30000, SelectMode.SelectRead))
+                    if (!dataWithin(waitSilence ? 30000 : 100000))
                     {
+                        if (!waitSilence) continue;
                         if (need == 0) Answer(ns, buf, buf.Count);
                         else { lock (this) Log.Add(BitConverter.ToString(buf.ToArray()).Replace("-", " ") + " (unknown)"); buf.Clear(); }
                         continue;
@@ -372,10 +396,10 @@ namespace FakeTerminal
             catch (IOException) { }
             catch (ObjectDisposedException) { }
             catch (SocketException) { }
-            finally { lock (clients) clients.Remove(c); c.Close(); }
+            catch (InvalidOperationException) { }
         }
 
-        void Answer(NetworkStream ns, List<byte> buf, int len)
+        void Answer(Stream ns, List<byte> buf, int len)
         {
             byte[] q = buf.GetRange(0, len).ToArray();
             buf.RemoveRange(0, len);

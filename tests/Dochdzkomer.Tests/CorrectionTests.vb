@@ -4,11 +4,8 @@ Imports Dochádzkomer
 ''' <summary>Job 22: a person's stamps corrected through frmNewPec and the grid editors.</summary>
 Public Class CorrectionTests
     ''' <summary>The person view of employee 1 with one stamp today, its row selected.</summary>
-    Private Shared Function PersonView() As frmMain
+    Friend Shared Function PersonView() As frmMain
         Dim f = ViewTests.NewDatabaseWithEmployee()
-        For i = 0 To 200   ' as frmMain_Load sets them before the licence check
-            module_denny_prac_cas_nova.zaznamyP(i) = New module_denny_prac_cas_nova.Tzaznam
-        Next
         ViewTests.Stamps(Today.AddHours(7), Today.AddHours(15.5))
         f._mnuDBase_2.PerformClick()
         frmprezakoe = True

@@ -11,7 +11,7 @@ Public Class EmployeeTests
     End Sub
 
     ''' <summary>Fills frmPerson with a name (and a card code) and clicks OK; frmNastav then gets OK.</summary>
-    Private Shared Sub AnswerPerson(name As String, Optional code As String = "")
+    Friend Shared Sub AnswerPerson(name As String, Optional code As String = "")
         Harness.DialogHandlers("frmPerson") = Sub(f)
                                                   Dim p = DirectCast(f, frmPerson)
                                                   p.txtName.Text = name

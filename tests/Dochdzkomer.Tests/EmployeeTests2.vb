@@ -3,7 +3,7 @@ Imports Dochádzkomer
 
 Public Class EmployeeTests2
     ''' <summary>Answers the next InputBox (a plain Form) with this text.</summary>
-    Private Shared Sub AnswerInputBox(text As String)
+    Friend Shared Sub AnswerInputBox(text As String)
         Harness.DialogHandlers("Form") = Sub(f)
                                              f.Controls.OfType(Of TextBox)().First().Text = text
                                              f.DialogResult = DialogResult.OK
@@ -11,7 +11,7 @@ Public Class EmployeeTests2
     End Sub
 
     ''' <summary>Fills frmPerson with a name (when given) and clicks OK; frmNastav then gets OK.</summary>
-    Private Shared Sub AnswerPerson(Optional name As String = Nothing)
+    Friend Shared Sub AnswerPerson(Optional name As String = Nothing)
         Harness.DialogHandlers("frmPerson") = Sub(f)
                                                   Dim p = DirectCast(f, frmPerson)
                                                   If name IsNot Nothing Then p.txtName.Text = name
@@ -23,7 +23,7 @@ Public Class EmployeeTests2
         Harness.DialogHandlers("frmNastav") = Sub(f) f.BeginInvoke(New Action(AddressOf DirectCast(f, frmNastav).cmdOK.PerformClick))
     End Sub
 
-    Private Shared Function Rows(sql As String) As List(Of String)
+    Friend Shared Function Rows(sql As String) As List(Of String)
         Dim r As New List(Of String)
         Dim rs = datadb.OpenRecordset(sql)
         Do While Not rs.EOF
@@ -39,7 +39,7 @@ Public Class EmployeeTests2
     End Function
 
     ''' <summary>A BIO Touch-only file with these employees, added through tbPersons Nový.</summary>
-    Private Shared Function FileWith(ParamArray names As String()) As frmMain
+    Friend Shared Function FileWith(ParamArray names As String()) As frmMain
         Dim f = EmployeeTests.BioTouchFile()
         AnswerInputBox("Výroba")
         For Each n In names
@@ -50,14 +50,14 @@ Public Class EmployeeTests2
     End Function
 
     ''' <summary>Selects the employee's row in the employee grid, as a click does.</summary>
-    Private Shared Sub SelectPerson(f As frmMain, name As String)
+    Friend Shared Sub SelectPerson(f As frmMain, name As String)
         For i = 0 To f.dbgPersons.Rows - 1
             If Trim(f.dbgPersons.get_TextArray(i * f.dbgPersons.Cols)) = name Then f.dbgPersons.Row = i : f.dbgPersons.Col = 0 : Exit Sub
         Next
         Throw New Exception(name & " is not in the grid")
     End Sub
 
-    Private Shared Function GridNames(f As frmMain) As List(Of String)
+    Friend Shared Function GridNames(f As frmMain) As List(Of String)
         Dim r As New List(Of String)
         For i = 0 To f.dbgPersons.Rows - 1
             r.Add(Trim(f.dbgPersons.get_TextArray(i * f.dbgPersons.Cols)))
@@ -91,7 +91,7 @@ Public Class EmployeeTests2
                     End Sub)
     End Sub
     ''' <summary>Closes the file and opens it again, logging in with these answers (a refused one first).</summary>
-    Private Shared Sub Reopen(f As frmMain, user As String, ParamArray passwords As String())
+    Friend Shared Sub Reopen(f As frmMain, user As String, ParamArray passwords As String())
         Dim name = FileName
         f.mnuClose_Click(f.mnuclose, EventArgs.Empty)
         Harness.DialogHandlers("frmheslo") = Sub(h) h.BeginInvoke(New Action(Sub()

@@ -32,6 +32,8 @@ Friend Module Harness
     ''' <summary>Runs the action on the UI thread and waits for it; its exception fails the test.</summary>
     Public Sub Run(action As Action)
         If uiThread Is Nothing Then
+            ' Mono's file dialog stops on a message box of its own when the desktop folder is missing.
+            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
             uiThread = New Thread(AddressOf Loop1)
             uiThread.IsBackground = True
             uiThread.SetApartmentState(ApartmentState.STA)
@@ -118,6 +120,9 @@ Friend Module Harness
         For i = 0 To 101
             zaznamy0(i) = New module_denny_prac_cas_nova.Tzaznam
             zaznamy1(i) = New module_denny_prac_cas_nova.Tzaznam
+        Next
+        For i = 0 To 200
+            module_denny_prac_cas_nova.zaznamyP(i) = New module_denny_prac_cas_nova.Tzaznam
         Next
         For i = 1 To 7
             ViewCell(i) = True

@@ -18,7 +18,7 @@ Public Class SettingsTests
     End Function
 
     ''' <summary>Answers the next Frmoddelenie: name, number and (optionally) the parent department.</summary>
-    Private Shared Sub AnswerDepartment(name As String, number As String, Optional parent As String = Nothing)
+    Friend Shared Sub AnswerDepartment(name As String, number As String, Optional parent As String = Nothing)
         Harness.DialogHandlers("Frmoddelenie") = Sub(f)
                                                      Dim d = DirectCast(f, Frmoddelenie)
                                                      d.Text1.Text = name
@@ -32,7 +32,7 @@ Public Class SettingsTests
     End Sub
 
     ''' <summary>Runs steps on frmGroup once it is shown, outside the harness's tick so its own dialogs are answered.</summary>
-    Private Shared Sub OnGroupForm(steps As Action(Of frmGroup))
+    Friend Shared Sub OnGroupForm(steps As Action(Of frmGroup))
         Harness.DialogHandlers("frmGroup") = Sub(f) f.BeginInvoke(New Action(Sub() steps(DirectCast(f, frmGroup))))
     End Sub
 

@@ -32,7 +32,7 @@ Public Class TerminalTests
     End Sub
 
     ''' <summary>An employee with default settings (DAO insert as the employee form stores it).</summary>
-    Private Shared Sub AddPerson(pindex As Integer, name As String, code As String)
+    Friend Shared Sub AddPerson(pindex As Integer, name As String, code As String)
         Dim rs = datadb.OpenRecordset("SELECT * FROM Persons")
         rs.AddNew()
         rs.Fields("Name").Value = name
@@ -59,7 +59,7 @@ Public Class TerminalTests
         default_settings(pindex, #1/1/1900#, #1/1/2999#)
     End Sub
 
-    Private Shared Function Rows(sql As String) As List(Of String)
+    Friend Shared Function Rows(sql As String) As List(Of String)
         Dim r As New List(Of String)
         Dim rs = datadb.OpenRecordset(sql)
         Do While Not rs.EOF
