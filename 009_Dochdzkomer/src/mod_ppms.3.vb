@@ -11,7 +11,7 @@ Partial Module mod_ppms
     ''' there is no gap or no earlier stamp. Module-level state is read and changed across calls:
     ''' kolko_odcitat, doplnit_dovolenku, dovolenka_sucet, the running totals and the VP/vp slots.
     ''' </summary>
-    Private Sub neskory_prichod(ByRef nastrs As Recordset)
+    Friend Sub neskory_prichod(ByRef nastrs As Recordset)
         Dim Peciatky As Recordset
         Dim nlpv, rprideny, zpdpv As Integer
         Dim pindxe, druh_p, druh_nl As Byte

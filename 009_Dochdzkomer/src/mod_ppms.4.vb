@@ -4,7 +4,7 @@ Partial Module mod_ppms
     ''' holiday) for one shift and stores them in the vp fields. zaznamy1 is trimmed and restored in
     ''' place. pocet_zaznamov is put back at the end.
     ''' </summary>
-    Private Sub vypocitaj_priplatky(ByRef nastrs As DAO.Recordset, ByRef t2_zal As Date)
+    Friend Sub vypocitaj_priplatky(ByRef nastrs As DAO.Recordset, ByRef t2_zal As Date)
         Dim nulovat_sviatok As Boolean
         Dim t As Integer = 0
         Dim ss As Date

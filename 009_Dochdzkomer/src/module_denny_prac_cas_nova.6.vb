@@ -150,7 +150,7 @@ Partial Module module_denny_prac_cas_nova
         If IIf(je_sviatok, False, nastrs.Fields(70).Value) = False _
             Or (Weekday(System.DateTime.FromOADate(zaznamy(0).prichod.ToOADate - 1)) <> 6 And Weekday(System.DateTime.FromOADate(zaznamy(0).prichod.ToOADate - 1)) <> 7 _
             And IIf(je_sviatok, False, nastrs.Fields(70).Value) = True) Then
-            module_tyzden.neskory_prichod(nastrs)
+            mod_ppms.neskory_prichod(nastrs)
         End If
 
         Dim rozdiel As Object
@@ -183,7 +183,7 @@ Partial Module module_denny_prac_cas_nova
                     ' total of 5.5 stays 5.5.
                     sucet_hodin_v_priebehu_dna = sucet_hodin_v_priebehu_dna - (IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value))
                 End If
-                module_tyzden.vypocitaj_priplatky(nastrs, t2)
+                mod_ppms.vypocitaj_priplatky(nastrs, t2)
                 ' On a non-holiday weekend day with Fields(70) set, the whole day total is booked
                 ' as weekend hours. It goes to VP29 on Saturday and VP30 on Sunday.
                 If (Weekday(System.DateTime.FromOADate(zaznamy(0).prichod.ToOADate - 1)) = 6 Or Weekday(System.DateTime.FromOADate(zaznamy(0).prichod.ToOADate - 1)) = 7) And _

@@ -174,6 +174,9 @@ koniec:
 
         nastaveniaRS = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & zaznamy(0).pindex & " ORDER BY Time1,time2")
         GetProperty2(nastaveniaRS, zaznamy(0).pindex, DateValue(zaznamy(0).prichod), True)
+        personsrsw = PersonsRS.OpenRecordset()
+        personsrsw.FindFirst("pindex= " & zaznamy(0).pindex)
+        oindex = personsrsw.Fields("OIndex").Value
 
 
         'v priade ze tento den bol uz prepocitnay tak sa vymaze
@@ -225,6 +228,7 @@ koniec:
         prepocitaj_den = False
         personsrsw = PersonsRS.OpenRecordset()
         personsrsw.FindFirst("pindex= " & nastrs.Fields(21).Value)
+        oindex = personsrsw.Fields("OIndex").Value
         je_sviatok = zisti_ci_je_sviatok(zaznamy(0).prichod)
         vynuluj()
         ' Holiday pay from field 2 is applied only when zisti_ci_je_ddpp is not set.

@@ -8,7 +8,7 @@ Partial Module module_tyzden
 	''' most recent earlier record. It works on module-level state: the VP and vp variables,
 	''' kolko_odcitat, doplnit_dovolenku and dovolenka_sucet.
 	''' </summary>
-	Friend Sub neskory_prichod(ByRef nastrs As DAO.Recordset)
+	Private Sub neskory_prichod(ByRef nastrs As DAO.Recordset)
 		Dim nrset As DAO.Recordset
 		Dim stvrtok As Short
 		Dim pi As Decimal

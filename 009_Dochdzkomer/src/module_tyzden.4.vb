@@ -3,7 +3,7 @@ Partial Module module_tyzden
     ''' Fills the Modulespol totals and vp42–vp47 from zaznamy, zaznamy1 and zaznamyP using the
     ''' settings row nastrs. zaznamy(0) gives the day, shift and pindex.
     ''' </summary>
-    Friend Sub vypocitaj_priplatky(ByRef nastrs As DAO.Recordset, ByRef t2_zal As Date)
+    Private Sub vypocitaj_priplatky(ByRef nastrs As DAO.Recordset, ByRef t2_zal As Date)
         Dim nadcas As Single = 0
         Dim cpp As Date
         Dim cpr As Date
