@@ -30,8 +30,8 @@ Public Class RecalcTests
     Public Sub RecalculationKeepsTheDownloadedHoursAndBooksLateness()
         Harness.Run(Sub()
                         Dim f = ViewTests.NewDatabaseWithEmployee()
-                        ' Daily working time on Monday to Friday, overtime allowed (Nastavenia).
-                        datadb.Execute("UPDATE Settings SET DennyPondelok = True, DennyUtorok = True, DennyStreda = True, DennyStvrtok = True, DennyPiatok = True, Nadcas = True")
+                        ' Overtime allowed (Nastavenia); Monday to Friday are working days by default.
+                        datadb.Execute("UPDATE Settings SET Nadcas = True")
                         ViewTests.Stamps(#3/1/2024 7:00#, #3/1/2024 15:30#)   ' Fri: 8 h, 7.5 h of them in the plan 7:00-15:00
                         ViewTests.Stamps(#3/4/2024 7:25#, #3/4/2024 15:00#)   ' Mon: late, 7:30-15:00 = 7 h
                         f.dbgPersons.Row = 0
