@@ -339,7 +339,7 @@ begin:
 
                 psyrka = .DefaultPageSettings.PrintableArea.Width
                 Pvyska = .DefaultPageSettings.PrintableArea.Height
-                ' Mono reports no printable area (0 x 0); the page within its margins stands in for it.
+                ' Mono reports no printable area (0 x 0); the page's size stands in for it.
                 If psyrka = 0 Then psyrka = .DefaultPageSettings.Bounds.Width : Pvyska = .DefaultPageSettings.Bounds.Height
                 strana_2 = 0
                 .Print()

@@ -542,7 +542,7 @@ ErrHandler:
 			psyrka = PrintDocument1.DefaultPageSettings.PrintableArea.Width
 			Pvyska = PrintDocument1.DefaultPageSettings.PrintableArea.Height
 		End If
-		' Mono reports no printable area (0 x 0); the page within its margins stands in for it.
+		' Mono reports no printable area (0 x 0); the page's size stands in for it.
 		If psyrka = 0 Then psyrka = PrintDocument1.DefaultPageSettings.Bounds.Width : Pvyska = PrintDocument1.DefaultPageSettings.Bounds.Height
 		
 		' Regenerating the preview calls PrintPage again, starting from the now empty page list.
