@@ -61,22 +61,16 @@ Public Class SerialTests
     ''' </summary>
     <Fact>
     Public Sub UploadWithoutErasingKeepsTerminalPersons()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = TerminalTests.Connect(fake)
-                        Try
-                            TerminalTests.AddPerson(0, "Novak Jan", "0000000000001234")
-                            fake.SlotAt(0, 7).Name = System.Text.Encoding.ASCII.GetBytes("Stary Jozef     ")
-                            fake.AddRecord(0, 7, 0, Base)
-                            Harness.DialogHandlers("frmposielaniemena") = Sub(x) Harness.CallPrivate(x, "Command3_Click", DirectCast(x, frmposielaniemena).Command3, EventArgs.Empty)
-                            f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
-                            Assert.Equal({"Novak Jan", "0000000000001234", "Stary Jozef"},
-                                         {fake.SlotAt(0, 0).NameText, fake.SlotAt(0, 0).CodeText, fake.SlotAt(0, 7).NameText})
-                            Assert.Single(fake.Banks(0).Records)
-                            Assert.Empty(Harness.Messages)
-                        Finally
-                            TerminalTests.Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        TerminalTests.OnTerminal(Sub(f, fake)
+                                     TerminalTests.AddPerson(0, "Novak Jan", "0000000000001234")
+                                     fake.SlotAt(0, 7).Name = System.Text.Encoding.ASCII.GetBytes("Stary Jozef     ")
+                                     fake.AddRecord(0, 7, 0, Base)
+                                     Harness.DialogHandlers("frmposielaniemena") = Sub(x) Harness.CallPrivate(x, "Command3_Click", DirectCast(x, frmposielaniemena).Command3, EventArgs.Empty)
+                                     f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
+                                     Assert.Equal({"Novak Jan", "0000000000001234", "Stary Jozef"},
+                                                  {fake.SlotAt(0, 0).NameText, fake.SlotAt(0, 0).CodeText, fake.SlotAt(0, 7).NameText})
+                                     Assert.Single(fake.Banks(0).Records)
+                                     Assert.Empty(Harness.Messages)
+                                 End Sub)
     End Sub
 End Class

@@ -31,6 +31,19 @@ Public Class TerminalTests
         Assert.False(cakaj_Serialport)
     End Sub
 
+    ''' <summary>Runs the job on a new database connected to a fresh fake terminal, and disconnects after it.</summary>
+    Friend Shared Sub OnTerminal(job As Action(Of frmMain, FakeTerminal.Terminal))
+        Harness.Run(Sub()
+                        Dim fake As FakeTerminal.Terminal = Nothing
+                        Dim f = Connect(fake)
+                        Try
+                            job(f, fake)
+                        Finally
+                            Disconnect(f, fake)
+                        End Try
+                    End Sub)
+    End Sub
+
     ''' <summary>An employee with default settings (DAO insert as the employee form stores it).</summary>
     Friend Shared Sub AddPerson(pindex As Integer, name As String, code As String)
         Dim rs = datadb.OpenRecordset("SELECT * FROM Persons")
@@ -80,199 +93,145 @@ Public Class TerminalTests
 
     <Fact>
     Public Sub DownloadPairsStampsAndEmptiesBackup()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            AddPerson(0, "Novak Jan", "0000000000001234")
-                            AddPerson(1, "Kovac Peter", "00000000000056AB")
-                            fake.AddRecord(0, 0, 0, Base.AddMinutes(478))
-                            fake.AddRecord(0, 1, 0, Base.AddMinutes(485))
-                            fake.AddRecord(0, 0, 1, Base.AddMinutes(990))
-                            Harness.Answers.Enqueue(DialogResult.Yes)
-                            f.mnuDataAdd1_Click(f.mnuDataAdd1, EventArgs.Empty)
-                            Assert.Equal(0, fake.Banks(0).Records.Count)
-                            ' The empty hardware-key field got the program's own key.
-                            Assert.Equal(heslo_hard, System.Text.Encoding.GetEncoding(1252).GetString(fake.Key))
-                            Assert.Equal({"0;" & T(478) & ";" & T(990) & ";1;1", "1;" & T(485) & ";" & T(485) & ";2;1"},
-                                         Rows("SELECT PIndex, Time1, Time2, Type, Odchod FROM Peciatky ORDER BY PIndex"))
-                            Dim z = DAODBEngine_definst.OpenDatabase(FileName & ".doch_zaznam.zal", False, False)
-                            Assert.True(z.OpenRecordset("SELECT * FROM zaloha").EOF)
-                            z.Close()
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       AddPerson(0, "Novak Jan", "0000000000001234")
+                       AddPerson(1, "Kovac Peter", "00000000000056AB")
+                       fake.AddRecord(0, 0, 0, Base.AddMinutes(478))
+                       fake.AddRecord(0, 1, 0, Base.AddMinutes(485))
+                       fake.AddRecord(0, 0, 1, Base.AddMinutes(990))
+                       Harness.Answers.Enqueue(DialogResult.Yes)
+                       f.mnuDataAdd1_Click(f.mnuDataAdd1, EventArgs.Empty)
+                       Assert.Equal(0, fake.Banks(0).Records.Count)
+                       ' The empty hardware-key field got the program's own key.
+                       Assert.Equal(heslo_hard, System.Text.Encoding.GetEncoding(1252).GetString(fake.Key))
+                       Assert.Equal({"0;" & T(478) & ";" & T(990) & ";1;1", "1;" & T(485) & ";" & T(485) & ";2;1"},
+                                    Rows("SELECT PIndex, Time1, Time2, Type, Odchod FROM Peciatky ORDER BY PIndex"))
+                       Dim z = DAODBEngine_definst.OpenDatabase(FileName & ".doch_zaznam.zal", False, False)
+                       Assert.True(z.OpenRecordset("SELECT * FROM zaloha").EOF)
+                       z.Close()
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub SetClockSendsPcTimeAndShowsTerminalTime()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            fake.ClockOffset = TimeSpan.FromDays(-40)
-                            Harness.DialogHandlers("frmakt") = Sub(x) DirectCast(x, frmakt).Command3.PerformClick()
-                            f.mnuaktcas_Click(f.mnuaktcas, EventArgs.Empty)
-                            Assert.True(Math.Abs(fake.ClockOffset.TotalMinutes) < 2, String.Join(" | ", Harness.Messages) & " " & String.Join(" / ", fake.Log))
-                            Assert.Equal(Format(fake.Clock, "H:mm dd.MM.yyyy"), f.lblTime.Text.Trim())
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       fake.ClockOffset = TimeSpan.FromDays(-40)
+                       Harness.DialogHandlers("frmakt") = Sub(x) DirectCast(x, frmakt).Command3.PerformClick()
+                       f.mnuaktcas_Click(f.mnuaktcas, EventArgs.Empty)
+                       Assert.True(Math.Abs(fake.ClockOffset.TotalMinutes) < 2, String.Join(" | ", Harness.Messages) & " " & String.Join(" / ", fake.Log))
+                       Assert.Equal(Format(fake.Clock, "H:mm dd.MM.yyyy"), f.lblTime.Text.Trim())
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub VersionShowsModelAndNumber()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            fake.Version = 302
-                            f.mnuverziapristroja_Click(f.mnuverziapristroja, EventArgs.Empty)
-                            Assert.Contains(Harness.Messages, Function(m) m.EndsWith(": Obtavio Dochádzkomer 2008 - verzia  3. 2"))
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       fake.Version = 302
+                       f.mnuverziapristroja_Click(f.mnuverziapristroja, EventArgs.Empty)
+                       Assert.Contains(Harness.Messages, Function(m) m.EndsWith(": Obtavio Dochádzkomer 2008 - verzia  3. 2"))
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub BellsAreReadAndWrittenInBcd()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            fake.Bells(2, 0) = &H12 : fake.Bells(2, 1) = &H45
-                            Dim shown = ""
-                            Harness.DialogHandlers("frmBudiky") = Sub(x)
-                                                                      Dim b = DirectCast(x, frmBudiky)
-                                                                      shown = b.mebTime(2).Text
-                                                                      b.mebTime(1).Text = "17:59"
-                                                                      b.cmdOk.PerformClick()
-                                                                  End Sub
-                            f.mnuAlarm_Click(f.mnuAlarm, EventArgs.Empty)
-                            Assert.Equal("12:45", shown)
-                            Assert.Equal({&H17, &H59, &H12, &H45}, {fake.Bells(1, 0), fake.Bells(1, 1), fake.Bells(2, 0), fake.Bells(2, 1)})
-                            Assert.Equal({"17:59", "12:45"}, Rows("SELECT Time FROM Budiky").Take(2).Select(Function(r) Format(CDate(r), "HH:mm")))
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       fake.Bells(2, 0) = &H12 : fake.Bells(2, 1) = &H45
+                       Dim shown = ""
+                       Harness.DialogHandlers("frmBudiky") = Sub(x)
+                                                                 Dim b = DirectCast(x, frmBudiky)
+                                                                 shown = b.mebTime(2).Text
+                                                                 b.mebTime(1).Text = "17:59"
+                                                                 b.cmdOk.PerformClick()
+                                                             End Sub
+                       f.mnuAlarm_Click(f.mnuAlarm, EventArgs.Empty)
+                       Assert.Equal("12:45", shown)
+                       Assert.Equal({&H17, &H59, &H12, &H45}, {fake.Bells(1, 0), fake.Bells(1, 1), fake.Bells(2, 0), fake.Bells(2, 1)})
+                       Assert.Equal({"17:59", "12:45"}, Rows("SELECT Time FROM Budiky").Take(2).Select(Function(r) Format(CDate(r), "HH:mm")))
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub DisplayWindowsAreReadAndWritten()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            fake.Display(26, 0) = &H6 : fake.Display(26, 1) = &H30 : fake.Display(26, 2) = &H14 : fake.Display(26, 3) = &H15
-                            Dim shown = ""
-                            Harness.DialogHandlers("frmDisplay") = Sub(x)
-                                                                       Dim d = DirectCast(x, frmDisplay)
-                                                                       shown = d.mebCasOd(126).Text & "-" & d.mebCasDo(126).Text
-                                                                       d.mebCasOd(100).Text = "22:10"
-                                                                       d.mebCasDo(100).Text = "23:50"
-                                                                       d.cmdOk.PerformClick()
-                                                                   End Sub
-                            f.mnuDisplej_Click(f.mnuDisplej, EventArgs.Empty)
-                            Assert.Equal("06:30-14:15", shown)
-                            Assert.Equal(New Byte() {&H22, &H10, &H23, &H50}, Enumerable.Range(0, 4).Select(Function(i) fake.Display(0, i)).ToArray())
-                            Assert.Equal(&H14, fake.Display(26, 2))
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       fake.Display(26, 0) = &H6 : fake.Display(26, 1) = &H30 : fake.Display(26, 2) = &H14 : fake.Display(26, 3) = &H15
+                       Dim shown = ""
+                       Harness.DialogHandlers("frmDisplay") = Sub(x)
+                                                                  Dim d = DirectCast(x, frmDisplay)
+                                                                  shown = d.mebCasOd(126).Text & "-" & d.mebCasDo(126).Text
+                                                                  d.mebCasOd(100).Text = "22:10"
+                                                                  d.mebCasDo(100).Text = "23:50"
+                                                                  d.cmdOk.PerformClick()
+                                                              End Sub
+                       f.mnuDisplej_Click(f.mnuDisplej, EventArgs.Empty)
+                       Assert.Equal("06:30-14:15", shown)
+                       Assert.Equal(New Byte() {&H22, &H10, &H23, &H50}, Enumerable.Range(0, 4).Select(Function(i) fake.Display(0, i)).ToArray())
+                       Assert.Equal(&H14, fake.Display(26, 2))
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub UploadEmployeesErasesTerminalFirst()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            AddPerson(0, "Nováková Jana", "0000000000001234")
-                            AddPerson(1, "Kovac Peter", "00000000000056AB")
-                            fake.SlotAt(0, 7).Name = System.Text.Encoding.ASCII.GetBytes("Stary Jozef     ")
-                            Harness.DialogHandlers("frmposielaniemena") = Sub(x) DirectCast(x, frmposielaniemena).Command2.PerformClick()
-                            f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
-                            Assert.Equal({"Novakova Jana", "0000000000001234", "Kovac Peter", "00000000000056AB", ""},
-                                         {fake.SlotAt(0, 0).NameText, fake.SlotAt(0, 0).CodeText, fake.SlotAt(0, 1).NameText, fake.SlotAt(0, 1).CodeText, fake.SlotAt(0, 7).NameText})
-                            Assert.Equal(100, fake.Banks(0).UsedSlots)
-                            Assert.Empty(Harness.Messages)
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       AddPerson(0, "Nováková Jana", "0000000000001234")
+                       AddPerson(1, "Kovac Peter", "00000000000056AB")
+                       fake.SlotAt(0, 7).Name = System.Text.Encoding.ASCII.GetBytes("Stary Jozef     ")
+                       Harness.DialogHandlers("frmposielaniemena") = Sub(x) DirectCast(x, frmposielaniemena).Command2.PerformClick()
+                       f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
+                       Assert.Equal({"Novakova Jana", "0000000000001234", "Kovac Peter", "00000000000056AB", ""},
+                                    {fake.SlotAt(0, 0).NameText, fake.SlotAt(0, 0).CodeText, fake.SlotAt(0, 1).NameText, fake.SlotAt(0, 1).CodeText, fake.SlotAt(0, 7).NameText})
+                       Assert.Equal(100, fake.Banks(0).UsedSlots)
+                       Assert.Empty(Harness.Messages)
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub UploadRefusedAtEmployeeLimit()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            AddPerson(0, "Novak Jan", "0000000000001234")
-                            AddPerson(1, "Kovac Peter", "00000000000056AB")
-                            pocet_pindex = 2
-                            f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
-                            Assert.Equal(": " & error_1 & " 2 " & error_2, Harness.Messages.Single())
-                            Assert.Empty(fake.Log)
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       AddPerson(0, "Novak Jan", "0000000000001234")
+                       AddPerson(1, "Kovac Peter", "00000000000056AB")
+                       pocet_pindex = 2
+                       f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
+                       Assert.Equal(": " & error_1 & " 2 " & error_2, Harness.Messages.Single())
+                       Assert.Empty(fake.Log)
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub DownloadIntoBackupOnlyKeepsPeciatkyEmpty()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            AddPerson(0, "Novak Jan", "0000000000001234")
-                            fake.AddRecord(0, 0, 0, Base.AddMinutes(478))
-                            fake.AddRecord(0, 0, 27, Base.AddMinutes(990))
-                            Harness.Answers.Enqueue(DialogResult.Yes)
-                            f.mnunacitatdoyalohy_Click(f.mnunacitatdoyalohy, EventArgs.Empty)
-                            Assert.Empty(fake.Banks(0).Records)
-                            Assert.Empty(Rows("SELECT * FROM Peciatky"))
-                            Dim z = DAODBEngine_definst.OpenDatabase(FileName & ".doch_zaznam.zal", False, False)
-                            Dim saved = datadb
-                            datadb = z
-                            ' Code 27 (PV 60 %) is stored as 19 with type_1 = PV60_reprezentovane.
-                            Dim backup = Rows("SELECT pindex, type, date, zonline, type_1 FROM zaloha ORDER BY date")
-                            datadb = saved
-                            z.Close()
-                            Assert.Equal({"0;0;" & T(478) & ";True;0", "0;19;" & T(990) & ";True;" & PV60_reprezentovane}, backup)
-                            Assert.Single(Harness.Messages)
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       AddPerson(0, "Novak Jan", "0000000000001234")
+                       fake.AddRecord(0, 0, 0, Base.AddMinutes(478))
+                       fake.AddRecord(0, 0, 27, Base.AddMinutes(990))
+                       Harness.Answers.Enqueue(DialogResult.Yes)
+                       f.mnunacitatdoyalohy_Click(f.mnunacitatdoyalohy, EventArgs.Empty)
+                       Assert.Empty(fake.Banks(0).Records)
+                       Assert.Empty(Rows("SELECT * FROM Peciatky"))
+                       Dim z = DAODBEngine_definst.OpenDatabase(FileName & ".doch_zaznam.zal", False, False)
+                       Dim saved = datadb
+                       datadb = z
+                       ' Code 27 (PV 60 %) is stored as 19 with type_1 = PV60_reprezentovane.
+                       Dim backup = Rows("SELECT pindex, type, date, zonline, type_1 FROM zaloha ORDER BY date")
+                       datadb = saved
+                       z.Close()
+                       Assert.Equal({"0;0;" & T(478) & ";True;0", "0;19;" & T(990) & ";True;" & PV60_reprezentovane}, backup)
+                       Assert.Single(Harness.Messages)
+                   End Sub)
     End Sub
 
     <Fact>
     Public Sub EraseStampsAndPersonsInTerminal()
-        Harness.Run(Sub()
-                        Dim fake As FakeTerminal.Terminal = Nothing
-                        Dim f = Connect(fake)
-                        Try
-                            fake.AddRecord(0, 3, 0, Base)
-                            fake.SlotAt(0, 3).Name = System.Text.Encoding.ASCII.GetBytes("Stary Jozef     ")
-                            Harness.Answers.Enqueue(DialogResult.Yes)
-                            f.mnuServisDelPec_Click(f.mnuServisDelPec, EventArgs.Empty)
-                            Assert.Empty(fake.Banks(0).Records)
-                            Assert.Equal("Stary Jozef", fake.SlotAt(0, 3).NameText)
-                            Harness.Answers.Enqueue(DialogResult.Yes)
-                            f.mnuServisDelPerson_Click(f.mnuServisDelPerson, EventArgs.Empty)
-                            Assert.Equal("", fake.SlotAt(0, 3).NameText)
-                            Assert.Equal(2, Harness.Messages.Count)
-                        Finally
-                            Disconnect(f, fake)
-                        End Try
-                    End Sub)
+        OnTerminal(Sub(f, fake)
+                       fake.AddRecord(0, 3, 0, Base)
+                       fake.SlotAt(0, 3).Name = System.Text.Encoding.ASCII.GetBytes("Stary Jozef     ")
+                       Harness.Answers.Enqueue(DialogResult.Yes)
+                       f.mnuServisDelPec_Click(f.mnuServisDelPec, EventArgs.Empty)
+                       Assert.Empty(fake.Banks(0).Records)
+                       Assert.Equal("Stary Jozef", fake.SlotAt(0, 3).NameText)
+                       Harness.Answers.Enqueue(DialogResult.Yes)
+                       f.mnuServisDelPerson_Click(f.mnuServisDelPerson, EventArgs.Empty)
+                       Assert.Equal("", fake.SlotAt(0, 3).NameText)
+                       Assert.Equal(2, Harness.Messages.Count)
+                   End Sub)
     End Sub
 
     ''' <summary>
@@ -284,22 +243,16 @@ Public Class TerminalTests
         For Each c In {New With {.Key = "JINYKLUC".PadRight(16), .Passes = False},
                        New With {.Key = "TESTKEY".PadRight(16), .Passes = True},
                        New With {.Key = "------".PadRight(16, "x"c), .Passes = True}}
-            Harness.Run(Sub()
-                            Dim fake As FakeTerminal.Terminal = Nothing
-                            Dim f = Connect(fake)
-                            Try
-                                AddPerson(0, "Novak Jan", "0000000000001234")
-                                fake.Key = System.Text.Encoding.ASCII.GetBytes(c.Key)
-                                fake.AddRecord(0, 0, 0, Base)
-                                Harness.Answers.Enqueue(DialogResult.Yes)
-                                f.mnuDataAdd1_Click(f.mnuDataAdd1, EventArgs.Empty)
-                                Assert.Equal(If(c.Passes, 0, 1), fake.Banks(0).Records.Count)
-                                Assert.Equal(c.Passes, Harness.Messages.All(Function(m) Not m.Contains(neplatnyharkluc)))
-                                Assert.Equal(c.Key, System.Text.Encoding.ASCII.GetString(fake.Key))
-                            Finally
-                                Disconnect(f, fake)
-                            End Try
-                        End Sub)
+            OnTerminal(Sub(f, fake)
+                           AddPerson(0, "Novak Jan", "0000000000001234")
+                           fake.Key = System.Text.Encoding.ASCII.GetBytes(c.Key)
+                           fake.AddRecord(0, 0, 0, Base)
+                           Harness.Answers.Enqueue(DialogResult.Yes)
+                           f.mnuDataAdd1_Click(f.mnuDataAdd1, EventArgs.Empty)
+                           Assert.Equal(If(c.Passes, 0, 1), fake.Banks(0).Records.Count)
+                           Assert.Equal(c.Passes, Harness.Messages.All(Function(m) Not m.Contains(neplatnyharkluc)))
+                           Assert.Equal(c.Key, System.Text.Encoding.ASCII.GetString(fake.Key))
+                       End Sub)
         Next
     End Sub
 
@@ -307,26 +260,20 @@ Public Class TerminalTests
     <Fact>
     Public Sub PresentNowWithOptionalDownload()
         For Each download In {True, False}
-            Harness.Run(Sub()
-                            Dim fake As FakeTerminal.Terminal = Nothing
-                            Dim f = Connect(fake)
-                            Try
-                                AddPerson(0, "Novak Jan", "0000000000001234")
-                                AddPerson(1, "Kovac Peter", "00000000000056AB")
-                                fake.AddRecord(0, 1, 0, Date.Today.AddMinutes(1))
-                                ' The department the view filters on, and the tree built from it.
-                                Dim o = datadb.OpenRecordset("SELECT * FROM Oddelenia")
-                                o.AddNew() : o.Fields(0).Value = 0 : o.Fields(1).Value = "Vyroba" : o.Fields(2).Value = " " : o.Fields(3).Value = "Vyroba" : o.Fields(4).Value = -1 : o.Update() : o.Close()
-                                f.ShowGroups()
-                                Harness.Answers.Enqueue(If(download, DialogResult.Yes, DialogResult.No))
-                                f.mnuPritomny1_Click(f.mnuPritomny1, EventArgs.Empty)
-                                Assert.Equal(If(download, 0, 1), fake.Banks(0).Records.Count)
-                                Assert.Equal(Pritomny_1 & If(download, "1", "0"), f.Label5.Text)
-                                Assert.Single(Harness.Messages)
-                            Finally
-                                Disconnect(f, fake)
-                            End Try
-                        End Sub)
+            OnTerminal(Sub(f, fake)
+                           AddPerson(0, "Novak Jan", "0000000000001234")
+                           AddPerson(1, "Kovac Peter", "00000000000056AB")
+                           fake.AddRecord(0, 1, 0, Date.Today.AddMinutes(1))
+                           ' The department the view filters on, and the tree built from it.
+                           Dim o = datadb.OpenRecordset("SELECT * FROM Oddelenia")
+                           o.AddNew() : o.Fields(0).Value = 0 : o.Fields(1).Value = "Vyroba" : o.Fields(2).Value = " " : o.Fields(3).Value = "Vyroba" : o.Fields(4).Value = -1 : o.Update() : o.Close()
+                           f.ShowGroups()
+                           Harness.Answers.Enqueue(If(download, DialogResult.Yes, DialogResult.No))
+                           f.mnuPritomny1_Click(f.mnuPritomny1, EventArgs.Empty)
+                           Assert.Equal(If(download, 0, 1), fake.Banks(0).Records.Count)
+                           Assert.Equal(Pritomny_1 & If(download, "1", "0"), f.Label5.Text)
+                           Assert.Single(Harness.Messages)
+                       End Sub)
         Next
     End Sub
 End Class
