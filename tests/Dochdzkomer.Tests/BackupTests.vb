@@ -2,22 +2,6 @@ Imports System.Windows.Forms
 Imports Dochádzkomer
 
 Public Class BackupTests
-    ''' <summary>Rows of a query on a database, fields joined by ";".</summary>
-    Private Shared Function Rows(db As DAO.Database, sql As String) As List(Of String)
-        Dim r As New List(Of String)
-        Dim rs = db.OpenRecordset(sql)
-        Do While Not rs.EOF
-            Dim s As New List(Of String)
-            For i = 0 To rs.Fields.Count - 1
-                s.Add(CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))
-            Next
-            r.Add(String.Join(";", s))
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return r
-    End Function
-
     ''' <summary>Puts raw stamps (person, type 0 in / 1 out, time) into zaloha1 of the database's backup file.</summary>
     Private Shared Sub Backup(ParamArray stamps As Object())
         Dim z = DAODBEngine_definst.OpenDatabase(FileName & ".doch_zaznam.zal", False, False)
@@ -60,8 +44,8 @@ Public Class BackupTests
                         Rebuild(f, "6.5.2024", "7.5.2024", {0})
                         ' Adam's bulk stamps of 6.-7.5. are replaced by the backup's pair; 8.5. lies outside the period.
                         Assert.Equal({"1;" & CDate("6.5.2024 06:55") & ";" & CDate("6.5.2024 14:10")},
-                                     Rows(datadb, "SELECT p.Type, p.Time1, p.Time2 FROM Peciatky p, Persons o WHERE p.PIndex = o.PIndex AND TRIM(o.Name) = 'Adam' ORDER BY p.Time1"))
-                        Assert.Equal(2, Rows(datadb, "SELECT p.Type FROM Peciatky p, Persons o WHERE p.PIndex = o.PIndex AND TRIM(o.Name) = 'Beata'").Count)
+                                     Rows("SELECT p.Type, p.Time1, p.Time2 FROM Peciatky p, Persons o WHERE p.PIndex = o.PIndex AND TRIM(o.Name) = 'Adam' ORDER BY p.Time1"))
+                        Assert.Equal(2, Rows("SELECT p.Type FROM Peciatky p, Persons o WHERE p.PIndex = o.PIndex AND TRIM(o.Name) = 'Beata'").Count)
                     End Sub)
     End Sub
 

@@ -15,17 +15,6 @@ Public Class CorrectionTests
         Return f
     End Function
 
-    Private Shared Function Rows(sql As String) As List(Of String)
-        Dim r As New List(Of String)
-        Dim rs = datadb.OpenRecordset(sql)
-        Do While Not rs.EOF
-            r.Add(String.Join(";", Enumerable.Range(0, rs.Fields.Count).Select(Function(i) CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))))
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return r
-    End Function
-
     <Fact>
     Public Sub NewPecEditsADayCancelKeepsStamps()
         Harness.Run(Sub()

@@ -23,21 +23,6 @@ Public Class EmployeeTests2
         Harness.DialogHandlers("frmNastav") = Sub(f) f.BeginInvoke(New Action(AddressOf DirectCast(f, frmNastav).cmdOK.PerformClick))
     End Sub
 
-    Friend Shared Function Rows(sql As String) As List(Of String)
-        Dim r As New List(Of String)
-        Dim rs = datadb.OpenRecordset(sql)
-        Do While Not rs.EOF
-            Dim s As New List(Of String)
-            For i = 0 To rs.Fields.Count - 1
-                s.Add(CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))
-            Next
-            r.Add(String.Join(";", s))
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return r
-    End Function
-
     ''' <summary>A BIO Touch-only file with these employees, added through tbPersons Nový.</summary>
     Friend Shared Function FileWith(ParamArray names As String()) As frmMain
         Dim f = EmployeeTests.BioTouchFile()

@@ -46,7 +46,7 @@ Public Class EmployeeTests3
                         EmployeeTests2.SelectPerson(f, "Kováč Peter")
                         EmployeeTests2.AnswerInputBox("Kováčová Eva")
                         f._tbPersons_Button8.PerformClick()
-                        Assert.Equal({"Kováčová Eva", "Novák Ján"}, EmployeeTests2.Rows("SELECT TRIM(Name) FROM Persons ORDER BY Name").ToArray())
+                        Assert.Equal({"Kováčová Eva", "Novák Ján"}, Rows("SELECT TRIM(Name) FROM Persons ORDER BY Name").ToArray())
                         Assert.Contains("Kováčová Eva", EmployeeTests2.GridNames(f))
                     End Sub)
     End Sub
@@ -84,9 +84,9 @@ Public Class EmployeeTests3
                         Harness.Answers.Enqueue(DialogResult.Yes)
                         f._tbPersons_Button6.PerformClick()
                         Assert.Contains(Harness.Messages, Function(m) m.EndsWith("Vymazany"))
-                        Assert.Equal({"Kováč Peter;1"}, EmployeeTests2.Rows("SELECT TRIM(Name), PIndex FROM Persons").ToArray())
-                        Assert.Equal({"1"}, EmployeeTests2.Rows("SELECT PIndex FROM Peciatky").ToArray())
-                        Assert.Equal({"1"}, EmployeeTests2.Rows("SELECT DISTINCT PIndex FROM Settings").ToArray())
+                        Assert.Equal({"Kováč Peter;1"}, Rows("SELECT TRIM(Name), PIndex FROM Persons").ToArray())
+                        Assert.Equal({"1"}, Rows("SELECT PIndex FROM Peciatky").ToArray())
+                        Assert.Equal({"1"}, Rows("SELECT DISTINCT PIndex FROM Settings").ToArray())
                         Assert.Empty(EmployeeTests2.GridNames(f).Where(Function(n) n <> ""))
                     End Sub)
     End Sub
@@ -107,13 +107,13 @@ Public Class EmployeeTests3
                         EmployeeTests.AnswerPerson("Novák Ján", "0123456789ABCDEF")
                         f._tbPersons_Button2.PerformClick()
                         Assert.Contains(Harness.Messages, Function(m) m.Contains(frmperson_8))
-                        Assert.Empty(EmployeeTests2.Rows("SELECT Name FROM Persons"))
+                        Assert.Empty(Rows("SELECT Name FROM Persons"))
                         ' Back in BIO mode the code is no card and needs no card list.
                         f._mnuBIO_1.PerformClick()
                         EmployeeTests2.AnswerInputBox("Výroba")
                         EmployeeTests.AnswerPerson("Novák Ján", "0123456789ABCDEF")
                         f._tbPersons_Button2.PerformClick()
-                        Assert.Equal({"Novák Ján"}, EmployeeTests2.Rows("SELECT TRIM(Name) FROM Persons").ToArray())
+                        Assert.Equal({"Novák Ján"}, Rows("SELECT TRIM(Name) FROM Persons").ToArray())
                     End Sub)
     End Sub
 
@@ -144,7 +144,7 @@ Public Class EmployeeTests3
                                                   End Sub)
                         f._tbPersons_Button4.PerformClick()
                         Assert.Equal({"", "Sklad", "Výroba"}, columns.ToArray())
-                        Assert.Equal({"Kováč Peter;Výroba", "Novák Ján;Sklad"}, EmployeeTests2.Rows("SELECT TRIM(p.Name), o.Name FROM Persons p, Oddelenia o WHERE p.OIndex = o.OIndex ORDER BY p.Name").ToArray())
+                        Assert.Equal({"Kováč Peter;Výroba", "Novák Ján;Sklad"}, Rows("SELECT TRIM(p.Name), o.Name FROM Persons p, Oddelenia o WHERE p.OIndex = o.OIndex ORDER BY p.Name").ToArray())
                     End Sub)
     End Sub
 
@@ -180,7 +180,7 @@ Public Class EmployeeTests3
                                                                                              End Sub))
                         f.mnuNast_Click(f.mnunast, EventArgs.Empty)
                         Assert.Equal("31.12. Silvester", listed)
-                        Assert.Equal({"31.12.2000;Silvester"}, EmployeeTests2.Rows("SELECT den, popis FROM ddpd").ToArray())
+                        Assert.Equal({"31.12.2000;Silvester"}, Rows("SELECT den, popis FROM ddpd").ToArray())
                     End Sub)
     End Sub
 
@@ -201,13 +201,13 @@ Public Class EmployeeTests3
                         f._tbPersons_Button6.PerformClick()
                         EmployeeTests2.AnswerPerson("Kováč Peter")
                         f._tbPersons_Button2.PerformClick()
-                        Assert.Equal({"Kováč Peter;0", "Novák Ján;5000"}, EmployeeTests2.Rows("SELECT TRIM(Name), PIndex FROM Persons ORDER BY Name").ToArray())
-                        Assert.Equal({"5000"}, EmployeeTests2.Rows("SELECT PIndex FROM Peciatky").ToArray())
+                        Assert.Equal({"Kováč Peter;0", "Novák Ján;5000"}, Rows("SELECT TRIM(Name), PIndex FROM Persons ORDER BY Name").ToArray())
+                        Assert.Equal({"5000"}, Rows("SELECT PIndex FROM Peciatky").ToArray())
                         f._mnuDBase_3.PerformClick()
                         EmployeeTests2.SelectPerson(f, "Novák Ján")
                         EmployeeTests2.AnswerPerson()
                         f.mnuPresun_zam_Click(f.mnuPresun_zam, EventArgs.Empty)
-                        Assert.Equal(EmployeeTests2.Rows("SELECT PIndex FROM Persons WHERE TRIM(Name) = 'Novák Ján'"), EmployeeTests2.Rows("SELECT PIndex FROM Peciatky"))
+                        Assert.Equal(Rows("SELECT PIndex FROM Persons WHERE TRIM(Name) = 'Novák Ján'"), Rows("SELECT PIndex FROM Peciatky"))
                     End Sub)
     End Sub
 End Class

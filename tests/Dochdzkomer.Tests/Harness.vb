@@ -160,6 +160,22 @@ Friend Module Harness
         target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.IgnoreCase).SetValue(target, value)
     End Sub
 
+    ''' <summary>Rows of a query on the open database, fields joined by ";".</summary>
+    Public Function Rows(sql As String) As List(Of String)
+        Dim r As New List(Of String)
+        Dim rs = datadb.OpenRecordset(sql)
+        Do While Not rs.EOF
+            Dim s As New List(Of String)
+            For i = 0 To rs.Fields.Count - 1
+                s.Add(CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))
+            Next
+            r.Add(String.Join(";", s))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return r
+    End Function
+
     ''' <summary>Answers the next file dialog of the program with this path.</summary>
     Public Sub AnswerFileDialog(dialog As FileDialog, path As String)
         DialogHandlers("DialogForm") = Sub(f)

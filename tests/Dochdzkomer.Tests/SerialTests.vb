@@ -41,7 +41,7 @@ Public Class SerialTests
                                 f.mnuDataAdd1_Click(f.mnuDataAdd1, EventArgs.Empty)
                                 Assert.Empty(fake.Banks(0).Records)
                                 Assert.Equal({"0;" & CStr(Base.AddMinutes(478)) & ";" & CStr(Base.AddMinutes(990))},
-                                             TerminalTests.Rows("SELECT PIndex, Time1, Time2 FROM Peciatky"))
+                                             Rows("SELECT PIndex, Time1, Time2 FROM Peciatky"))
                                 Assert.False(cakaj_Serialport)
                             Finally
                                 f.mscserial.portopen = False

@@ -2,21 +2,6 @@ Imports System.Windows.Forms
 Imports Dochádzkomer
 
 Public Class SettingsTests
-    Private Shared Function Rows(sql As String) As List(Of String)
-        Dim r As New List(Of String)
-        Dim rs = datadb.OpenRecordset(sql)
-        Do While Not rs.EOF
-            Dim s As New List(Of String)
-            For i = 0 To rs.Fields.Count - 1
-                s.Add(CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))
-            Next
-            r.Add(String.Join(";", s))
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return r
-    End Function
-
     ''' <summary>Answers the next Frmoddelenie: name, number and (optionally) the parent department.</summary>
     Friend Shared Sub AnswerDepartment(name As String, number As String, Optional parent As String = Nothing)
         Harness.DialogHandlers("Frmoddelenie") = Sub(f)

@@ -44,15 +44,15 @@ Public Class TerminalTests
                     End Sub)
     End Sub
 
-    ''' <summary>An employee with default settings (DAO insert as the employee form stores it).</summary>
-    Friend Shared Sub AddPerson(pindex As Integer, name As String, code As String)
+    ''' <summary>An employee of the department (0 unless given) with default settings (DAO insert as the employee form stores it).</summary>
+    Friend Shared Sub AddPerson(pindex As Integer, name As String, code As String, Optional department As Integer = 0)
         Dim rs = datadb.OpenRecordset("SELECT * FROM Persons")
         rs.AddNew()
         rs.Fields("Name").Value = name
         rs.Fields("Kode").Value = code
         rs.Fields("PIndex").Value = pindex
         rs.Fields("State").Value = 1
-        rs.Fields("OIndex").Value = 0
+        rs.Fields("OIndex").Value = department
         rs.Fields("Name1").Value = name
         rs.Fields("Birth").Value = #1/1/1980#
         rs.Fields("StartDate").Value = #1/1/2020#
@@ -71,21 +71,6 @@ Public Class TerminalTests
         rs.Close()
         default_settings(pindex, #1/1/1900#, #1/1/2999#)
     End Sub
-
-    Friend Shared Function Rows(sql As String) As List(Of String)
-        Dim r As New List(Of String)
-        Dim rs = datadb.OpenRecordset(sql)
-        Do While Not rs.EOF
-            Dim s As New List(Of String)
-            For i = 0 To rs.Fields.Count - 1
-                s.Add(CStr(If(IsDBNull(rs.Fields(i).Value), "", rs.Fields(i).Value)))
-            Next
-            r.Add(String.Join(";", s))
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return r
-    End Function
 
     Private Shared Function T(minutes As Integer) As String
         Return CStr(Base.AddMinutes(minutes))
