@@ -92,18 +92,7 @@ Public Class BackupTests
                         BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
                         PamCodes(f, Sub(v) EnterCodes(v, "HODINY"))
                         Dim dir = Harness.NewFolder()
-                        Harness.DialogHandlers("Frmexport") = Sub(x)
-                                                                   Dim v = DirectCast(x, Frmexport)
-                                                                   v.BeginInvoke(Sub()
-                                                                                     Try
-                                                                                         Harness.AnswerFileDialog(v.CommonDialog1Save, Path.Combine(dir, "pam.dbf").Replace("/", "\"))
-                                                                                         If v.Command6.Visible Then v.Command6.PerformClick() Else Harness.CallPrivate(v, "Command6_Click", v.Command6, EventArgs.Empty)
-                                                                                     Finally
-                                                                                         v.Close()
-                                                                                     End Try
-                                                                                 End Sub)
-                                                               End Sub
-                        f.mnuexport_Click(f.mnuexport, EventArgs.Empty)
+                        ExportTests2.Export(f, "Command6", Path.Combine(dir, "pam.dbf"))
                         Dim rows = ExportTests2.ReadDbf(Path.Combine(dir, "pam.dbf"))
                         Assert.Empty(Harness.Messages.Skip(1))
                         Assert.Equal("OSCIS|KOD|HODINY", rows(0))

@@ -4,7 +4,7 @@ Imports Dochádzkomer
 
 Public Class ExportTests2
     ''' <summary>Runs Súbor → Export…, answers the save dialog with the file and clicks the button (all people checked, or nobody).</summary>
-    Private Shared Sub Export(f As frmMain, button As String, file As String, Optional nobody As Boolean = False)
+    Friend Shared Sub Export(f As frmMain, button As String, file As String, Optional nobody As Boolean = False)
         Harness.DialogHandlers("Frmexport") = Sub(x)
                                                    Dim v = DirectCast(x, Frmexport)
                                                    v.BeginInvoke(Sub()

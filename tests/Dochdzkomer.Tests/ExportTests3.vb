@@ -21,28 +21,12 @@ Public Class ExportTests3
         Return f
     End Function
 
-    ''' <summary>Runs Súbor → Export… with everybody checked, answers the save dialog with the file and clicks the PaM button.</summary>
-    Private Shared Sub Export(f As frmMain, button As String, file As String)
-        Harness.DialogHandlers("Frmexport") = Sub(x)
-                                                   Dim v = DirectCast(x, Frmexport)
-                                                   v.BeginInvoke(Sub()
-                                                                     Try
-                                                                         Harness.AnswerFileDialog(v.CommonDialog2Save, file.Replace("/", "\"))
-                                                                         DirectCast(CallByName(v, button, CallType.Get), Button).PerformClick()
-                                                                     Finally
-                                                                         v.Close()
-                                                                     End Try
-                                                                 End Sub)
-                                               End Sub
-        f.mnuexport_Click(f.mnuexport, EventArgs.Empty)
-    End Sub
-
     <Fact>
     Public Sub PamTxtExportWritesTheHeaderAndALinePerPerson()
         Harness.Run(Sub()
                         Dim f = ThreePeople(False, True)
                         Dim file = Path.Combine(Harness.NewFolder(), "pam.txt")
-                        Export(f, "Command8", file)
+                        ExportTests2.Export(f, "Command8", file)
                         ' OSCIS and KOD left-aligned text (10 and 5), HODINY a number right-aligned to 10 with 2 decimals.
                         Assert.Equal({"OSCIS     KOD      HODINY", "11        D01       15,00", "22        D01        4,00", "33        D01       22,50"},
                                      IO.File.ReadAllLines(file, Encoding.GetEncoding(1250)))
@@ -56,7 +40,7 @@ Public Class ExportTests3
             Harness.Run(Sub()
                             Dim f = ThreePeople(byDays, False)
                             Dim file = Path.Combine(Harness.NewFolder(), "pam.dbf")
-                            Export(f, "Command6", file)
+                            ExportTests2.Export(f, "Command6", file)
                             ' Not by days, all but the last person go through the summary rows (zapis2); by days, each
                             ' person's change since the last row (zapis3).
                             Assert.Equal({"OSCIS|KOD|HODINY", "11|D01|15.00", "22|D01|4.00", "33|D01|22.50"}, ExportTests2.ReadDbf(file))

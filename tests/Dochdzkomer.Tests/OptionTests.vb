@@ -3,26 +3,10 @@ Imports Dochádzkomer
 
 ''' <summary>Jobs 54-57, 48, 59: program and view options, language, correction log, reader names, help.</summary>
 Public Class OptionTests
-    Private Shared ReadOnly Property Ini As String
-        Get
-            Return Path.Combine(Harness.ProgramDir, "doch.ini")
-        End Get
-    End Property
-
-    ''' <summary>Runs the test with the program folder's doch.ini put back as it was afterwards.</summary>
-    Private Shared Sub KeepIni(test As Action)
-        Dim before = If(File.Exists(Ini), File.ReadAllBytes(Ini), Nothing)
-        Try
-            test()
-        Finally
-            If before Is Nothing Then File.Delete(Ini) Else File.WriteAllBytes(Ini, before)
-        End Try
-    End Sub
-
     ''' <summary>Koniec (doch.ini written), then a new start that reads it and stops at the licence.</summary>
     Private Shared Function QuitAndStart(f As frmMain) As String
         f.mnuQuit_Click(f.mnuQuit, EventArgs.Empty)
-        Dim text = File.ReadAllText(Ini)
+        Dim text = File.ReadAllText(StartTests.Ini)
         Harness.Messages.Clear()
         Spustenie.Main()
         Return text
@@ -30,44 +14,44 @@ Public Class OptionTests
 
     <Fact>
     Public Sub ViewOptionsShowInGridsAndComeBackAtNextStart()
-        KeepIni(Sub()
-                    Harness.Run(Sub()
-                                    Dim f = ViewTests.NewDatabaseWithEmployee()
-                                    ViewTests.Stamps(Today.AddHours(7), Today.AddHours(15.5))
-                                    f.mnuDataNow_Click(f.mnuDataNow, EventArgs.Empty)
-                                    Assert.Contains("|7,5|", ViewTests.RowText(f.dbgDoch, 1))
-                                    f.frmhodiny_Click(f.frmhodiny(1), EventArgs.Empty)
-                                    Assert.True(f.frmhodiny(1).Checked)
-                                    Assert.False(f.frmhodiny(0).Checked)
-                                    Assert.Contains("|7:30|", ViewTests.RowText(f.dbgDoch, 1))
-                                    ' Columns of the employee grid.
-                                    Dim cols = f.dbgPersons.Cols
-                                    f.mnuViewCell_Click(f.mnuViewCell(2), EventArgs.Empty)
-                                    Assert.False(ViewCell(2))
-                                    Assert.Equal(cols - 1, f.dbgPersons.Cols)
-                                    f.mnuTyzden_Click(f.mnuTyzden, EventArgs.Empty)
-                                    Assert.True(f.mnuTyzden.Checked)
-                                    Assert.False(f.mnuMesiac.Checked)
-                                    ' V dochádzke…: untick "Nadčas" (frmzobrazsumar(8)) and tick "DDPP" (9).
-                                    frmzobrazsumar(8) = 1 : frmzobrazsumar(9) = 0
-                                    Harness.DialogHandlers("Frmzobrazprip") = Sub(x) x.BeginInvoke(New Action(Sub()
-                                                                                                                  Dim z = DirectCast(x, Frmzobrazprip)
-                                                                                                                  z.List1.SetItemChecked(8, False)
-                                                                                                                  z.List1.SetItemChecked(9, True)
-                                                                                                                  z.cmdOK.PerformClick()
-                                                                                                              End Sub))
-                                    f.mnuzobraysumar_Click(f.mnuzobraysumar, EventArgs.Empty)
-                                    Assert.Equal(0S, frmzobrazsumar(8))
-                                    Assert.Equal(-1S, frmzobrazsumar(9))
-                                    Dim text = QuitAndStart(f)
-                                    Assert.Contains("Hodiny         =1" & vbCrLf, text)
-                                    Assert.Contains("VisControl3    = 0" & vbCrLf, text)
-                                    Assert.Contains("ViewCell2      = 0" & vbCrLf, text)
-                                    Assert.False(ViewCell(2))
-                                    Assert.Equal(0S, frmzobrazsumar(8))
-                                    Assert.Equal(-1S, frmzobrazsumar(9))
-                                End Sub)
-                End Sub)
+        StartTests.KeepIni(Sub()
+                               Harness.Run(Sub()
+                                               Dim f = ViewTests.NewDatabaseWithEmployee()
+                                               ViewTests.Stamps(Today.AddHours(7), Today.AddHours(15.5))
+                                               f.mnuDataNow_Click(f.mnuDataNow, EventArgs.Empty)
+                                               Assert.Contains("|7,5|", ViewTests.RowText(f.dbgDoch, 1))
+                                               f.frmhodiny_Click(f.frmhodiny(1), EventArgs.Empty)
+                                               Assert.True(f.frmhodiny(1).Checked)
+                                               Assert.False(f.frmhodiny(0).Checked)
+                                               Assert.Contains("|7:30|", ViewTests.RowText(f.dbgDoch, 1))
+                                               ' Columns of the employee grid.
+                                               Dim cols = f.dbgPersons.Cols
+                                               f.mnuViewCell_Click(f.mnuViewCell(2), EventArgs.Empty)
+                                               Assert.False(ViewCell(2))
+                                               Assert.Equal(cols - 1, f.dbgPersons.Cols)
+                                               f.mnuTyzden_Click(f.mnuTyzden, EventArgs.Empty)
+                                               Assert.True(f.mnuTyzden.Checked)
+                                               Assert.False(f.mnuMesiac.Checked)
+                                               ' V dochádzke…: untick "Nadčas" (frmzobrazsumar(8)) and tick "DDPP" (9).
+                                               frmzobrazsumar(8) = 1 : frmzobrazsumar(9) = 0
+                                               Harness.DialogHandlers("Frmzobrazprip") = Sub(x) x.BeginInvoke(New Action(Sub()
+                                                                                                                             Dim z = DirectCast(x, Frmzobrazprip)
+                                                                                                                             z.List1.SetItemChecked(8, False)
+                                                                                                                             z.List1.SetItemChecked(9, True)
+                                                                                                                             z.cmdOK.PerformClick()
+                                                                                                                         End Sub))
+                                               f.mnuzobraysumar_Click(f.mnuzobraysumar, EventArgs.Empty)
+                                               Assert.Equal(0S, frmzobrazsumar(8))
+                                               Assert.Equal(-1S, frmzobrazsumar(9))
+                                               Dim text = QuitAndStart(f)
+                                               Assert.Contains("Hodiny         =1" & vbCrLf, text)
+                                               Assert.Contains("VisControl3    = 0" & vbCrLf, text)
+                                               Assert.Contains("ViewCell2      = 0" & vbCrLf, text)
+                                               Assert.False(ViewCell(2))
+                                               Assert.Equal(0S, frmzobrazsumar(8))
+                                               Assert.Equal(-1S, frmzobrazsumar(9))
+                                           End Sub)
+                           End Sub)
     End Sub
     <Fact>
     Public Sub CorrectionLogListsSavedAndUnsavedRowsAndRightsStickInPristup()
@@ -144,53 +128,53 @@ Public Class OptionTests
 
     <Fact>
     Public Sub ProgramOptionsWrittenAtExitAndReadAtNextStart()
-        KeepIni(Sub()
-                    Harness.Run(Sub()
-                                    Dim f = Harness.NewDatabaseFile()
-                                    ' Zobrazovať mená a kódy: pristup row 4 of the file.
-                                    f.mnuzobrazovat_Click(f.mnuzobrazovat, EventArgs.Empty)
-                                    Dim rs = datadb.OpenRecordset("SELECT * FROM pristup")
-                                    rs.MoveNext() : rs.MoveNext() : rs.MoveNext()
-                                    Assert.Equal(If(f.mnuzobrazovat.Checked, "ano", "nie"), Trim(CStr(rs.Fields(0).Value)))
-                                    rs.Close()
-                                    Dim was = f.mnuLastfile.Checked
-                                    f.mnuLastfile_Click(f.mnuLastfile, EventArgs.Empty)
-                                    Assert.NotEqual(was, f.mnuLastfile.Checked)
-                                    Trvale = True : zvuk = False
-                                    Dim text = QuitAndStart(f)
-                                    Assert.Contains("OpenLastFile   =" & If(was, "-1", "0") & vbCrLf, text)
-                                    Assert.Contains("Trvale         =0" & vbCrLf, text)
-                                    Assert.Contains("Zvuk           =1" & vbCrLf, text)
-                                    Assert.True(Trvale)
-                                    Assert.False(zvuk)
-                                    Assert.Equal(Not was, Global.Dochádzkomer.My.MyProject.Forms.m_frmMain.mnuLastfile.Checked)
-                                End Sub)
-                End Sub)
+        StartTests.KeepIni(Sub()
+                               Harness.Run(Sub()
+                                               Dim f = Harness.NewDatabaseFile()
+                                               ' Zobrazovať mená a kódy: pristup row 4 of the file.
+                                               f.mnuzobrazovat_Click(f.mnuzobrazovat, EventArgs.Empty)
+                                               Dim rs = datadb.OpenRecordset("SELECT * FROM pristup")
+                                               rs.MoveNext() : rs.MoveNext() : rs.MoveNext()
+                                               Assert.Equal(If(f.mnuzobrazovat.Checked, "ano", "nie"), Trim(CStr(rs.Fields(0).Value)))
+                                               rs.Close()
+                                               Dim was = f.mnuLastfile.Checked
+                                               f.mnuLastfile_Click(f.mnuLastfile, EventArgs.Empty)
+                                               Assert.NotEqual(was, f.mnuLastfile.Checked)
+                                               Trvale = True : zvuk = False
+                                               Dim text = QuitAndStart(f)
+                                               Assert.Contains("OpenLastFile   =" & If(was, "-1", "0") & vbCrLf, text)
+                                               Assert.Contains("Trvale         =0" & vbCrLf, text)
+                                               Assert.Contains("Zvuk           =1" & vbCrLf, text)
+                                               Assert.True(Trvale)
+                                               Assert.False(zvuk)
+                                               Assert.Equal(Not was, Global.Dochádzkomer.My.MyProject.Forms.m_frmMain.mnuLastfile.Checked)
+                                           End Sub)
+                           End Sub)
     End Sub
 
     <Fact>
     Public Sub ReaderNamesGoToDochIniAndBack()
-        KeepIni(Sub()
-                    Harness.Run(Sub()
-                                    Dim f = Harness.NewDatabaseFile()
-                                    frmcitackypocet = 1 : nazovcit(1) = "Brána" : nazovcit(2) = ""
-                                    Harness.DialogHandlers("Frmcitacky") = Sub(x) x.BeginInvoke(New Action(Sub()
-                                                                                                              Dim c = DirectCast(x, Frmcitacky)
-                                                                                                              c.Command1.PerformClick()
-                                                                                                              c.Controls.Find("text1obj2", True).Single().Text = "Vrátnica"
-                                                                                                              c.Command3.PerformClick()
-                                                                                                          End Sub))
-                                    f.mnunazvycit_Click(f.mnunazvycit, EventArgs.Empty)
-                                    Assert.Equal(2S, frmcitackypocet)
-                                    Dim text = QuitAndStart(f)
-                                    Assert.Contains("pocetcitaciek  =2" & vbCrLf, text)
-                                    frmcitackypocet = 0 : nazovcit(1) = "" : nazovcit(2) = ""
-                                    Harness.Messages.Clear()
-                                    Spustenie.Main()
-                                    Assert.Equal(2S, frmcitackypocet)
-                                    Assert.Equal({"Brána", "Vrátnica"}, {nazovcit(1), nazovcit(2)})
-                                End Sub)
-                End Sub)
+        StartTests.KeepIni(Sub()
+                               Harness.Run(Sub()
+                                               Dim f = Harness.NewDatabaseFile()
+                                               frmcitackypocet = 1 : nazovcit(1) = "Brána" : nazovcit(2) = ""
+                                               Harness.DialogHandlers("Frmcitacky") = Sub(x) x.BeginInvoke(New Action(Sub()
+                                                                                                                         Dim c = DirectCast(x, Frmcitacky)
+                                                                                                                         c.Command1.PerformClick()
+                                                                                                                         c.Controls.Find("text1obj2", True).Single().Text = "Vrátnica"
+                                                                                                                         c.Command3.PerformClick()
+                                                                                                                     End Sub))
+                                               f.mnunazvycit_Click(f.mnunazvycit, EventArgs.Empty)
+                                               Assert.Equal(2S, frmcitackypocet)
+                                               Dim text = QuitAndStart(f)
+                                               Assert.Contains("pocetcitaciek  =2" & vbCrLf, text)
+                                               frmcitackypocet = 0 : nazovcit(1) = "" : nazovcit(2) = ""
+                                               Harness.Messages.Clear()
+                                               Spustenie.Main()
+                                               Assert.Equal(2S, frmcitackypocet)
+                                               Assert.Equal({"Brána", "Vrátnica"}, {nazovcit(1), nazovcit(2)})
+                                           End Sub)
+                           End Sub)
     End Sub
 
     <Fact>

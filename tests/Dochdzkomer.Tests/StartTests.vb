@@ -3,14 +3,14 @@ Imports Dochádzkomer
 
 ''' <summary>Jobs 1 (start), 2 (log in) and 60 (exit, doch.ini written back).</summary>
 Public Class StartTests
-    Private Shared ReadOnly Property Ini As String
+    Friend Shared ReadOnly Property Ini As String
         Get
             Return Path.Combine(Harness.ProgramDir, "doch.ini")
         End Get
     End Property
 
     ''' <summary>Runs the test with the program folder's doch.ini put back as it was afterwards.</summary>
-    Private Shared Sub KeepIni(test As Action)
+    Friend Shared Sub KeepIni(test As Action)
         Dim before = If(File.Exists(Ini), File.ReadAllBytes(Ini), Nothing)
         Try
             test()
