@@ -265,11 +265,11 @@ L0:
                     If chkDniDennyPracCas(DatePart(DateInterval.Weekday, di, FirstDayOfWeek.Monday, FirstWeekOfYear.Jan1) - 1).CheckState = System.Windows.Forms.CheckState.Checked Then
 
                         ' Selections below 4 write two stamps per chosen day: an arrival of type
-                        ' 2*selection at text3, then a departure of type 1 at text4.
+                        ' 2*(selection-1) at text3, then a departure of type 1 at text4.
                         If combo1_SelectedIndex < 4 Then
                             zaznam(zindex).pindex = peciatky.Fields(9).Value
                             zaznam(zindex).time = di & " " & text3.Text
-                            zaznam(zindex).Type = 2 * combo1_SelectedIndex
+                            zaznam(zindex).Type = 2 * (combo1_SelectedIndex - 1)
                             zindex = zindex + 1
                             zaznam(zindex).pindex = peciatky.Fields(9).Value
                             zaznam(zindex).time = di & " " & text4.Text
@@ -341,7 +341,7 @@ L0:
         s = preved_pov(pocet1.Text)
 
         rs3 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & pindex & " AND DateValue(date) = DateValue('" & datum & "') ORDER BY Time1")
-        If rs3.EOF Or rs3.BOF = False Then rs3.MoveFirst()
+        If Not (rs3.EOF Or rs3.BOF) Then rs3.MoveFirst()
 
 
         rs3.AddNew()
@@ -444,8 +444,8 @@ L0:
         Next
 
         ' If a worked shift exists that day (nonzero Hodinyspolu, nonzero type, smena < 4) and
-        ' rs4's row has smena 11, field 18 is copied into field 22. Otherwise field 22 is
-        ' corrected by ts, but only when hours are nonzero.
+        ' rs4's row has smena 11, field 18 is copied into field 22. Otherwise field 22 of the new
+        ' row (added rows stand last) is corrected by ts, but only when hours are nonzero.
         rs3.FindLast("Hodinyspolu<>0 and type<>0 and smena<4")
         If rs3.NoMatch = False And rs4 IsNot Nothing Then
 
@@ -457,6 +457,7 @@ L0:
             End If
         Else
             If s <> 0 Then
+                rs3.MoveLast()
                 rs3.Edit()
                 rs3.Fields(22).Value = rs3.Fields(22).Value - ts
                 rs3.Update()

@@ -14,9 +14,11 @@ Public Class BulkTests
     End Function
 
     ''' <summary>Runs Úpravy → Vlož záznamy: period, times, weekdays Mon..Sun as given, people checked by position.</summary>
-    Friend Shared Sub Insert(f As frmMain, od As String, doo As String, t1 As String, t2 As String, days As String, people As Integer())
+    Friend Shared Sub Insert(f As frmMain, od As String, doo As String, t1 As String, t2 As String, days As String, people As Integer(), Optional absence As String = Nothing, Optional hours As String = "")
         Harness.DialogHandlers("frmVloz") = Sub(x)
                                                  Dim v = DirectCast(x, frmVloz)
+                                                 ' An absence is picked from the combo's list, which then takes hours instead of times.
+                                                 If absence IsNot Nothing Then v.combo1.nast_text = absence : v.pocet1.Text = hours
                                                  v.Text1.Text = od : v.Text2.Text = doo
                                                  v.text3.Text = t1 : v.text4.Text = t2
                                                  For i = 0 To 6
@@ -59,10 +61,10 @@ Public Class BulkTests
                         Dim f = ExportTests.TwoPeople()
                         Insert(f, "6.5.2024", "8.5.2024", "22:00", "06:00", "1111111", {0, 1})
                         ' An arrival after the departure is a night shift: it ends the next day.
-                        Assert.Equal({"1 06.05.2024 22:00-06:00 2", "1 07.05.2024 22:00-06:00 2", "1 08.05.2024 22:00-06:00 2"}, Stamps("Adam"))
+                        Assert.Equal({"1 06.05.2024 22:00-06:00 1", "1 07.05.2024 22:00-06:00 1", "1 08.05.2024 22:00-06:00 1"}, Stamps("Adam"))
                         Delete(f, "7.5.2024", "8.5.2024", {0})
                         Assert.Contains("Údaje vymazané", String.Join(" | ", Harness.Messages))
-                        Assert.Equal({"1 06.05.2024 22:00-06:00 2"}, Stamps("Adam"))
+                        Assert.Equal({"1 06.05.2024 22:00-06:00 1"}, Stamps("Adam"))
                         Assert.Equal(3, Stamps("Beata").Count)
                     End Sub)
     End Sub
@@ -89,7 +91,28 @@ Public Class BulkTests
                         Insert(f, "6.5.2024", "12.5.2024", "07:00", "15:30", "1010100", {1})
                         Assert.Contains("Údaje vložené", String.Join(" | ", Harness.Messages))
                         Assert.Empty(Stamps("Adam"))
-                        Assert.Equal({"1 06.05.2024 07:00-15:30 2", "1 08.05.2024 07:00-15:30 2", "1 10.05.2024 07:00-15:30 2"}, Stamps("Beata"))
+                        Assert.Equal({"1 06.05.2024 07:00-15:30 1", "1 08.05.2024 07:00-15:30 1", "1 10.05.2024 07:00-15:30 1"}, Stamps("Beata"))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BulkInsertOfTheFirstShiftCountsItByTheFirstShiftsSettings()
+        Harness.Run(Sub()
+                        Dim f = ExportTests.TwoPeople()
+                        Insert(f, "6.5.2024", "8.5.2024", "07:00", "15:30", "1110000", {0, 1})
+                        ' Smena, hours of the 1st shift, hours in all, late arrival: Monday to Wednesday for both.
+                        Assert.Equal(Enumerable.Repeat("1;8;8;0", 6), Harness.Rows("SELECT Smena, [1smena], HodinySpolu, OnesPrichod FROM Peciatky"))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BulkInsertOfAnAbsenceOnDaysWithoutStampsStoresItsHours()
+        Harness.Run(Sub()
+                        Dim f = ExportTests.TwoPeople()
+                        Insert(f, "6.5.2024", "7.5.2024", "00:00", "00:00", "1111111", {0, 1}, tabodchod(6), "8")
+                        Assert.Contains("Údaje vložené", String.Join(" | ", Harness.Messages))
+                        ' One row a day and person, the 8 hours in the holiday's field (PS).
+                        Assert.Equal({"0;06.05.2024;4;8", "0;07.05.2024;4;8", "1;06.05.2024;4;8", "1;07.05.2024;4;8"}, Harness.Rows("SELECT PIndex, Time1, Smena, PS FROM Peciatky ORDER BY PIndex, Time1"))
                     End Sub)
     End Sub
 End Class
