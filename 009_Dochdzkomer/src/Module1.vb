@@ -245,7 +245,7 @@ DerrChybaKonverzie:
     '
     ' Zapise nazov otvaraneho suboru do zoznamu
     '
-    Private Sub WriteRecentFiles(ByRef OpenFileName As Object)
+    Private Sub WriteRecentFiles(ByVal OpenFileName As Object)
         Dim I As Short
         Dim J As Short
         '

@@ -178,6 +178,7 @@ err_handler:
         mnuPrenos_odpr_casu.Enabled = True
         mnunazvycit.Enabled = True
         NewDatabase()
+        If FileName = "" Then Exit Sub
         uprav_combo1_combo2_combo4(combo1, UserControl11, combo4)
         FileControls = True
         iba_na_citanie = True

@@ -69,6 +69,37 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub RecentFileKeepsTheOtherEntriesInOrder()
+        Harness.Run(Sub()
+                        Dim first = SavedDatabase()
+                        Dim second = SavedDatabase()
+                        Dim f = Harness.BehindLicence()
+                        For Each name In {first, second}
+                            Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                            f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Next
+                        f.mnuRecent_Click(f.mnuRecent(1), EventArgs.Empty)
+                        Assert.Equal(first, FileName)
+                        Assert.Equal({first, second, "", ""}, recentfiles.Select(Function(s) If(s, "")))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CancelledNewLeavesNoFileOpen()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        ' First with a file open, then with none.
+                        For k = 1 To 2
+                            Harness.DialogHandlers("DialogForm") = Sub(d) d.CancelButton.PerformClick()
+                            f.mnuNew_Click(f.mnuNew, EventArgs.Empty)
+                            Assert.Equal("", If(FileName, ""))
+                            Assert.DoesNotContain("[", f.Text)
+                        Next
+                        Assert.Empty(Harness.Messages)
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OpenRefusedWhenEveryComputerSlotIsTaken()
         Harness.Run(Sub()
                         Dim name = SavedDatabase()
