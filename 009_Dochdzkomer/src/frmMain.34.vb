@@ -159,6 +159,7 @@ Partial Class frmMain
 
         ' Capacity is counted over active (State = 1) rows only. Once full, nothing is saved and
         ' False is returned.
+        If Not p.EOF Then p.MoveLast()
         If p.RecordCount >= pocet_pindex Then
             p.Close()
             msgbox1(error_1 & " " & pocet_pindex & " " & error_2, MsgBoxStyle.OkOnly)

@@ -122,4 +122,23 @@ Public Class EmployeeTests
                         Harness.DialogHandlers.Remove("frmNastav")
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub NewEmployeeRefusedAtLicensedCount()
+        Harness.Run(Sub()
+                        Dim f = BioTouchFile()
+                        ExportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Adam", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
+                        pocet_pindex = 2
+                        Harness.Messages.Clear()
+                        AnswerPerson("Cyril")
+                        f._tbPersons_Button2.PerformClick()
+                        Assert.Contains(Harness.Messages, Function(m) m.Contains(error_1 & " 2 " & error_2))
+                        Harness.Messages.Clear()
+                        ExportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Dusan", "0000000000000D04", "1"})})
+                        Assert.Contains(Harness.Messages, Function(m) m.Contains(error_1 & " 2 " & error_2))
+                        pocet_pindex = 100
+                        Assert.Equal(2, Count("SELECT count(*) FROM Persons"))
+                        Harness.DialogHandlers.Remove("frmNastav")
+                    End Sub)
+    End Sub
 End Class
