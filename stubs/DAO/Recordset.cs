@@ -48,9 +48,9 @@ namespace DAO
 
         void LoadDbf()
         {
-            var m = Regex.Match(jetSql, @"\bfrom\s+\[?([^\]\s;]+)\]?", RegexOptions.IgnoreCase);
+            var m = Regex.Match(jetSql, @"\bfrom\s+(?:\[([^\]]+)\]|([^\s;]+))", RegexOptions.IgnoreCase);
             if (!m.Success) throw new DAOException("Syntax error in FROM clause.");
-            table = m.Groups[1].Value;
+            table = m.Groups[1].Success ? m.Groups[1].Value : m.Groups[2].Value;   // a bracketed name is taken whole, spaces too
             string path = Dbf.PathOf(db.DbfFolder, table);
             if (!System.IO.File.Exists(path)) throw new DAOException("The Microsoft Jet database engine could not find the object '" + table + "'.");
             var d = Dbf.ReadHeader(path);
@@ -243,7 +243,6 @@ namespace DAO
         public void FindFirst(string Criteria) { Find(Criteria, 0, 1); }
         public void FindNext(string Criteria) { Find(Criteria, pos < 0 ? 0 : pos + 1, 1); }
         public void FindLast(string Criteria) { Find(Criteria, rows.Count - 1, -1); }
-        public void FindPrevious(string Criteria) { Find(Criteria, pos >= rows.Count ? rows.Count - 1 : pos - 1, -1); }
 
         void Find(string crit, int start, int dir)
         {

@@ -50,16 +50,23 @@ Public Class ExportTests2
     <Fact>
     Public Sub ExportDbfWritesATableOfEachPersonsStamps()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = Harness.NewDatabaseFile()
+                        f.SDatabase = 2
+                        ' A space within the first 8 letters of a name: its tables are [dJana Ko] and [sJana Ko].
+                        ExportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Jana Kováčová", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
                         BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
                         Dim dir = Harness.NewFolder()
                         Export(f, "Command1", Path.Combine(dir, "vystup.dbf"))
                         Dim files = IO.Directory.GetFiles(dir).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToList()
-                        Assert.Equal({"dAdam.dbf", "dBeata.dbf", "sAdam.dbf", "sBeata.dbf", "summar.dbf"}, files)
-                        Dim adam = ReadDbf(Path.Combine(dir, "dAdam.dbf"))
-                        Assert.Equal("Dátum|Príchod-Od|Dôvod odch|Typ doch.|Riad. sm.|Odpr. sp.|Iné|Poč. h.|- NV|Poznámky", adam(0))
-                        ' The last column (Poznámky) carries the bulk insert's correction note.
-                        Assert.Equal({"06.05.  Po|07:00  -  15:00||2. smena|0|7,5|||", "07.05.  Ut|07:00  -  15:00||2. smena|0|7,5|||"}, adam.Skip(1).Select(Function(r) r.Substring(0, r.LastIndexOf("|"c))))
+                        Assert.Equal({"dBeata.dbf", "dJana Ko.dbf", "sBeata.dbf", "sJana Ko.dbf", "summar.dbf"}, files)
+                        Dim rows = {"06.05.  Po|07:00  -  15:00||1. smena|7,5|7,5|||", "07.05.  Ut|07:00  -  15:00||1. smena|7,5|7,5|||"}
+                        For Each t In {"dJana Ko.dbf", "dBeata.dbf"}
+                            Dim d = ReadDbf(Path.Combine(dir, t))
+                            Assert.Equal("Dátum|Príchod-Od|Dôvod odch|Typ doch.|Riad. sm.|Odpr. sp.|Iné|Poč. h.|- NV|Poznámky", d(0))
+                            ' The last column (Poznámky) carries the bulk insert's correction note.
+                            Assert.Equal(rows, d.Skip(1).Select(Function(r) r.Substring(0, r.LastIndexOf("|"c))))
+                        Next
+                        Assert.Contains("Odpracovaných spolu:|15,0 h|", ReadDbf(Path.Combine(dir, "sJana Ko.dbf")))
                         Assert.Contains("Odpracovaných spolu:|15,0 h|", ReadDbf(Path.Combine(dir, "sBeata.dbf")))
                         Assert.Contains("Odpracovaných spolu:|30,0 h|", ReadDbf(Path.Combine(dir, "summar.dbf")))
                     End Sub)
@@ -75,7 +82,7 @@ Public Class ExportTests2
                         Dim lines = IO.File.ReadAllLines(file, Encoding.GetEncoding(1250)).Select(Function(x) x.TrimEnd()).ToList()
                         Assert.Equal("Výpis pečiatok pre oddelenie Všetky", lines(0))
                         Assert.Equal("Dochádzka pre zamestnanec:Adam", lines(2))
-                        Assert.StartsWith("06.05.  Po    07:00  -  15:00                   2. smena   0        7,5", lines(6))
+                        Assert.StartsWith("06.05.  Po    07:00  -  15:00                   1. smena   7,5      7,5", lines(6))
                         Assert.Contains("Dochádzka pre zamestnanec:Beata", lines)
                         Dim whole = lines.IndexOf("Summár celého oddelenia")
                         Assert.True(whole > 0, String.Join(" | ", Harness.Messages))
