@@ -324,7 +324,7 @@ namespace FakeTerminal
             p.Open();
             serial = p;
             running = true;
-            acceptThread = new Thread(() => Serve(p.BaseStream, us => SerialData(p, us))) { IsBackground = true, Name = "FakeTerminal" };
+            acceptThread = new Thread(() => Serve(() => p.BaseStream, us => SerialData(p, us))) { IsBackground = true, Name = "FakeTerminal" };
             acceptThread.Start();
         }
 
@@ -353,19 +353,21 @@ namespace FakeTerminal
                 try { c = listener.AcceptTcpClient(); } catch (Exception) { return; }
                 c.NoDelay = true;
                 lock (clients) clients.Add(c);
-                new Thread(() => { using (c) Serve(c.GetStream(), us => c.Client.Poll(us, SelectMode.SelectRead)); lock (clients) clients.Remove(c); }) { IsBackground = true }.Start();
+                new Thread(() => { using (c) Serve(c.GetStream, us => c.Client.Poll(us, SelectMode.SelectRead)); lock (clients) clients.Remove(c); }) { IsBackground = true }.Start();
             }
         }
 
         // A request ends when its opcode's length is reached; the variable ones (09, 0B, 0D) end
         // at their longest form or after 30 ms of silence. dataWithin(us) tells whether bytes
-        // (or the end of the stream) arrive within us microseconds.
-        void Serve(Stream ns, Func<int, bool> dataWithin)
+        // (or the end of the stream) arrive within us microseconds. open() is called inside the try:
+        // a client that Stop closes first ends its thread quietly.
+        void Serve(Func<Stream> open, Func<int, bool> dataWithin)
         {
             var buf = new List<byte>();
             var chunk = new byte[512];
             try
             {
+                var ns = open();
                 while (running)
                 {
                     if (buf.Count > 0 && buf[0] != 0x62) { buf.RemoveAt(0); continue; }

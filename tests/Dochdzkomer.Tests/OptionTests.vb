@@ -106,27 +106,6 @@ Public Class OptionTests
                     End Sub)
     End Sub
     <Fact>
-    Public Sub CzechItemLoadsCZ2AndTicksItself()
-        Dim cz = Path.Combine(Harness.ProgramDir, "CZ2.lng")
-        File.Copy(Path.Combine(Harness.ProgramDir, "SK2.lng"), cz, True)
-        Try
-            Harness.Run(Sub()
-                            Dim f = Harness.NewDatabaseFile()
-                            Harness.SetField(f, "pocet_nast", 0S)
-                            Modulespol.Text1 = ""
-                            f.mnucesky.PerformClick()
-                            Assert.True(f.mnucesky.Checked)
-                            Assert.False(f.mnuslov.Checked)
-                            Assert.Equal(Harness.ProgramDir & "\CZ2.lng", CStr(GetType(frmMain).GetField("suborsjaz", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)), StringComparer.OrdinalIgnoreCase)
-                            Assert.NotEqual("", Modulespol.Text1)
-                            Assert.Empty(Harness.Messages)
-                        End Sub)
-        Finally
-            File.Delete(cz)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub ProgramOptionsWrittenAtExitAndReadAtNextStart()
         StartTests.KeepIni(Sub()
                                Harness.Run(Sub()

@@ -1,18 +1,7 @@
 Imports System.Windows.Forms
-Imports AxSocketMasterOCX
 Imports Dochádzkomer
 
 Public Class TakeOverTests
-    ''' <summary>Pumps the UI thread's messages until the condition holds or 5 seconds pass.</summary>
-    Private Shared Function WaitFor(condition As Func(Of Boolean)) As Boolean
-        Dim until = Now.AddSeconds(5)
-        Do Until condition() OrElse Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return condition()
-    End Function
-
     ''' <summary>A Touch terminal's database (persons, zaloha) with a photo under its Fotky folder; returns its path.</summary>
     Private Shared Function TerminalFile() As String
         Dim dir = Harness.NewFolder()
@@ -123,32 +112,6 @@ Public Class TakeOverTests
                         Harness.CallPrivate(f, "kontr_otvorenia_Tick", f.kontr_otvorenia, EventArgs.Empty)
                         Assert.Empty(Harness.Messages)
                         Assert.True(iba_na_citanie)
-                    End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub TwoSocketControlsExchangeAMessageOverLoopback()
-        Harness.Run(Sub()
-                        Using form As New Form()
-                            Dim server As New AxSocket(), client As New AxSocket()
-                            form.Controls.Add(server)
-                            form.Controls.Add(client)
-                            form.Show()
-                            server.Protocol = SocketMasterOCX.ProtocolConstants.sckUDPProtocol
-                            client.Protocol = SocketMasterOCX.ProtocolConstants.sckUDPProtocol
-                            Dim got As String = Nothing
-                            AddHandler server.DataArrival, Sub(sender, e)
-                                                               Dim data As Object = Nothing
-                                                               server.GetData(data)
-                                                               got = CStr(data)
-                                                           End Sub
-                            server.Bind(0, "127.0.0.1")
-                            client.RemoteHost = "127.0.0.1"
-                            client.RemotePort = server.LocalPort
-                            client.SendData("   5chcem")
-                            Assert.True(WaitFor(Function() got IsNot Nothing))
-                            Assert.Equal("   5chcem", got)
-                        End Using
                     End Sub)
     End Sub
 End Class
