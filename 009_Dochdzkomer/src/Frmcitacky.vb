@@ -139,16 +139,16 @@ Friend Class Frmcitacky
         Label3.Text = Frmcitackynazovcit
         Label4.Text = Frmcitackynazovcit
         SSTab1.SelectedIndex = 0
-        SSTab1.Text = (frmcitackycit & "1-8")
+        SSTab1.TabPages(0).Text = (frmcitackycit & "1-8")
         SSTab1.BackColor = System.Drawing.ColorTranslator.FromOle(&HECE4D9)
         SSTab1.SelectedIndex = 1
-        SSTab1.Text = (frmcitackycit & "9-16")
+        SSTab1.TabPages(1).Text = (frmcitackycit & "9-16")
         SSTab1.BackColor = System.Drawing.ColorTranslator.FromOle(&HECE4D9)
         SSTab1.SelectedIndex = 2
-        SSTab1.Text = (frmcitackycit & "17-24")
+        SSTab1.TabPages(2).Text = (frmcitackycit & "17-24")
         SSTab1.BackColor = System.Drawing.ColorTranslator.FromOle(&HECE4D9)
         SSTab1.SelectedIndex = 3
-        SSTab1.Text = (frmcitackycit & "25-32")
+        SSTab1.TabPages(3).Text = (frmcitackycit & "25-32")
         SSTab1.BackColor = System.Drawing.ColorTranslator.FromOle(&HECE4D9)
         
         Command1.Text = frmcitackypridaj
@@ -157,6 +157,12 @@ Friend Class Frmcitacky
         Command4.Text = novyzamzrus
         Command5.Text = novyzamhelp
 
+        For j = 1 To pocet
+            lblobj(j).Dispose()
+            text1obj(j).Dispose()
+            lblobj(j) = Nothing
+            text1obj(j) = Nothing
+        Next j
         pocet = 0
         Pocet1 = 0
         SSTab1.SelectedIndex = 1
