@@ -61,6 +61,7 @@ novelichadatum:
         GoTo Konec
 chyba:
         ' If the read fails, the span falls back to today, so only the current year is offered.
+        If Not d Is Nothing Then d.Close()
         fdate = Now
         ldate = Now
 Konec:
@@ -102,6 +103,7 @@ Konec:
         fdate = curmonth
     End Sub
     Private Sub lstSelect_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstSelect.SelectedIndexChanged
+        If lstSelect.SelectedIndex < 0 Then Exit Sub
         Monthview1.SetDate(DateSerial(CShort(Combo1.Text), CShort(Mid(VB6.GetItemString(lstSelect, lstSelect.SelectedIndex), 1, 2)), 1))
 
     End Sub
