@@ -81,9 +81,9 @@ Partial Friend Class Frmexport
             zapis1()
         End If
 
-        If tsxsum.pn3 <> 0 Then
+        If TSxSum1.pn3 <> 0 Then
 
-            sprav(pamkody(54), tabsum(40), CStr(tsxdni.pn3), Format(tsxsum.pn3, "0.0 h"), IIf(tsxpre.pn3 = 0, "", Format(tsxpre.pn3, "0.0 h")))
+            sprav(pamkody(54), tabsum(40), CStr(tsxdni1.pn3), Format(TSxSum1.pn3, "0.0 h"), IIf(tsxpre1.pn3 = 0, "", Format(tsxpre1.pn3, "0.0 h")))
             zapis1()
         End If
 
@@ -126,39 +126,39 @@ Partial Friend Class Frmexport
             zapis1()
         End If
 
-        If tsxsum.nlpv <> 0 Then
+        If TSxSum1.nlpv <> 0 Then
 
-            sprav(pamkody(47), tabsum(33), CStr(tsxdni.nlpv), Format(tsxsum.nlpv, "0.0 h"), IIf(tsxpre.nlpv = 0, "", Format(tsxpre.nlpv, "0.0 h")))
+            sprav(pamkody(47), tabsum(33), CStr(tsxdni1.nlpv), Format(TSxSum1.nlpv, "0.0 h"), IIf(tsxpre1.nlpv = 0, "", Format(tsxpre1.nlpv, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.nlnpv <> 0 Then
+        If TSxSum1.nlnpv <> 0 Then
 
-            sprav(pamkody(48), tabsum(34), CStr(tsxdni.nlnpv), Format(tsxsum.nlnpv, "0.0 h"), IIf(tsxpre.nlnpv = 0, "", Format(tsxpre.nlnpv, "0.0 h")))
+            sprav(pamkody(48), tabsum(34), CStr(tsxdni1.nlnpv), Format(TSxSum1.nlnpv, "0.0 h"), IIf(tsxpre1.nlnpv = 0, "", Format(tsxpre1.nlnpv, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.nlmd <> 0 Then
+        If TSxSum1.nlmd <> 0 Then
 
-            sprav(pamkody(49), tabsum(35), CStr(tsxdni.nlmd), Format(tsxsum.nlmd, "0.0 h"), IIf(tsxpre.nlmd = 0, "", Format(tsxpre.nlmd, "0.0 h")))
+            sprav(pamkody(49), tabsum(35), CStr(tsxdni1.nlmd), Format(TSxSum1.nlmd, "0.0 h"), IIf(tsxpre1.nlmd = 0, "", Format(tsxpre1.nlmd, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.rppv <> 0 Then
+        If TSxSum1.rppv <> 0 Then
 
-            sprav(pamkody(50), tabsum(36), CStr(tsxdni.rppv), Format(tsxsum.rppv, "0.0 h"), IIf(tsxpre.rppv = 0, "", Format(tsxpre.rppv, "0.0 h")))
+            sprav(pamkody(50), tabsum(36), CStr(tsxdni1.rppv), Format(TSxSum1.rppv, "0.0 h"), IIf(tsxpre1.rppv = 0, "", Format(tsxpre1.rppv, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.rpnpv <> 0 Then
+        If TSxSum1.rpnpv <> 0 Then
 
-            sprav(pamkody(51), tabsum(37), CStr(tsxdni.rpnpv), Format(tsxsum.rpnpv, "0.0 h"), IIf(tsxpre.rpnpv = 0, "", Format(tsxpre.rpnpv, "0.0 h")))
+            sprav(pamkody(51), tabsum(37), CStr(tsxdni1.rpnpv), Format(TSxSum1.rpnpv, "0.0 h"), IIf(tsxpre1.rpnpv = 0, "", Format(tsxpre1.rpnpv, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.zpdpv <> 0 Then
+        If TSxSum1.zpdpv <> 0 Then
 
-            sprav(pamkody(52), tabsum(38), CStr(tsxdni.zpdpv), Format(tsxsum.zpdpv, "0.0 h"), IIf(tsxpre.zpdpv = 0, "", Format(tsxpre.zpdpv, "0.0 h")))
+            sprav(pamkody(52), tabsum(38), CStr(tsxdni1.zpdpv), Format(TSxSum1.zpdpv, "0.0 h"), IIf(tsxpre1.zpdpv = 0, "", Format(tsxpre1.zpdpv, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.zpdnpv <> 0 Then
+        If TSxSum1.zpdnpv <> 0 Then
 
-            sprav(pamkody(53), tabsum(39), CStr(tsxdni.zpdnpv), Format(tsxsum.zpdnpv, "0.0 h"), IIf(tsxpre.zpdnpv = 0, "", Format(tsxpre.zpdnpv, "0.0 h")))
+            sprav(pamkody(53), tabsum(39), CStr(tsxdni1.zpdnpv), Format(TSxSum1.zpdnpv, "0.0 h"), IIf(tsxpre1.zpdnpv = 0, "", Format(tsxpre1.zpdnpv, "0.0 h")))
             zapis1()
         End If
 
@@ -173,34 +173,34 @@ Partial Friend Class Frmexport
             sprav(pamkody(20), tabsum(17), "", Format(TSxSum1.PNA, "0.0 h"), IIf(tsxpre1.PNA = 0, "", Format(tsxpre1.PNA, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.prncpo <> 0 Then
+        If TSxSum1.prncpo <> 0 Then
 
-            sprav(pamkody(41), tabsum(27), "", Format(tsxsum.prncpo, "0.0 h"), IIf(tsxpre.prncpo = 0, "", Format(tsxpre.prncpo, "0.0 h")))
+            sprav(pamkody(41), tabsum(27), "", Format(TSxSum1.prncpo, "0.0 h"), IIf(tsxpre1.prncpo = 0, "", Format(tsxpre1.prncpo, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.prncno <> 0 Then
+        If TSxSum1.prncno <> 0 Then
 
-            sprav(pamkody(42), tabsum(28), "", Format(tsxsum.prncno, "0.0 h"), IIf(tsxpre.prncno = 0, "", Format(tsxpre.prncno, "0.0 h")))
+            sprav(pamkody(42), tabsum(28), "", Format(TSxSum1.prncno, "0.0 h"), IIf(tsxpre1.prncno = 0, "", Format(tsxpre1.prncno, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.prncso <> 0 Then
+        If TSxSum1.prncso <> 0 Then
 
-            sprav(pamkody(43), tabsum(29), "", Format(tsxsum.prncso, "0.0 h"), IIf(tsxpre.prncso = 0, "", Format(tsxpre.prncso, "0.0 h")))
+            sprav(pamkody(43), tabsum(29), "", Format(TSxSum1.prncso, "0.0 h"), IIf(tsxpre1.prncso = 0, "", Format(tsxpre1.prncso, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.prncne <> 0 Then
+        If TSxSum1.prncne <> 0 Then
 
-            sprav(pamkody(44), tabsum(30), "", Format(tsxsum.prncne, "0.0 h"), IIf(tsxpre.prncne = 0, "", Format(tsxpre.prncne, "0.0 h")))
+            sprav(pamkody(44), tabsum(30), "", Format(TSxSum1.prncne, "0.0 h"), IIf(tsxpre1.prncne = 0, "", Format(tsxpre1.prncne, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.prncsv <> 0 Then
+        If TSxSum1.prncsv <> 0 Then
 
-            sprav(pamkody(45), tabsum(31), "", Format(tsxsum.prncsv, "0.0 h"), IIf(tsxpre.prncsv = 0, "", Format(tsxpre.prncsv, "0.0 h")))
+            sprav(pamkody(45), tabsum(31), "", Format(TSxSum1.prncsv, "0.0 h"), IIf(tsxpre1.prncsv = 0, "", Format(tsxpre1.prncsv, "0.0 h")))
             zapis1()
         End If
-        If tsxsum.prncddpp <> 0 Then
+        If TSxSum1.prncddpp <> 0 Then
 
-            sprav(pamkody(46), tabsum(32), "", Format(tsxsum.prncddpp, "0.0 h"), IIf(tsxpre.prncddpp = 0, "", Format(tsxpre.prncddpp, "0.0 h")))
+            sprav(pamkody(46), tabsum(32), "", Format(TSxSum1.prncddpp, "0.0 h"), IIf(tsxpre1.prncddpp = 0, "", Format(tsxpre1.prncddpp, "0.0 h")))
             zapis1()
         End If
         If TSxSum1.PSO <> 0 Then

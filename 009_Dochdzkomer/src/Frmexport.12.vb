@@ -133,6 +133,20 @@ Partial Friend Class Frmexport
         TSxSum1.PN2 += tsxsum.PN2
         TSxSum1.pohotovost += tsxsum.pohotovost
         TSxSum1.Pohotovostdoma += tsxsum.Pohotovostdoma
+        TSxSum1.pn3 += tsxsum.pn3
+        TSxSum1.nlpv += tsxsum.nlpv
+        TSxSum1.nlnpv += tsxsum.nlnpv
+        TSxSum1.nlmd += tsxsum.nlmd
+        TSxSum1.rppv += tsxsum.rppv
+        TSxSum1.rpnpv += tsxsum.rpnpv
+        TSxSum1.zpdpv += tsxsum.zpdpv
+        TSxSum1.zpdnpv += tsxsum.zpdnpv
+        TSxSum1.prncpo += tsxsum.prncpo
+        TSxSum1.prncno += tsxsum.prncno
+        TSxSum1.prncso += tsxsum.prncso
+        TSxSum1.prncne += tsxsum.prncne
+        TSxSum1.prncsv += tsxsum.prncsv
+        TSxSum1.prncddpp += tsxsum.prncddpp
         Dim j As Object
         ' Element 0 of each typodchodov array holds a pocet that sets how many per-type slots are
         ' added. For example, if pocet is 3, indices 1 to 4 are summed.
@@ -175,6 +189,14 @@ Partial Friend Class Frmexport
         tsxdni1.PN2 += tsxdni.PN2
         tsxdni1.pohotovost += tsxdni.pohotovost
         tsxdni1.Pohotovostdoma += tsxdni.Pohotovostdoma
+        tsxdni1.pn3 += tsxdni.pn3
+        tsxdni1.nlpv += tsxdni.nlpv
+        tsxdni1.nlnpv += tsxdni.nlnpv
+        tsxdni1.nlmd += tsxdni.nlmd
+        tsxdni1.rppv += tsxdni.rppv
+        tsxdni1.rpnpv += tsxdni.rpnpv
+        tsxdni1.zpdpv += tsxdni.zpdpv
+        tsxdni1.zpdnpv += tsxdni.zpdnpv
         For j = 1 To typodchodovSC(0).pocet + 1
             tsxdni1.jednotlive_SC(j) += tsxdni.jednotlive_SC(j)
         Next
@@ -218,6 +240,20 @@ Partial Friend Class Frmexport
         tsxpre1.PN2 += tsxpre.PN2
         tsxpre1.pohotovost += tsxpre.pohotovost
         tsxpre1.Pohotovostdoma += tsxpre.Pohotovostdoma
+        tsxpre1.pn3 += tsxpre.pn3
+        tsxpre1.nlpv += tsxpre.nlpv
+        tsxpre1.nlnpv += tsxpre.nlnpv
+        tsxpre1.nlmd += tsxpre.nlmd
+        tsxpre1.rppv += tsxpre.rppv
+        tsxpre1.rpnpv += tsxpre.rpnpv
+        tsxpre1.zpdpv += tsxpre.zpdpv
+        tsxpre1.zpdnpv += tsxpre.zpdnpv
+        tsxpre1.prncpo += tsxpre.prncpo
+        tsxpre1.prncno += tsxpre.prncno
+        tsxpre1.prncso += tsxpre.prncso
+        tsxpre1.prncne += tsxpre.prncne
+        tsxpre1.prncsv += tsxpre.prncsv
+        tsxpre1.prncddpp += tsxpre.prncddpp
         For j = 1 To typodchodovSC(0).pocet + 1
             tsxpre1.jednotlive_SC(j) += tsxpre.jednotlive_SC(j)
         Next
