@@ -103,14 +103,14 @@ Public Function TextStreamTest()
 	fso = CreateObject("Scripting.FileSystemObject")
 	
 	' Create a text file on drive C
-    fso.CreateTextFile("c:\test1.txt")
+    fso.CreateTextFile("c:\test1.txt").Close()
 	
 	' Get a handle to the File object
     f = fso.GetFile("c:\test1.txt")
 	
 	' Open a file as a Textstream object with write access
 	ts = f.OpenAsTextStream(ForWriting, TristateUseDefault)
-	ts.Write()
+	ts.Write("")
 	ts.Close()
 	
 	' Open a file as a Textstream object with read access
@@ -191,7 +191,11 @@ End Function
         SetWorkState("")
         Exit Sub
 ch1:
-        If Not chyba Then msgbox1("chyba pri zápise do súboru")
+        On Error GoTo -1
+        On Error Resume Next
+        tbl.Close()
+        db.Close()
+        If Not chyba1 Then msgbox1("chyba pri zápise do súboru")
         chyba1 = True
         SetWorkState("")
     End Sub
@@ -274,7 +278,7 @@ ch1:
 
         fso = CreateObject("Scripting.FileSystemObject")
         ' GetFile needs the file to exist, so it is created first.
-        fso.CreateTextFile(CommonDialog1Open.FileName)
+        fso.CreateTextFile(CommonDialog1Open.FileName).Close()
 
         f = fso.GetFile(CommonDialog1Open.FileName)
 
@@ -309,6 +313,9 @@ ch1:
         Me.Cursor = Cursors.Default
         Exit Sub
 ch1:
+        On Error GoTo -1
+        On Error Resume Next
+        ts.Close()
         ' chyba1 keeps the message to one per export run.
         If Not chyba1 Then
             msgbox1("chyba pri zápise do súboru")
@@ -352,7 +359,7 @@ ch1:
                 s1 = """;Treba zapisa5"""
             End If
             If s1 = "" Then s1 = """;Treba zapisa5"""
-            If Mid(s1, Len(s1) - 1, 1) = "=" Then
+            If Len(s1) > 1 AndAlso Mid(s1, Len(s1) - 1, 1) = "=" Then
                 s1 = Mid(s1, 1, Len(s1) - 1)
             End If
             s2 = Mid(s, a + Len(".readline"), Len(s))
