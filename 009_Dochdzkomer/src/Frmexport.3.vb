@@ -114,9 +114,11 @@ Partial Friend Class Frmexport
 		rsw = db.OpenRecordset(Nazov)
 		Exit Sub
 err2: 
+		vyslzapis3 = False
 		msgbox1("Chyba pri prepísaní databázy", MsgBoxStyle.OkOnly, "", Nothing, Nothing)
 		Exit Sub
 err1: 
+		vyslzapis3 = False
 		msgbox1("Chyba pri vytváraní databázy", MsgBoxStyle.OkOnly, "", Nothing, Nothing)
 	End Sub
 	
@@ -212,6 +214,11 @@ chyba:
 		cesta = Microsoft.VisualBasic.Mid(CommonDialog2Open.FileName, Len(scheck3) + 2)
 		
 		vytvor_databazu1(cesta)
+		If Not vyslzapis3 Then
+			Me.Cursor = System.Windows.Forms.Cursors.Default
+			SetWorkState("")
+			Exit Sub
+		End If
 		
 		dopam = True
 		prvykrat = True
