@@ -109,6 +109,11 @@ Partial Friend Class Frmexport
         End If
 3:
         vytvor_databazu1(exp_nazovsuboru)
+        If Not vyslzapis3 Then
+            Me.Cursor = System.Windows.Forms.Cursors.Default
+            SetWorkState("")
+            Exit Sub
+        End If
         ' dopam puts novy_zamestnanec and zapis in append mode for the run that follows.
         dopam = True
         prvykrat = True
@@ -122,7 +127,7 @@ Partial Friend Class Frmexport
         fso = CreateObject("Scripting.FileSystemObject")
 
         'nastaví sa súbor kam sa bude zapisovat, ak neexistuje vytovri sa !
-        fso.CreateTextFile(CommonDialog1Open.FileName)
+        fso.CreateTextFile(CommonDialog1Open.FileName).Close()
 
         'nastaví sa návačová premenná na zápis
         f = fso.GetFile(CommonDialog1Open.FileName)
@@ -173,7 +178,7 @@ Partial Friend Class Frmexport
                     End If
                 Else
                     If typ1(i1) = 1 Then
-                        piscisla = piscisla & VB.Left(d.Fields(i1).Value, 1)
+                        piscisla = piscisla & VB.Left(CStr(IIf(IsDBNull(d.Fields(i1).Value), "", d.Fields(i1).Value)), 1)
                     End If
                     If typ1(i1) = 2 Then
                         piscisla = piscisla & VB.Left(CStr(IIf(IsDBNull(d.Fields(i1).Value), "", d.Fields(i1).Value)) & New String(" "c, dlzka1(i1)), dlzka1(i1))
@@ -230,6 +235,8 @@ Partial Friend Class Frmexport
 6:
 
         msgbox1("Chyba pri zápise do databázy", MsgBoxStyle.OkOnly, "", Nothing, Nothing)
+        If Not ts Is Nothing Then ts.Close()
+        If Not d Is Nothing Then d.Close()
         db.Close()
         SetWorkState("")
         Me.Cursor = System.Windows.Forms.Cursors.Default
