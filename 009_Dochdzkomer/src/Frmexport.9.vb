@@ -19,8 +19,9 @@ Partial Friend Class Frmexport
         ' least 45 entries.
         co(0) = tabsum(0)
         co(1) = VB6.Format(TSxSum1.Sum, "0.0 h")
-        Call zapis1()
         If TSxSum1.Sum <> tsxpre1.Sum Then co(2) = VB6.Format(tsxpre1.Sum, "0.0 h")
+        Call zapis1()
+        co(2) = ""
 
         If TSxSum1.HVRS <> 0 Then
             co(0) = tabsum(1)
