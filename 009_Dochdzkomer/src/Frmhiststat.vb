@@ -36,7 +36,7 @@ Partial Friend Class Frmhiststat
 			' after it. Both dates become text in the current culture's date format before
 			' datevalue reads them.
 			sqlprikaz = " Datevalue(time1)>=datevalue('" & myWeekNumber & "') and Datevalue(time1)<=datevalue('" & DateAdd(Microsoft.VisualBasic.DateInterval.Day, 6, myWeekNumber) & "') "
-			vypisat = statpre & " " & ksmena & "" & cotyzd & " " & syear
+			vypisat = statpre & " " & ksmena & "." & cotyzd & " " & syear
 		End If
 		
 		If option2value Then
@@ -225,17 +225,17 @@ whatevererror:
 				sqlprikaz = " (Year(Time1)>= " & CShort(Combo5.Text) & " AND Year(Time1)<= " & CShort(Combo6.Text) & ") ORDER BY Time1, Date, Smena, Type"
 			End If
 			
-			If Option6.Checked = True Then
+			If Option7.Checked = True Then
 				Dim ms1, rk1, ms2, rk2 As Object
 				ms1 = CShort(Strings.Left(Combo3.Text, InStr(1, Combo3.Text, ".", CompareMethod.Binary) - 1))
 				rk1 = CShort(Strings.Right(Combo3.Text, Len(Combo3.Text) - InStr(1, Combo3.Text, ".", CompareMethod.Binary)))
 				ms2 = CShort(Strings.Left(Combo4.Text, InStr(1, Combo4.Text, ".", CompareMethod.Binary) - 1))
 				rk2 = CShort(Strings.Right(Combo4.Text, Len(Combo4.Text) - InStr(1, Combo4.Text, ".", CompareMethod.Binary)))
 				sqlprikaz = "(((Year(Time1)> " & rk1 & ") or ((Year(Time1)= " & rk1 & ") AND ( DatePart('m', Time1) >= " & ms1 & "))) AND ((Year(Time1)< " & rk2 & ") or ((Year(Time1)= " & rk2 & ") AND ( DatePart('m', Time1) <= " & ms2 & "))))"
-				vypisat = "od" & ms1 & "týždeň." & rk1 & "do" & ksmena & "týždeň." & rk2
+				vypisat = "od" & ms1 & "mesiac." & rk1 & "do" & ms2 & "mesiac." & rk2
 			End If
 			
-			If Option7.Checked = True Then
+			If Option6.Checked = True Then
 				Dim ms1, rk1, ms2, rk2 As Object
 				ms1 = CShort(Strings.Left(Combo1.Text, InStr(1, Combo1.Text, ".", CompareMethod.Binary) - 1))
 				rk1 = CShort(Strings.Right(Combo1.Text, Len(Combo1.Text) - InStr(1, Combo1.Text, ".", CompareMethod.Binary)))
@@ -245,7 +245,7 @@ whatevererror:
 				Dim datum2 As Date
 				datum2 = DateAdd(Microsoft.VisualBasic.DateInterval.Day, 6, zisti_pondelok(CShort(ms2), CShort(rk2)))
 				sqlprikaz = " Datevalue(time1)>=datevalue('" & myWeekNumber & "') and Datevalue(time1)<=datevalue('" & datum2 & "') "
-				vypisat = "od" & ms1 & "mesiac." & rk1 & "do" & ksmena & "mesiac." & rk2
+				vypisat = "od" & ms1 & "týždeň." & rk1 & "do" & ms2 & "týždeň." & rk2
 			End If
 			
 			If Option5.Checked = True Then
@@ -262,7 +262,7 @@ whatevererror:
 				' The day range is built from year, month and day parts with DatePart, using the
 				' same "not before start, not after end" test one level deeper.
 				sqlprikaz = "(((Year(Time1)> " & rk1 & ") or ((Year(Time1)= " & rk1 & ") AND ((DatePart('m', Time1) >" & ms1 & ") or ((DatePart('m', Time1) =" & ms1 & ") AND (DatePart('d', Time1) >=" & d1 & "))))) AND ((Year(Time1)< " & rk2 & ") or ((Year(Time1)= " & rk2 & ") AND ((DatePart('m', Time1) <" & ms2 & ") or ((DatePart('m', Time1) =" & ms2 & ") AND (DatePart('d', Time1) <=" & d2 & "))))))"
-				vypisat = "od" & ms1 & "týždeň." & rk1 & "do" & ksmena & "týždeň." & rk2
+				vypisat = "od" & ms1 & "týždeň." & rk1 & "do" & ms2 & "týždeň." & rk2
 			End If
 			
 		End If
