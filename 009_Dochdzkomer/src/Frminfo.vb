@@ -80,6 +80,8 @@ Public Class Frminfo
 			i = i + 1
 			rs.MoveNext()
 		Loop
+		If Not rs2 Is Nothing Then rs2.Close()
+		rs2 = Nothing
 		Do While MSFlexGrid1.get_TextArray((MSFlexGrid1.Rows - 1) * 4 + 1) = ""
 			MSFlexGrid1.Rows = MSFlexGrid1.Rows - 1
 		Loop
@@ -132,14 +134,14 @@ Public Class Frminfo
 
 		Chartfx1.OpenDataEx(3, MSFlexGrid1.Rows, 1)
 		coefsmer = 1
-		For i = 0 To MSFlexGrid1.Rows
+		For i = 0 To MSFlexGrid1.Rows - 1
 			Chartfx1.set_Color(i, coefsmer)
 			coefsmer = (coefsmer * 157) Mod 100000
 		Next i
 		Chartfx1.CloseData(3)
 
 
-		Chartfx1.OpenDataEx(1, MSFlexGrid1.Rows - 1, 1)
+		Chartfx1.OpenDataEx(1, MSFlexGrid1.Rows, 1)
 
 		For k = 0 To MSFlexGrid1.Rows - 1
 			Chartfx1.ThisSerie = k
