@@ -360,7 +360,7 @@ DateError:
 	''' </summary>
 	Private Sub txtSearch_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSearch.TextChanged
 		Dim i As Object
-		Dim ii, x As Short
+		Dim ii, x, Kurzor As Short
 
 		x = lstPersons.SelectedIndex
 		' Shares the teraz flag with the other fields, so the search runs only while teraz is
@@ -377,8 +377,9 @@ DateError:
 		' When nothing matches, the previous selection is restored.
 		If lstPersons.SelectedIndex = -1 Then lstPersons.SelectedIndex = x
 		' With exactly one match, the box is filled with the full item text. teraz is still False
-		' here, so the TextChanged this assignment raises exits at once.
-		If ii = 1 Then txtSearch.Text = Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lstPersons, lstPersons.SelectedIndex)
+		' here, so the TextChanged this assignment raises exits at once. The caret stays after the
+		' typed part and the added rest is selected, so further typing replaces it.
+		If ii = 1 Then Kurzor = txtSearch.SelectionStart : txtSearch.Text = Microsoft.VisualBasic.Compatibility.VB6.GetItemString(lstPersons, lstPersons.SelectedIndex) : txtSearch.SelectionStart = Kurzor : txtSearch.SelectionLength = Len(txtSearch.Text) - Kurzor
 		teraz = True
 		' LoadData runs only when the selection actually changed.
 		If Not x = lstPersons.SelectedIndex Then
