@@ -18,9 +18,9 @@ Friend Class Frmnastheslo
 		' Empty or non-numeric text raises an error and jumps to L0. Empty text blocks the action
 		' without a message.
 		pp = CShort(Text1.Text)
+		If pp < 1 Then GoTo L0
 		pouzpoc = pp
-		' The parsed value is stored before the check below, so a value under 1 is saved and still
-		' reported as bad.
+		' The parsed value is stored only after the check above, so a value under 1 is not saved.
 		datadb.Properties("pocet").Value = pp
 		If pp >= 1 Then Exit Function
 L0: 
@@ -48,9 +48,8 @@ L0:
 		For i = 0 To frmheslopocet
 			
 			If Not rs.EOF Then
-				' An error while editing a row also lands at L0, so that user is written as a new
-				' row instead.
-				On Error GoTo L0
+				' An error while editing a row is not caught here and stops the save.
+				On Error GoTo 0
 				rs.Edit()
 				rs.Fields(0).Value = frmheslomena(i)
 				rs.Fields(1).Value = zakoduj(frmheslohesla(i))
@@ -68,7 +67,7 @@ L0:
 			rs.AddNew()
 			rs.Fields(0).Value = VB.Left(frmheslomena(i), rs.Fields(0).Size)
 			' An empty password is stored as one space before encoding.
-			rs.Fields(1).Value = zakoduj(VB.Left(CStr(VB.IIf(frmheslohesla(i) = "", " ", frmheslohesla(i))), rs.Fields(0).Size))
+			rs.Fields(1).Value = zakoduj(VB.Left(CStr(VB.IIf(frmheslohesla(i) = "", " ", frmheslohesla(i))), rs.Fields(1).Size))
 			rs.Fields(2).Value = frmheslozmeny(i)
 			rs.Fields(3).Value = frmhesloodd(i)
 			rs.Fields(4).Value = frmheslospatny(i)
@@ -130,7 +129,7 @@ L1:
 		Dim i As Short
 		
 		If kontrolujtext1 Then Exit Sub
-		If msgbox1(Frmnastheslo_1 & VB6.GetItemString(List1, List1.SelectedIndex), MsgBoxStyle.YesNo, "", Nothing, Nothing) = MsgBoxResult.Yes Then
+		If List1.SelectedIndex >= 0 AndAlso msgbox1(Frmnastheslo_1 & VB6.GetItemString(List1, List1.SelectedIndex), MsgBoxStyle.YesNo, "", Nothing, Nothing) = MsgBoxResult.Yes Then
 			' This shifts later users down by one over the deleted entry. List index k is array
 			' index k + 1. Only the arrays change; the database is written by cmdOK.
 			For i = List1.SelectedIndex + 1 To List1.Items.Count + 1
@@ -217,7 +216,7 @@ L1:
 		Label3.BackColor = List1.BackColor
 		Label3.ForeColor = List1.ForeColor
 		' List index k is stored at array index k + 1, because index 0 is the main user.
-		If List1.SelectedIndex > 0 Then frmheslozmeny(List1.SelectedIndex + 1) = List1.GetItemChecked(List1.SelectedIndex)
+		If List1.SelectedIndex >= 0 Then frmheslozmeny(List1.SelectedIndex + 1) = List1.GetItemChecked(List1.SelectedIndex)
 	End Sub
 	
 	Private Sub List1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles List1.DoubleClick
