@@ -38,6 +38,7 @@ Partial Public Class Frmstatistika
             Chartfx3.Chart3D = .Chartfx2Chart3d
             Chartfx3.ChartType = .Chartfx2chartType
         End With
+        frmnastgraf1.Dispose()
         frmnastgraf1 = Nothing
 	End Sub
 	
@@ -95,7 +96,7 @@ Partial Public Class Frmstatistika
             i = InStr(statvsetci, "%")
             If i = 0 Then i = Len(statvsetci) ''vysetci''
             i = InStr(statvsetci, "%")
-            If i = 0 Then i = Len(statvsetci) ''vysetci''
+            If i = 0 Then i = Len(statvsetci) + 1 ''vysetci''
             ' Several employees (a comma in zamestnanci) or none means a group, so the tree node's
             ' text is used. Otherwise it uses the grid cell at column 0 of the current row:
             ' TextArray index is Row * Cols + column.
