@@ -13,7 +13,7 @@ Partial Public Class Frmstatistika
 		
 		'zo zamestnancov vytvor SELECT
 		
-		ElseIf SelPersRS.EOF Then
+		Else
 			SelPersRS.MoveFirst()
 			
 			vybzam = "(Pindex=" & SelPersRS.Fields(9).Value
@@ -49,7 +49,7 @@ Partial Public Class Frmstatistika
 		' The % marks a split point in statvsetci; the % itself is dropped and the text on both
 		' sides is joined.
 		druhitext = InStr(moddennypraccas.statvsetci, "%")
-		If druhitext = 0 Then druhitext = Len(moddennypraccas.statvsetci)
+		If druhitext = 0 Then druhitext = Len(moddennypraccas.statvsetci) + 1
 		' ak sa nenajde % v retazci premennej vsetci, prec. sa dlzka retazca, aby sa vzal retazec az do konca
 		Label12.Text = Strings.Left(moddennypraccas.statvsetci, druhitext - 1) & Mid(moddennypraccas.statvsetci, druhitext + 1, Len(moddennypraccas.statvsetci)) & " " & TreeView1.SelectedNode.Text & IIf(frmhiststat1.vypisat = "", "", vbCr & frmhiststat1.vypisat)
 		
@@ -142,7 +142,7 @@ Partial Public Class Frmstatistika
 			Optoppr_CheckedChanged(Optoppr, New System.EventArgs())
 		End If
 		druhy = InStr(moddennypraccas.statvsetci, "%")
-		If druhy = 0 Then druhy = Len(moddennypraccas.statvsetci)
+		If druhy = 0 Then druhy = Len(moddennypraccas.statvsetci) + 1
 		' ak sa nenajde % v retazci premennej vsetci, prec. sa dlzka retazca, aby sa vzal retazec az do konca
 		
 		Label12.Text = Strings.Left(moddennypraccas.statvsetci, druhy - 1) & dbgpersons.get_TextArray(dbgpersons.Cols * dbgpersons.Row) & IIf(frmhiststat1.vypisat = "", "", vbCr & frmhiststat1.vypisat)
@@ -292,7 +292,7 @@ Partial Public Class Frmstatistika
 		
 		zisti_vsetky("select * from peciatky WHERE (type<>0) and " & IIf(frmMain.mnuDBase(3).Checked = True, "(Pindex>=5000)", "(PINDEX<5000)") & IIf(moddennypraccas.query1 <> "", " and " & moddennypraccas.query1, "") & "ORDER BY date,pindex")
 		intOstatne = InStr(moddennypraccas.statvsetci, "%")
-		If intOstatne = 0 Then intOstatne = Len(moddennypraccas.statvsetci)
+		If intOstatne = 0 Then intOstatne = Len(moddennypraccas.statvsetci) + 1
 		' ak sa nenajde % v retazci premennej vsetci, prec. sa dlzka retazca, aby sa vzal retazec az do konca
 		Label12.Text = Strings.Left(moddennypraccas.statvsetci, intOstatne - 1) & " " & moddennypraccas.textvsetky & " " & Mid(moddennypraccas.statvsetci, intOstatne + 1, Len(moddennypraccas.statvsetci)) & IIf(moddennypraccas.sLabel <> "", vbCr & moddennypraccas.sLabel, "")
 		frmhiststat1.sqlprikaz = moddennypraccas.query1
@@ -322,9 +322,9 @@ Partial Public Class Frmstatistika
 		
 		
 		For intOstatne = 0 To 24
-			' Indices 10 to 15 are skipped and box 14 is set below from pocetsm(15, 0); boxes are
+			' Indices 12 to 15 are skipped and box 14 is set below from pocetsm(15, 0); boxes are
 			' only ticked here, never cleared.
-			If intOstatne = 10 Then intOstatne = 16
+			If intOstatne = 12 Then intOstatne = 16
 			If pocetho(1 + intOstatne, 0) Then
 				optdochachadzka(intOstatne).CheckState = System.Windows.Forms.CheckState.Checked
 			End If
