@@ -318,7 +318,9 @@ DerrChybaKonverzie:
                 Dim fld1 As Recordset
                 fld1 = datadb.OpenRecordset("SELECT * FROM Oddelenia WHERE OIndex < 500 ORDER BY Name1", DAO.RecordsetTypeEnum.dbOpenDynaset)
                 fld1.FindFirst("oindex= " & CStr(Selectedodd))
-                graphics_.DrawString("Oddelenie: " & fld1.Fields(1).Value, my_Font_, Brushes.Black, CurrentX, CurrentY)
+                If Not fld1.NoMatch Then
+                    graphics_.DrawString("Oddelenie: " & fld1.Fields(1).Value, my_Font_, Brushes.Black, CurrentX, CurrentY)
+                End If
                 fld1.Close()
 
                 CurrentX = 500 / ZOOM
@@ -362,6 +364,7 @@ DerrChybaKonverzie:
         CurrentX = 500 / ZOOM
         CurrentY = CurrentY + 300 / ZOOM
 
+        my_Font_.Dispose()
         my_Font_ = New Font("Arial CE", 7.7!, FontStyle.Regular)
 
         ' The footer appears only when both grids finished on this page.
@@ -370,6 +373,7 @@ DerrChybaKonverzie:
                 my_Font_, Brushes.Black, CurrentX, CurrentY)
         End If
 
+        my_Font_.Dispose()
         Return preview_some_text_printed
 
     End Function
@@ -484,11 +488,12 @@ DalsiStlpec:
 
                 Else
 
+                    Dim riadok_presahuje As Boolean = Pvyska <= PrewY + frmMain.dbgDoch.RowHeight(PrewI) / ZOOM
                     PrewY = CInt(PrewY + frmMain.dbgDoch.RowHeight(PrewI) / ZOOM)
                     ' The row did not fit, so the page ends here. PrewI stays on this row so the
                     ' next page starts with it, and moze_tlacit tells ShowPreview that rows
                     ' remain.
-                    If PrewY > Pvyska Then
+                    If riadok_presahuje Then
                         PrewY = CInt(1000 / ZOOM)
                         moze_tlacit = False '' Nastavim, aby program nevedel tlacit lebo neviem, ci to neskore netlacil do vsetkych podprogramov, ktore budu volane ?! co som rozchodil kod... Tiez by som sa priklonil k nazoru nech v print preview nikdy netlaci
                         S1 = True
@@ -504,6 +509,9 @@ DalsiStlpec:
 
 Derr1:
 
+        myPen.Dispose()
+        myFont0.Dispose()
+        myFont1.Dispose()
         PrewdbgDoch = S1
     End Function
 
@@ -521,6 +529,7 @@ Derr1:
         myPen = New Pen(Brushes.Black, Pen_width) 'bez berie jej atributy pera
 
         If frmMain.dbgSumar.Visible = False Then 'Ak sa nezobrazuje dbgsumar na obrazovke
+            myPen.Dispose()
             Exit Function
         End If
 
@@ -577,6 +586,8 @@ Derr1:
             PrewS = 0
         End If
 Koniec:
+        myPen.Dispose()
+        If myFont IsNot Nothing Then myFont.Dispose()
         PrewSumar = S1
     End Function
 
