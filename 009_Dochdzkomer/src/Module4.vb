@@ -107,8 +107,11 @@ Module Module4
             ' Fields 4 and 5 are Popis1 and Popis2, so both text columns accept empty strings.
             .Fields(4).AllowZeroLength = True
             .Fields(5).AllowZeroLength = True
-            .CreateIndex("IndexPTyp")
+            Dim idx As dao.Index = .CreateIndex("IndexPTyp")
+            idx.Fields.Append(idx.CreateField("PTyp"))
+            .Indexes.Append(idx)
         End With
+        datadb.TableDefs.Append(tab)
         datadb.TableDefs.Refresh()
 
 
@@ -229,7 +232,7 @@ NezaokruhluZaciatok:
         If TimeValue(Cas) <= Cas1 Then
             ZaokruhliObedPrichodPodlaIntervalu = Cas1
         Else
-            ZaokruhliObedPrichodPodlaIntervalu = Date.FromOADate(Cas1.ToOADate + TimeValue(settrs.Fields(14).Value).ToOADate)
+            ZaokruhliObedPrichodPodlaIntervalu = Date.FromOADate(Cas1.ToOADate + CDbl(settrs.Fields(14).Value) / 1440)
         End If
     End Function
     Function ZaokruhliObedOdchodPodlaIntervalu(ByRef Cas As System.DateTime, ByRef smena As Short) As System.DateTime
@@ -248,7 +251,7 @@ NezaokruhluZaciatok:
         If TimeValue(Cas) >= Cas1 Then
             ZaokruhliObedOdchodPodlaIntervalu = Cas1
         Else
-            ZaokruhliObedOdchodPodlaIntervalu = Date.FromOADate(Cas1.ToOADate - TimeValue(settrs.Fields(14).Value).ToOADate)
+            ZaokruhliObedOdchodPodlaIntervalu = Date.FromOADate(Cas1.ToOADate - CDbl(settrs.Fields(14).Value) / 1440)
         End If
     End Function
     Function ZaokruhliVecerPodlaIntervalu(ByRef Cas As System.DateTime, ByRef smena As Short) As System.DateTime
@@ -376,6 +379,10 @@ NezaokruhluZaciatok:
         ' Only holidays in the month of DatumOd are read. A holiday is subtracted only when its
         ' day lies strictly between the two end days, whatever weekday it falls on.
         SvetkyRS = datadb.OpenRecordset("SELECT * FROM sviatky WHERE Month(datum) = " & CStr(Month((DatumOd))))
+        If SvetkyRS.RecordCount > 0 Then
+            SvetkyRS.MoveLast()
+            SvetkyRS.MoveFirst()
+        End If
         For i = 0 To SvetkyRS.RecordCount - 1
             If CDate((SvetkyRS.Fields(0).Value)).Day > DatumOd.Day And CDate((SvetkyRS.Fields(0).Value)).Day < DatumDo.Day Then
                 PocetSoboT = PocetSoboT + 1
@@ -481,6 +488,11 @@ Chyba:
             CurrentRS.MoveNext()
         End While
         CurrentRS.Close()
+        CurrentRS = Nothing
+        RSBuilder.Close()
+        RSBuilder = Nothing
+        rs.Close()
+        rs = Nothing
 
         ' Messages collected across all terminals are shown once, at the end.
         If Not prepared = "" Then
@@ -491,6 +503,9 @@ Chyba:
 chyba:
         ' Any error while writing to a terminal ends up here. The work state is reset on both
         ' paths.
+        If Not CurrentRS Is Nothing Then CurrentRS.Close()
+        If Not RSBuilder Is Nothing Then RSBuilder.Close()
+        If Not rs Is Nothing Then rs.Close()
         MsgBox1("Údaje sa nezapísali. Zlyhalo pripojenie na dochádzkový terminál TOUCH. Skontrolujte sieťové pripojenie, alebo cestu k dochádzkovému terminálu v menu: Nastavenie/Terminál TOUCH a skúste to znovu. ")
         SetWorkState("")
     End Function
