@@ -17,6 +17,8 @@ Partial Module Modulepruzpracmesiacbezzmeny
         On Error GoTo err_
 
         Dim rs2 As DAO.Recordset
+        Dim odpocitane As Boolean = False
+        Dim VP22znizene As Boolean = False
         ' Only stamps with Type below 3 for this person and date, oldest first, so the last
         ' row is the latest stamp. PecDat goes in as text and must be readable by DateValue.
         rs2 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "')AND Type < 3 ORDER BY Time1")
@@ -180,6 +182,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
 
                     posledna_zmena()
                 End If
+                rs3.Close()
             End If
 
             ' Same as the case above for start and end both before CasovePrekrytie, matching
@@ -216,6 +219,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
 
                     posledna_zmena()
                 End If
+                rs3.Close()
             End If
 
             Dim tmpNocne As Single
@@ -298,6 +302,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
         ' reaches nastrs.Fields(59). The row's Fields(37) flag is set afterwards, so each row
         ' is deducted only once.
         If VP22 >= nastrs.Fields(59).Value And Not rs2.Fields(37).Value Then
+            odpocitane = True
 
             If (VP8 > 0) Then
                 VP8 = VP8 - (IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value))
@@ -378,8 +383,9 @@ Partial Module Modulepruzpracmesiacbezzmeny
         VP32 = rs2.Fields(32).Value
         VP33 = rs2.Fields(33).Value
         VP34 = rs2.Fields(34).Value
+        ' Late from the break: the return in rs comes after the break end in the settings.
         If rs2.Fields(5).Value = 11 Then
-            If rs.Fields(1).Value > CasZaciatkuRana2 Then
+            If TimeValue(rs.Fields(1).Value) > TimeValue(nastrs.Fields(17 + rs.Fields(4).Value).Value) Then
                 VP34 = 1
             End If
         End If
@@ -402,7 +408,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
                 ' unchanged.
                 tmp1d = VP31
 
-                If nastrs.Fields(47).Value And GetDochType(rs2, nastrs, rs2.Fields(2).Value) = 11 AndAlso (DatePart(DateInterval.Minute, rs.Fields(1).Value) \ nastrs.Fields(14).Value) * 60 <> DatePart(DateInterval.Minute, rs.Fields(1).Value) Then
+                If nastrs.Fields(47).Value And GetDochType(rs2, nastrs, rs2.Fields(2).Value) = 11 AndAlso (DatePart(DateInterval.Minute, rs.Fields(1).Value) \ nastrs.Fields(14).Value) * nastrs.Fields(14).Value <> DatePart(DateInterval.Minute, rs.Fields(1).Value) Then
                     ' One step in hours, e.g. 15 / 60 = 0.25.
                     VP33 = VP33 + (nastrs.Fields(14).Value / 60)
                 End If
@@ -429,15 +435,15 @@ Partial Module Modulepruzpracmesiacbezzmeny
         Exit Sub
 
 ' Any runtime error above lands here, including an empty day. The day's stored values are not
-' added. Only the break deduction is applied to the current totals, and rs.Fields(37) shows
-' whether it ran.
+' added. Only the break deduction is applied to the current totals, if it has not run above, and
+' rs.Fields(37) shows whether it ran.
 err_:
 
         VP28 = VP19
-        rs.Fields(37).Value = False
+        rs.Fields(37).Value = odpocitane
         ' j stays True unless the deduction below runs, which sets it back to False.
         j = True
-        If VP22 >= nastrs.Fields(59).Value Then
+        If VP22 >= nastrs.Fields(59).Value And Not odpocitane Then
             rs.Fields(37).Value = True
             If VP8 > 0 Then
                 VP8 = VP8 - (IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value))
@@ -456,6 +462,7 @@ err_:
 
                 If VP22 >= nastrs.Fields(59).Value Then
                     VP22 = VP22 - (IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value))
+                    VP22znizene = True
                 End If
             Else
                 If VP19 < 0 Then VP19 = 0
@@ -463,7 +470,7 @@ err_:
 
             If VP19 >= nastrs.Fields(59).Value Then
                 VP19 = VP19 - (IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value))
-                VP22 = VP22 - (IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value))
+                If Not VP22znizene Then VP22 = VP22 - (IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value))
             End If
 
             VP28 = VP19
@@ -496,6 +503,8 @@ err_:
         Else
 
         End If
+
+        If rs2 IsNot Nothing Then rs2.Close()
 
     End Sub
 End Module
