@@ -149,9 +149,11 @@ Partial Module Modulepruzpracmesiacbezzmeny
         settrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & rs.Fields(9).Value & " ORDER BY Time1,time2", DAO.RecordsetTypeEnum.dbOpenForwardOnly)
         Dim tmprs As DAO.Recordset = datadb.OpenRecordset(CreateDovZostSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
         tmprs.Filter = "PIndex = " & rs.Fields(9).Value
-        tmprs = tmprs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenForwardOnly)
+        Dim fltrs As DAO.Recordset = tmprs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
         ' Remaining leave is field 11 minus the type 7 total.
-        GetDovZost = rs.Fields(11).Value - SumarizeCerp(tmprs, 7)
+        GetDovZost = rs.Fields(11).Value - SumarizeCerp(fltrs, 7)
+        fltrs.Close()
+        tmprs.Close()
 
         settrs.Close()
 
