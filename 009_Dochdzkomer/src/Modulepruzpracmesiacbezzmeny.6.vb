@@ -10,6 +10,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
         Dim rs0 As DAO.Recordset = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) <= DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ' With more than one clock-in, the second-to-last by Time2 is used. With exactly one,
         ' that one is used.
+        rs0.MoveLast()
         If rs0.RecordCount > 1 Then
             rs0.MoveLast()
             rs0.MovePrevious()
@@ -36,9 +37,9 @@ Partial Module Modulepruzpracmesiacbezzmeny
         rs.FindLast("DateValue(Time2) = DateValue('" & DateValue(CDate(DajDen3)) & "')")
         If rs.NoMatch Then GoTo VytvorNovyZaznam
         If rs0.Fields(5).Value = 11 Then
-            If (rs.Fields(1).Value = DajDen1 & rs.Fields(2).Value) = (DajDen2.ToOADate <> 0) Then GoTo rozd
-            ' For kind 11, only a record with exactly this start and end is edited. Otherwise
+            ' For kind 11, a record with exactly this start and end is saved as it is. Otherwise
             ' a new one is added.
+            If rs.Fields(1).Value = DajDen1 And rs.Fields(2).Value = DajDen2 Then rs.Edit() : GoTo rozd
             If rs.Fields(1).Value <> DajDen1 Or rs.Fields(2).Value <> DajDen2 Then GoTo VytvorNovyZaznam
         End If
         rs.Edit()
@@ -89,6 +90,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
         End If
         GoTo rozd
 VytvorNovyZaznam:
+        If rs IsNot Nothing Then rs.Close()
         rs = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         rs.AddNew()
         rs.Fields(0).Value = PeciRS.Fields(0).Value
