@@ -14,8 +14,10 @@ Partial Module Modulepruzpracmesiacbezzmeny
         RS1 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) < DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Date", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         If RS1.RecordCount < 1 Then
             PrvyDenPred(PeciRS, nastrs, DajDen1, DajDen2, DajDen3)
+            RS1.Close()
             Exit Sub
         End If
+        RS1.Close()
         ' Any error from here until the next handler jumps to RS10 and then to creating a new
         ' period.
         On Error GoTo RS10
@@ -44,7 +46,9 @@ Partial Module Modulepruzpracmesiacbezzmeny
         If Not RS3.NoMatch Then
             If RS1.Fields(5).Value = 11 Then
                 'kratkodoba
-                If (RS3.Fields(1).Value = DajDen1 & RS3.Fields(2).Value) = (DajDen2.ToOADate() <> 0) Then
+                If RS3.Fields(1).Value = DajDen1 And RS3.Fields(2).Value = DajDen2 Then
+                    ' The record already holds these times: it is saved as it is.
+                    RS3.Edit()
                     GoTo uloz
                 ElseIf RS3.Fields(1).Value <> DajDen1 Or RS3.Fields(2).Value <> DajDen2 Then
                     GoTo prehod
@@ -103,10 +107,12 @@ Partial Module Modulepruzpracmesiacbezzmeny
 RS10:
         ' Reloads every stamp of the person, regardless of date or type, so RS1 points at the
         ' latest one.
+        RS1.Close()
         RS1 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         RS1.MoveLast()
 prehod:
         'nove obdobie
+        If RS3 IsNot Nothing Then RS3.Close()
         RS3 = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         RS3.AddNew()
         RS3.Fields(0).Value = PeciRS.Fields(0).Value
