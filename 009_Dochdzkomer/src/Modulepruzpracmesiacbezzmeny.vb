@@ -13,7 +13,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
             pDelPeciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 and type=4 AND timevalue(time1)<>'0:00:00' and timevalue(date)='0:00:00' ORDER BY Date")
         End If
         ' Only the first matching stamp ordered by Date is deleted.
-        pDelPeciRS.Delete()
+        If pDelPeciRS.EOF = False Then pDelPeciRS.Delete()
         pDelPeciRS.Close()
 err_gui:
     End Sub
@@ -111,7 +111,7 @@ err_gui:
         Do While (pDelPeciRS.EOF = False) And (pDelPeciRS.BOF = False)
             If pDelPeciRS.Fields(1).Value < Datum Then Exit Do Else pDelPeciRS.MovePrevious()
         Loop
-        If pDelPeciRS.EOF = True Then pDelPeciRS.MoveFirst()
+        If (pDelPeciRS.BOF = True) And (pDelPeciRS.EOF = False) Then pDelPeciRS.MoveFirst()
         Do While pDelPeciRS.EOF = False
             ' Type 11 hours are collected into znizit whether or not the stamp is then deleted.
             If pDelPeciRS.Fields(4).Value = 11 Then
@@ -134,6 +134,7 @@ err_gui:
         Dim pEditPeciRS As DAO.Recordset
         pEditPeciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 AND Type < 3 ORDER BY Date")
         ' Only the first matching stamp ordered by Date is edited.
+        If pEditPeciRS.EOF = True Then pEditPeciRS.Close() : Exit Sub
         pEditPeciRS.Edit()
         pEditPeciRS.Fields(4).Value = GetDochType(PeciRS, nastrs, PeciRS.Fields(6).Value)
         pEditPeciRS.Fields(5).Value = PeciRS.Fields(5).Value
