@@ -6,7 +6,7 @@ Partial Module Modulepruzpracsmenysosmenou
     ''' </summary>
     Public Sub pruzpracmesiacsosmenouPrestToltPec(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef rs As DAO.Recordset, ByRef nastrs As DAO.Recordset)
         Dim PecDatDo As Date, PecDatOd As Date, pomcas As Object, PecDatKoniec As Date, Minuty As Single, MinutyPrest As Short, rs1 As DAO.Recordset, VP22zvysene As Decimal, VP23zvysene As Decimal, AtTime As Object
-        Dim VP_nap8zvysene As Decimal, VP_nap9zvysene As Decimal, VP_nap10zvysene As Decimal, qd As DAO.QueryDef
+        Dim VP_nap8zvysene As Decimal, VP_nap9zvysene As Decimal, VP_nap10zvysene As Decimal, qd As DAO.QueryDef, VP22znizene As Boolean, odpocitane As Boolean
         ' The schedule times sit in consecutive settings columns, so the shift number in column 4
         ' of the current record picks the column by offset.
         PecDatOd = CDate(FormatDateTime(CDate(rs.Fields(1).Value), DateFormat.LongDate) & " " & nastrs.Fields(17 + rs.Fields(4).Value).Value)
@@ -102,6 +102,7 @@ Partial Module Modulepruzpracsmenysosmenou
         znizit = 0
         'ak je prekroceny koniec rozvrhu tento den
         If VP22 >= nastrs.Fields(59).Value And Not rs1.Fields(37).Value Then
+            odpocitane = True
             'ak je PP
             If VP8 > 0 Then VP8 = VP8 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             If VP9 > 0 Then VP9 = VP9 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
@@ -162,13 +163,14 @@ Partial Module Modulepruzpracsmenysosmenou
         rs1.Close()
         Exit Sub
 ChybaOsetruj:
+        If Not rs1 Is Nothing Then rs1.Close()
         VP28 = VP19 'dosledok
 
-        rs.Fields(37).Value = False
+        rs.Fields(37).Value = odpocitane
         AtTime = True
         ' No per-record flag exists here, so the deduction depends only on the totals reaching the
-        ' threshold.
-        If VP22 >= nastrs.Fields(59).Value Then
+        ' threshold, unless it already ran above before the error.
+        If VP22 >= nastrs.Fields(59).Value And Not odpocitane Then
             rs.Fields(37).Value = True
             If VP8 > 0 Then VP8 = VP8 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             If VP9 > 0 Then VP9 = VP9 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
@@ -177,13 +179,14 @@ ChybaOsetruj:
                 VP23 = VP23 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
                 If VP22 >= nastrs.Fields(59).Value Then
                     VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
+                    VP22znizene = True
                 End If
             Else
                 If VP19 < 0 Then VP19 = 0
             End If
             If VP19 >= nastrs.Fields(59).Value Then
                 VP19 = VP19 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
-                VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
+                If Not VP22znizene Then VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             End If
             VP28 = VP19 'dosledok
             VP26 = VP26 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
