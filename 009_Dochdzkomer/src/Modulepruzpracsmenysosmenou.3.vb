@@ -49,9 +49,9 @@ Partial Module Modulepruzpracsmenysosmenou
                     pindex = rsPec.Fields(0).Value
 
                     DelToltPec2(datum, pindex, False)
-                    rsPec.Fields(0).Value = pindex
 
                     rsPec.Edit()
+                    rsPec.Fields(0).Value = pindex
                     rsPec.Fields(2).Value = Pecs(pecIdx).time
                     rsPec.Fields(3).Value = 1
                     rsPec.Fields(5).Value = Pecs(pecIdx).Type
@@ -281,8 +281,7 @@ Partial Module Modulepruzpracsmenysosmenou
                                 VP19 = VP22 - VP23
                                 VP28 = VP22 - VP23
                             Else
-                                ' Here VP23 is capped only on flagged days. On other days it keeps
-                                ' the value left by the earlier calls.
+                                ' Here VP23 is capped on flagged days, and on other days it is 0.
                                 If rsSet.Fields(34 + Weekday(CDate(rsPec.Fields(6).Value), FirstDayOfWeek.Monday)).Value Then
                                     If VP22 > rsSet.Fields(26).Value Then
                                         VP23 = rsSet.Fields(26).Value
@@ -290,6 +289,7 @@ Partial Module Modulepruzpracsmenysosmenou
                                         VP23 = VP22
                                     End If
                                 End If
+                                If rsSet.Fields(34 + Weekday(CDate(rsPec.Fields(6).Value), FirstDayOfWeek.Monday)).Value = False Then VP23 = 0
                                 dayOfs = Weekday(CDate(rsPec.Fields(6).Value), FirstDayOfWeek.Monday) - 1
                                 extra = 0
                                 If rsSet.Fields(35 + dayOfs).Value And VP22 < rsSet.Fields(26).Value Then
@@ -355,8 +355,7 @@ Partial Module Modulepruzpracsmenysosmenou
                         ' Later days are revised only unless setting 47 is on and 28 is off.
                         If rsSet.Fields(47).Value = True AndAlso rsSet.Fields(28).Value = False Then
                         Else
-                            ' From here to the end of the procedure, any error jumps to errExt.
-                            ' This applies to the following iterations too, and errExt still
+                            ' From here to errExt, any error jumps to errExt, which still
                             ' requeries, ends the scan and closes rsSet.
                             On Error GoTo errExt
                             ' Takes this person's records on later dates with HodinyvRSmene = 0.
@@ -378,6 +377,7 @@ Partial Module Modulepruzpracsmenysosmenou
                         End If
 
 errExt:
+                        On Error GoTo 0
                         ' Requery re-runs the query so the recordset includes the row just added.
                         rsPec.Requery()
                         ' Ends the scan after the first matching departure.
