@@ -178,6 +178,7 @@ Partial Module Modulepruzpracsmenysosmenou
                     iFadk += iFsob
                     Sum.ON_Hours += iFned
             End Select
+            locpecrs.Close()
         Next
         ' Sum.Sum includes type 9 hours, with whole-day ones counted at the daily norm.
         Sum.Sum = Sum.smena1 + Sum.Smena2 + Sum.Smena3 + iFadk
@@ -304,7 +305,7 @@ labelout:
         Dim newrs As DAO.Recordset = rs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
         rs.Filter = ""
         ' A shift with no records gives 0.
-        If newrs.EOF Then Return SumSmena2
+        If newrs.EOF Then newrs.Close() : Return SumSmena2
         ' RecordCount on a snapshot is complete only after MoveLast. count is needed to recognise
         ' the last record by AbsolutePosition, which is zero-based.
         newrs.MoveLast()
@@ -353,6 +354,7 @@ labelout:
             d = d + DateDiff1(DateInterval.Minute, dt1, dt2) / 60 + iFrd
             newrs.MoveNext()
         Loop
+        newrs.Close()
 
         Return d
     End Function
@@ -399,8 +401,11 @@ labelout:
         settrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & rs.Fields(9).Value & " ORDER BY Time1,time2")
         Dim newrs As DAO.Recordset = datadb.OpenRecordset(CreateDovZostSQL)
         newrs.Filter = "PIndex = " & rs.Fields(9).Value
+        Dim firstrs As DAO.Recordset = newrs
         newrs = newrs.OpenRecordset
         GetDovZost = CDec(rs.Fields(11).Value) - SumarizeCerp(newrs, 1I)
+        newrs.Close()
+        firstrs.Close()
         settrs.Close()
 
     End Function
