@@ -13,6 +13,7 @@ Partial Module Modulepruzpracsmenysosmenou
                                      " AND DateValue(Date) <= DateValue('" & DajDen1 & "')" & "AND Type < 3" & _
                                      " ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ' With more than one stamp, use the second-to-last by Time2. Otherwise use the only one.
+        mozu1.MoveLast()
         If mozu1.RecordCount > 1 Then
             mozu1.MoveLast()
             mozu1.MovePrevious()
@@ -41,7 +42,9 @@ Partial Module Modulepruzpracsmenysosmenou
         mozu2.FindLast("DateValue(Time2) = DateValue('" & CStr(DateValue(CStr(DajDen3))) & "')")
         If mozu2.NoMatch Then GoTo ZMZ_err3
         If mozu1.Fields(5).Value = 11 Then
-            If (mozu2.Fields(1).Value = DajDen1 & mozu2.Fields(2).Value) = (DajDen2.ToOADate <> 0) Then
+            If (mozu2.Fields(1).Value = DajDen1) And (mozu2.Fields(2).Value = DajDen2) Then
+                ' The record already holds these times: it is saved as it is.
+                mozu2.Edit()
                 GoTo ZMZ_err3
             ElseIf (mozu2.Fields(1).Value <> DajDen1) Or (mozu2.Fields(2).Value <> DajDen2) Then
                 GoTo ZMZ_err2
@@ -96,6 +99,7 @@ Partial Module Modulepruzpracsmenysosmenou
         End Select
         GoTo ZMZ_err3
 ZMZ_err2:
+        If mozu2 IsNot Nothing Then mozu2.Close()
         mozu2 = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         mozu2.AddNew()
         mozu2.Fields(0).Value = PeciRS.Fields(0).Value
