@@ -14,6 +14,7 @@ Partial Module Modulepruzpracsmenysosmenou
         ciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) < DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Date", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         If ciRS.RecordCount < 1 Then
             PrvyDenPred(PeciRS, nastrs, DajDen1, DajDen2, DajDen3)
+            ciRS.Close()
             Exit Sub
         End If
 
@@ -22,6 +23,8 @@ Partial Module Modulepruzpracsmenysosmenou
         On Error GoTo errorPruz11
 
 
+        ciRS.Close()
+        ciRS = Nothing
         ciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) <= DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ' On an empty set MoveLast raises an error, so that case goes to errorPruz11.
         ciRS.MoveLast()
@@ -64,8 +67,10 @@ Partial Module Modulepruzpracsmenysosmenou
 
             If ciRS.Fields(5).Value = 11 Then
 
-                If (mrs3.Fields(1).Value = DajDen1 & mrs3.Fields(2).Value) = (DajDen2.ToOADate <> 0) Then
+                If mrs3.Fields(1).Value = DajDen1 AndAlso mrs3.Fields(2).Value = DajDen2 Then
 
+                    ' The record already holds these times: it is saved as it is.
+                    mrs3.Edit()
                     GoTo l4
 
                 End If
@@ -158,12 +163,14 @@ Partial Module Modulepruzpracsmenysosmenou
 
 errorPruz11:
 
+        If ciRS IsNot Nothing Then ciRS.Close()
         ciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ciRS.MoveLast()
 
 errorPruz13:
 
         ' Opened only to add a record, so no filter is needed.
+        If mrs3 IsNot Nothing Then mrs3.Close()
         mrs3 = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
 
         mrs3.AddNew()
