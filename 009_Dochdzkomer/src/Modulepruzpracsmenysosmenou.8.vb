@@ -68,6 +68,7 @@ Partial Module Modulepruzpracsmenysosmenou
         End If
 addnew:
         ' The new row is added through a recordset over the whole table, not the filtered one.
+        If Not PecDPrs Is Nothing Then PecDPrs.Close()
         PecDPrs = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         PecDPrs.AddNew()
         PecDPrs.Fields(0).Value = PeciRS.Fields(0).Value
@@ -153,10 +154,15 @@ cont:
         ' Only the first Type 5 record starting on PecDat is deleted. If none is found, nothing
         ' changes.
         PecDPrs.FindFirst("DateValue(Time1) = DateValue('" & DateValue(CStr(PecDat)) & "')")
-        If PecDPrs.NoMatch Then Exit Sub
+        If PecDPrs.NoMatch Then
+            PecDPrs.Close()
+            Exit Sub
+        End If
         PecDPrs.Delete()
         PecDPrs.Close()
+        Exit Sub
 err_handler:
+        If Not PecDPrs Is Nothing Then PecDPrs.Close()
     End Sub
     ''' <summary>
     ''' Adds or updates the supplementary record starting on PecDat and books nastrs field 26 minus
@@ -195,6 +201,7 @@ err_handler:
             GoTo cont
         End If
 addnew:
+        If Not PecDPrs Is Nothing Then PecDPrs.Close()
         PecDPrs = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         PecDPrs.AddNew()
         PecDPrs.Fields(0).Value = PeciRS.Fields(0).Value
