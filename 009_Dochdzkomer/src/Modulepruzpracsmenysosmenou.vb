@@ -10,10 +10,12 @@ Partial Module Modulepruzpracsmenysosmenou
             vyhbaRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & CStr(PecDat) & "') AND HodinyvRSmene = 0 and type=4 AND timevalue(time1)<>'0:00:00' and timevalue(date)='0:00:00' ORDER BY Date")
         End If
         ' Only the first matching record, the earliest by Date, is deleted. With no match, Delete
-        ' raises an error and the jump to Err_Renamed ends the sub without further action.
+        ' raises an error and the jump to Err_Renamed ends the sub after closing the recordset.
         vyhbaRS.Delete()
         vyhbaRS.Close()
+        vyhbaRS = Nothing
 Err_Renamed:
+        If Not vyhbaRS Is Nothing Then vyhbaRS.Close()
     End Sub
     Private Sub DelToltPec1(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean)
         On Error GoTo Err_Renamed
@@ -85,6 +87,8 @@ Err_Renamed:
         posledna_zmena()
         vyhbaRS.Requery()
         vyhbaRS.Close()
+        vyhbaRS = Nothing
 Err_Renamed:
+        If Not vyhbaRS Is Nothing Then vyhbaRS.Close()
     End Sub
 End Module
