@@ -17,6 +17,7 @@ Partial Module Modulepruzpractyzden
         Dim CasPoz As Date
         Dim CasPred As Date, CasPoD As Date
         Dim hodist As Single
+        Dim odpocitane As Boolean, VP22znizene As Boolean
         CasPoD = CDate(FormatDateTime(CDate(rs.Fields(1).Value), vbLongDate) & " " & nastrs.Fields(17 + rs.Fields(4).Value).Value)
         CasPoz = CDate(FormatDateTime(CDate(rs.Fields(1).Value), vbLongDate) & " " & nastrs.Fields(10 + rs.Fields(4).Value).Value)
         ' Any runtime error below jumps to prestky. This includes MoveLast on an empty result when
@@ -59,8 +60,7 @@ Partial Module Modulepruzpractyzden
             perexc = nastrs.Fields(14 + rs.Fields(4).Value).Value
             CasPred = nastrs.Fields(17 + rs.Fields(4).Value).Value
             ' From here CasPoD and CasPoz hold only the time of day of the previous and current
-            ' stamps, replacing the values built above. The comparisons below and the VP34 check
-            ' use these.
+            ' stamps, replacing the values built above. The comparisons below use these.
             CasPoD = TimeValue(rs1.Fields(2).Value)
             CasPoz = TimeValue(rs.Fields(1).Value)
             If perexc > CasPoD And perexc < CasPoz And CasPoz < CasPred Then
@@ -142,6 +142,7 @@ Partial Module Modulepruzpractyzden
                     rs2.Update(1)
                     posledna_zmena()
                 End If
+                rs2.Close()
             End If
             If CasPoz < perexc And CasPoD < perexc Then
                 rs2 = datadb.OpenRecordset("Select * from Peciatky where datevalue(time1)=datevalue('" & rs1.Fields(1).Value & "') and timevalue(time1)=timevalue('" & CasPoD & "') and datevalue(time2)=datevalue('" & rs.Fields(1).Value & "') and timevalue(time2)=timevalue('" & perexc & "') and pindex=" & rs.Fields(0).Value)
@@ -167,6 +168,7 @@ Partial Module Modulepruzpractyzden
                     rs2.Update(1)
                     posledna_zmena()
                 End If
+                rs2.Close()
             End If
             ' Sums the minutes of perexc and CasPred past their last whole interval, keeps whole
             ' intervals only, and converts to hours. At 15 minutes, 11:50 and 12:40 leave 5 + 10 =
@@ -217,6 +219,7 @@ Partial Module Modulepruzpractyzden
         ' then set, so later calls for the same row skip this step. VP19 and VP26 to VP31 are
         ' clamped at zero.
         If VP22 >= nastrs.Fields(59).Value And Not rs1.Fields(37).Value Then
+            odpocitane = True
             If VP8 > 0 Then VP8 = VP8 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             If VP9 > 0 Then VP9 = VP9 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             If VP10 > 0 Then VP10 = VP10 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
@@ -263,8 +266,9 @@ Partial Module Modulepruzpractyzden
         VP32 = rs1.Fields(32).Value
         VP33 = rs1.Fields(33).Value
         VP34 = rs1.Fields(34).Value
+        ' Late from the break: the return in rs comes after the break end in the settings.
         If rs1.Fields(5).Value = 11 Then
-            If rs.Fields(1).Value > CasPoD Then
+            If TimeValue(rs.Fields(1).Value) > TimeValue(nastrs.Fields(17 + rs.Fields(4).Value).Value) Then
                 VP34 = 1
             End If
         End If
@@ -278,7 +282,7 @@ Partial Module Modulepruzpractyzden
                 ' Whatever PridajPecPo leaves in VP31 is discarded.
                 pVP31 = VP31
                 If nastrs.Fields(47).Value And 11 = GetDochType(rs1, nastrs, rs1.Fields(2).Value) Then
-                    If (DatePart(DateInterval.Minute, rs.Fields(1).Value) \ nastrs.Fields(14).Value) * 60 <> DatePart(DateInterval.Minute, rs.Fields(1).Value) Then
+                    If (DatePart(DateInterval.Minute, rs.Fields(1).Value) \ nastrs.Fields(14).Value) * nastrs.Fields(14).Value <> DatePart(DateInterval.Minute, rs.Fields(1).Value) Then
                         VP33 = VP33 + (nastrs.Fields(14).Value / 60)
                     End If
                 End If
@@ -300,13 +304,14 @@ Partial Module Modulepruzpractyzden
         ' path.
         VP28 = VP19
         Exit Sub
-' Reached on any error above. nerob_sa stays True unless VP22 reaches setting 59. In that case the
-' deduction runs and rs field 37 is set.
+' Reached on any error above. nerob_sa stays True unless VP22 reaches setting 59 and the deduction
+' above has not run. In that case the deduction runs and rs field 37 is set.
 prestky:
+        If rs1 IsNot Nothing Then rs1.Close()
         VP28 = VP19
-        rs.Fields(37).Value = False
+        rs.Fields(37).Value = odpocitane
         nerob_sa = True
-        If VP22 >= nastrs.Fields(59).Value Then
+        If VP22 >= nastrs.Fields(59).Value And Not odpocitane Then
             rs.Fields(37).Value = True
             If VP8 > 0 Then VP8 = VP8 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             If VP9 > 0 Then VP9 = VP9 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
@@ -315,13 +320,14 @@ prestky:
                 VP23 = VP23 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
                 If VP22 >= nastrs.Fields(59).Value Then
                     VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
+                    VP22znizene = True
                 End If
             Else
                 If VP19 < 0 Then VP19 = 0
             End If
             If VP19 >= nastrs.Fields(59).Value Then
                 VP19 = VP19 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
-                VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
+                If Not VP22znizene Then VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             End If
             VP28 = VP19
             VP26 = VP26 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
