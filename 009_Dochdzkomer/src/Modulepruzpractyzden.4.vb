@@ -190,12 +190,15 @@ Partial Module Modulepruzpractyzden
 
         tmprs.Filter = "PIndex = " & rs.Fields(9).Value
         ' A Filter only affects recordsets opened from this one, so the recordset is reopened.
-        tmprs = tmprs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        Dim fltrs As DAO.Recordset = tmprs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        tmprs.Close()
+        tmprs = fltrs
 
         ' Type 7 takes the Smena branch of SumarizeCerp, so the result is field 11 minus the sum
         ' of field 21 for Smena 7 rows.
         GetDovZost = rs.Fields(11).Value - SumarizeCerp(tmprs, 7)
 
+        tmprs.Close()
         settrs.Close()
 
     End Function
