@@ -117,7 +117,7 @@ Partial Module Modulepruzpractyzden
         rs.AddNew()
 
         ' If the stamp row is at its end or has no person, the passed pecirs0 is used instead.
-        If IsDBNull(PeciRS.Fields(0).Value) Or PeciRS.EOF Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(0).Value) Then
             rs.Fields(0).Value = pecirs0
         Else
             rs.Fields(0).Value = PeciRS.Fields(0).Value
@@ -127,7 +127,7 @@ Partial Module Modulepruzpractyzden
         rs.Fields(2).Value = DajDen
 
         rs.Fields(3).Value = 4
-        If IsDBNull(PeciRS.Fields(5).Value) Or PeciRS.EOF Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(5).Value) Then
             rs.Fields(4).Value = 4
         Else
             rs.Fields(4).Value = GetDochType(PeciRS, nastrs, DajDen)
@@ -135,7 +135,7 @@ Partial Module Modulepruzpractyzden
         ' Type 14 is stored as 6, so in the Select below its hours go to field 13 and Case 14 is
         ' not reached.
         If rs.Fields(4).Value = 14 Then rs.Fields(4).Value = 6
-        If IsDBNull(PeciRS.Fields(5).Value) Or PeciRS.EOF Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(5).Value) Then
             rs.Fields(5).Value = pecirs5
         Else
             rs.Fields(5).Value = PeciRS.Fields(5).Value
