@@ -9,6 +9,7 @@ Partial Module Modulepruzpractyzden
         Dim x1p As DAO.Recordset = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) <= DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ' Rows are ordered by Time2, so with two or more rows this reads the second-to-last one.
         ' With a single row it reads that row.
+        x1p.MoveLast()
         If x1p.RecordCount > 1 Then
             x1p.MoveLast()
             x1p.MovePrevious()
@@ -36,8 +37,9 @@ Partial Module Modulepruzpractyzden
 
         If cardp.NoMatch = True Then GoTo x2
         If x1p.Fields(5).Value = 11 Then
-            If cardp.Fields(1).Value = DajDen1 & cardp.Fields(2).Value = (DajDen2.ToOADate <> 0.0) Then GoTo x2
-            ' A record with a different interval is kept as it is, and a new one is added at x1.
+            ' A record with the same interval is saved as it is. One with a different interval is
+            ' kept as it is, and a new one is added at x1.
+            If cardp.Fields(1).Value = DajDen1 And cardp.Fields(2).Value = DajDen2 Then cardp.Edit() : GoTo x2
             If cardp.Fields(1).Value <> DajDen1 Or cardp.Fields(2).Value <> DajDen2 Then GoTo x1
         End If
         cardp.Edit()
@@ -92,6 +94,7 @@ Partial Module Modulepruzpractyzden
 x1:
         ' This reopens cardp over the whole table so the new row is not limited to the earlier
         ' filter.
+        If cardp IsNot Nothing Then cardp.Close()
         cardp = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         cardp.AddNew()
         cardp.Fields(0).Value = PeciRS.Fields(0).Value
