@@ -18,6 +18,7 @@ Partial Module Modulepruzpractyzden
                                      " AND DateValue(Date) < DateValue('" & DajDen1 & "')" & _
                                      "AND Type < 3 ORDER BY Date", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         If PecSS.RecordCount < 1 Then
+            PecSS.Close()
             PrvyDenPred(PeciRS, nastrs, DajDen1, DajDen2, DajDen3)
             Exit Sub
         End If
@@ -25,6 +26,7 @@ Partial Module Modulepruzpractyzden
         ' person and adds a new record.
         On Error GoTo PrvyDenPred
 
+        PecSS.Close()
         PecSS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & _
                                      " AND DateValue(Date) <= DateValue('" & DajDen1 & "')" & _
                                      "AND Type < 3 ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
@@ -60,7 +62,8 @@ Partial Module Modulepruzpractyzden
         End If
 
         If PecSS.Fields(5).Value = 11 Then
-            If (RS.Fields(1).Value = DajDen1 & RS.Fields(2).Value) = (DajDen2.ToOADate() <> 0) Then GoTo nepr
+            ' A record with the same start and end is saved as it is.
+            If RS.Fields(1).Value = DajDen1 And RS.Fields(2).Value = DajDen2 Then RS.Edit() : GoTo nepr
             ' If the found record's start or end differs from DajDen1 or DajDen2, a new record is
             ' added instead of editing this one.
             If RS.Fields(1).Value <> DajDen1 Or RS.Fields(2).Value <> DajDen2 Then GoTo PrvyDenSuc
@@ -128,6 +131,7 @@ PrvyDenPred:
                                          " ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         PecSS.MoveLast()
 PrvyDenSuc:
+        If RS IsNot Nothing Then RS.Close()
         RS = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         RS.AddNew()
         RS.Fields(0).Value = PeciRS.Fields(0).Value
