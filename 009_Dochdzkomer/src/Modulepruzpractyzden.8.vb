@@ -51,6 +51,7 @@ Partial Module Modulepruzpractyzden
         End If
         GoTo hotovo
 ovetko:
+        If aaa IsNot Nothing Then aaa.Close()
         ' This query is unfiltered because it is only used to append the new row.
         aaa = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         aaa.AddNew()
@@ -102,7 +103,7 @@ ovetko:
             Case 10 : aaa.Fields(17).Value = VP33
             Case 14 : aaa.Fields(21).Value = VP33
             ' For category 11, VP33 is also copied into VP31.
-            Case 11 : Dim bbb As Boolean = aaa.Fields(2).Value : aaa.Fields(18).Value = VP33 : VP31 = VP33
+            Case 11 : aaa.Fields(18).Value = VP33 : VP31 = VP33
         End Select
         aaa.Fields(35).Value = 0
         ' Field 36 is set to a string of 20 spaces.
@@ -122,7 +123,7 @@ hotovo:
         On Error GoTo ovetko
         Dim aaa As DAO.Recordset = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND Type = 5 ORDER BY Time1")
         aaa.FindFirst("DateValue(Time1) = DateValue('" & DateValue(PecDat) & "')")
-        If aaa.NoMatch Then Exit Sub
+        If aaa.NoMatch Then aaa.Close() : Exit Sub
         aaa.Delete()
         aaa.Close()
 ovetko:
@@ -144,12 +145,12 @@ ovetko:
         End If
         ' A negative remainder adds nothing, while zero still writes a record. For example, field
         ' 26 = 8 and VP22 = 6.5 store 1.5.
-        If nastrs.Fields(26).Value - VP22 < 0 Then Exit Sub
+        If nastrs.Fields(26).Value - VP22 < 0 Then VP22 = povodneVP22 : Exit Sub
         ' The new record starts one minute after the time in PeciRS field 1.
         Dim casPo As Date = DateAdd(DateInterval.Minute, 1, PeciRS.Fields(1).Value)
         On Error GoTo ovetko
         Dim aaa As DAO.Recordset = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND Type = 5 ORDER BY Time1")
-        aaa.FindFirst("DateValue(Time1) = DateValue('" & DateValue(PecDat) & "')" & "TimeValue(Time1) = TimeValue( " & PeciRS.Fields(2).Value & ")")
+        aaa.FindFirst("DateValue(Time1) = DateValue('" & DateValue(PecDat) & "')" & " AND TimeValue(Time1) = TimeValue('" & PeciRS.Fields(2).Value & "')")
         If aaa.NoMatch Then GoTo ovetko
         aaa.Edit()
         aaa.Fields(2).Value = PecDat
@@ -164,6 +165,7 @@ ovetko:
         End Select
         GoTo hotovo
 ovetko:
+        If aaa IsNot Nothing Then aaa.Close()
         aaa = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         aaa.AddNew()
         aaa.Fields(0).Value = PeciRS.Fields(0).Value
