@@ -9,14 +9,14 @@ Partial Module Modulepruzpractyzden
         On Error GoTo error_handler
 
         Dim PeciRS As DAO.Recordset
-        ' Only the current row is deleted, the earliest by Date; when nothing matches, the error
-        ' jumps to the handler, which does nothing.
+        ' Only the current row is deleted, the earliest by Date; when nothing matches, nothing is
+        ' deleted.
         If pom Then
             PeciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 AND Type = 4 ORDER BY Date")
         Else
             PeciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 and type=4 AND timevalue(time1)<>'0:00:00' and timevalue(date)='0:00:00' ORDER BY Date")
         End If
-        PeciRS.Delete()
+        If Not PeciRS.EOF Then PeciRS.Delete()
         PeciRS.Close()
 
         Exit Sub
@@ -136,7 +136,7 @@ error_handler:
 
             PeciRS.MovePrevious()
         Loop
-        If PeciRS.EOF Then PeciRS.MoveFirst()
+        If PeciRS.BOF Then PeciRS.MoveFirst()
         Do Until PeciRS.EOF
             Select Case PeciRS.Fields(4).Value
                 Case 11
@@ -167,6 +167,7 @@ error_handler:
         Dim prRS As DAO.Recordset
         ' Only the first row by Date of types below 3 is changed.
         prRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 AND Type < 3 ORDER BY Date")
+        If prRS.EOF Then prRS.Close() : Exit Sub
         prRS.Edit()
         ' The type is set first because the Select below reads it back.
         prRS.Fields(4).Value = GetDochType(PeciRS, nastrs, PeciRS.Fields(6).Value)
