@@ -48,6 +48,8 @@ f1:
 opravy:
         msgbox1("Chyba_4")
 pokračuj:
+        If Not rst3 Is Nothing Then rst3.Close()
+        If Not datback Is Nothing Then datback.Close()
         SetWorkState("Vymazávaju zálohové databázy staršie ako 3 mesiace")
         Dim mesiac As Double
         ' Months are counted as month + year*12 so a year boundary subtracts correctly. A backup
@@ -133,8 +135,8 @@ vymysli:
         With operation
             ' 2 is the Shell copy operation; FOF_SIMPLEPROGRESS shows progress without file names.
             .wFunc = 2
-            .pTo = nazov
-            .pFrom = FileName
+            .pTo = nazov & vbNullChar & vbNullChar
+            .pFrom = FileName & vbNullChar & vbNullChar
             .fFlags = FOF_SIMPLEPROGRESS
         End With
         SHFileOperation(operation)
