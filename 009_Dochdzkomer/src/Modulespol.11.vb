@@ -48,6 +48,7 @@ Partial Module Modulespol
         Dim Array_old As Short
         Dim Array_NewL, Array_NewP, pocet_odd, poz As Short
         Dim prekontruj As Boolean = False
+        Dim db_otvorena As Boolean = False
         FileNew = False
         FileDirty = False
         FileName = Fname
@@ -67,6 +68,7 @@ Partial Module Modulespol
         ReDim Zmenavtabulke_1_4(1)
 
         If Not iba_na_citanie Then DBEngineOpenDatabase(Fname, False, True, ";PWD =<DB_PASSWORD_1>")
+        db_otvorena = True
         spravhodnota = (datadb.CollatingOrder = 1033)
         prerobdatabazu_pristupov()
 
@@ -83,9 +85,10 @@ Partial Module Modulespol
             If pr_pc Then
             Else
                 msgbox1(pouz(2) & CStr(pocet_uzivatelov) & pouz(3) & vbCr & " pretože máte zakúpenú licenciu len na toľkoto počítačov. Pokiaľ chcete otvárať databázu z viacerých počítačov, po otvorení programu slačte tlačidlo ""OBTAVIO"" a objednajte si rozšírenie licencie ", MsgBoxStyle.Critical, "", Nothing, Nothing)
-                ' err_ only drops the reference, so the database is closed here before jumping
-                ' there.
+                ' The database is closed here and marked closed, so err_ does not close it a
+                ' second time.
                 datadb.Close()
+                db_otvorena = False
                 GoTo err_
             End If
 
@@ -142,6 +145,7 @@ Not_prve_otvorenie:
         KKompact = False
 
         DBEngineOpenDatabase(Fname, False, False, ";PWD =<DB_PASSWORD_1>")
+        db_otvorena = True
         openfile_2237()
 
 
@@ -308,6 +312,7 @@ L3:
             ' A stav11 of 1 after OpenFile_2415 ends the open as failed.
             If stav11 = 1 Then
                 oppenfile_2450()
+                db_otvorena = False
                 OpenFile = False
                 GoTo err_
             End If
@@ -1044,6 +1049,7 @@ L4:
 err_:
         FileDirty = False
         msgbox1(Text5 & Fname & Text6, MsgBoxStyle.Critical, Text1, Nothing, Nothing)
+        If db_otvorena And Not datadb Is Nothing Then datadb.Close()
         datadb = Nothing
         vrat(Fname, Array_old)
         SetWorkState("")
