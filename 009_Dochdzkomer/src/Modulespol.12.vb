@@ -100,7 +100,9 @@ Partial Module Modulespol
 
         ' Both recordsets are reopened so the second pass starts without the Filter left over from
         ' the column count.
+        settrs.Close()
         settrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & SelectedIndex & " ORDER BY Time1,time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        dochpecrs.Close()
         dochpecrs = Nothing
         dochpecrs = datadb.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
@@ -370,7 +372,7 @@ Partial Module Modulespol
                                         dbgDoch.set_TextArray(j5 * (M + 1) + (M), preved_hod(CStr(dochpecrs2(69).Value)))
                                     End If
 
-                                    zrus_bold(dbgDoch, iix)
+                                    zrus_bold(dbgDoch, j5)
                                     ' Hidden order rows still take grid rows. The merge test above
                                     ' skips rows whose height is 0.
                                     If zobrazene_zakazky = False Then dbgDoch.set_RowHeight(j5, 0)
@@ -379,8 +381,8 @@ Partial Module Modulespol
                                     Else
                                         dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 15), preved_hod(CStr(dochpecrs2(42).Value)))
                                     End If
-                                    dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 1), CStr(dochpecrs2(43).Value))
-                                    If IsDBNull(dochpecrs2(63).Value) = False Then dbgDoch.set_TextArray(j5 * (M + 1) + (M), CStr(dochpecrs2(63).Value))
+                                    If Not IsDBNull(dochpecrs2(43).Value) Then dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 1), CStr(dochpecrs2(43).Value))
+                                    If IsDBNull(dochpecrs2(63).Value) = False Then dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3), CStr(dochpecrs2(63).Value))
 
                                 End If
 
@@ -407,7 +409,7 @@ Partial Module Modulespol
                                             ' A merged row is hidden when its total is "0", it has
                                             ' no times in column 1, and frmzobrazdovolenkanulove_p
                                             ' allows it for this type. Otherwise it is un-bolded.
-                                            If (dbgDoch.get_TextArray(iix * (M + 1) + (M - 3 - 16)) = "0" And Trim(dbgDoch.get_TextArray(j5 * (M + 1) + 1)) = "") And frmzobrazdovolenkanulove_p(dochpecrs2(4).Value) Then
+                                            If (dbgDoch.get_TextArray(iix * (M + 1) + (M - 3 - 16)) = "0" And Trim(dbgDoch.get_TextArray(iix * (M + 1) + 1)) = "") And frmzobrazdovolenkanulove_p(dochpecrs2(4).Value) Then
                                                 dbgDoch.set_RowHeight(iix, 0)
                                             Else
                                                 zrus_bold(dbgDoch, iix)
@@ -427,7 +429,7 @@ Partial Module Modulespol
                                 If prvy And (IIf(IsDBNull(dochpecrs2("spectyp").Value), 0, dochpecrs2("spectyp").Value) = 0) Then
                                     If dbgDoch.get_TextArray(iix * (M + 1) + (M - 3 - 17)) = SpecTypT And SpecTypT <> "" And dbgDoch.get_RowHeight(iix) <> 0 Then
                                         If IsDBNull(dochpecrs2(14 + dochpecrs2(4).Value).Value) = False And dbgDoch.get_TextArray(iix * (M + 1) + (M - 3 - 16)) <> "" Then dbgDoch.set_TextArray(iix * (M + 1) + (M - 3 - 16), preved_hod(preved_pov(dbgDoch.get_TextArray(iix * (M + 1) + (M - 3 - 16))) + (dochpecrs2(14 + dochpecrs2(4).Value).Value)))
-                                        If (dbgDoch.get_TextArray(j5 * (M + 1) + (M - 3 - 16)) = "0" And Trim(dbgDoch.get_TextArray(j5 * (M + 1) + 1)) = "") And frmzobrazdovolenkanulove_p(dochpecrs2(4).Value) Then
+                                        If (dbgDoch.get_TextArray(iix * (M + 1) + (M - 3 - 16)) = "0" And Trim(dbgDoch.get_TextArray(iix * (M + 1) + 1)) = "") And frmzobrazdovolenkanulove_p(dochpecrs2(4).Value) Then
                                             dbgDoch.set_RowHeight(iix, 0)
                                         Else
                                             zrus_bold(dbgDoch, iix)
@@ -485,7 +487,7 @@ Partial Module Modulespol
                                         Else
                                             dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 15), preved_hod(CStr(dochpecrs2(42).Value)))
                                         End If
-                                        dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 1), CStr(dochpecrs2(43).Value))
+                                        If Not IsDBNull(dochpecrs2(43).Value) Then dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 1), CStr(dochpecrs2(43).Value))
                                         If IsDBNull(dochpecrs2(63).Value) = False Then dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3), CStr(dochpecrs2(63).Value))
                                     End If
                                 End If
@@ -647,7 +649,7 @@ Partial Module Modulespol
                                     dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 16), preved_hod(CStr(dochpecrs2(66).Value)))
                                     dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 17), GetSmena(52, 0))
                                 End If
-                                dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 1), CStr(dochpecrs2(43).Value))
+                                If Not IsDBNull(dochpecrs2(43).Value) Then dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3 - 1), CStr(dochpecrs2(43).Value))
                                 If IsDBNull(dochpecrs2(63).Value) = False Then dbgDoch.set_TextArray(j5 * (M + 1) + (M - 3), CStr(dochpecrs2(63).Value))
                                 ' Clearing j1 ends the shared row, so the next punch record starts
                                 ' a new row.
