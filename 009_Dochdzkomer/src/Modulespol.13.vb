@@ -118,6 +118,7 @@ Partial Module Modulespol
 			' as riadok * 29 + column, so row 2, column 3 is cell 61. This only holds while the
 			' grid has 29 columns.
 			hranica = 28
+			Try
 			With dbgDoch
 				.Clear()
 				.Redraw = False
@@ -149,6 +150,7 @@ Partial Module Modulespol
 					dochpecrs.Filter = "DateValue(date) = DateValue('" & CStr(datum) & "')"
 					If Not rsden Is Nothing Then
 						rsden.Close()
+						rsden = Nothing
 					End If
 					rsden = dochpecrs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
 					Select Case Weekday(datum, FirstDayOfWeek.Sunday)
@@ -464,6 +466,12 @@ Partial Module Modulespol
 				.set_ColWidth(7, sirka)
 				.Redraw = True
 			End With
+			Finally
+				If Not rsden Is Nothing Then
+					rsden.Close()
+					rsden = Nothing
+				End If
+			End Try
 			' Clears the filter so later recordsets from dochpecrs are not limited to the last
 			' day.
 			dochpecrs.Filter = ""
