@@ -98,6 +98,8 @@ Partial Module Modulespol
 ' This label is reached both after normal completion and on any runtime error.
 InicializaciaErr: 
 	
+        If portoznam And frmMain.mscserial.portopen Then frmMain.mscserial.portopen = False
+
         Debug.Print("verzia_obtavio:=" & verzia_obtavio)
 	
     End Sub
@@ -258,16 +260,16 @@ InicializaciaErr:
                     ' zeros for that shift.
                     If Not (VB.IIf(Not IsDBNull(rs.Fields(14 + rs.Fields(4).Value).Value), rs.Fields(14 + rs.Fields(4).Value).Value, 0) = 0 And Not frmzobrazdovolenkanulove_p(rs.Fields(4).Value)) Then
 
-                        sumi = sumi + rs.Fields(14 + rs.Fields(4).Value).Value
+                        sumi = sumi + VB.IIf(IsDBNull(rs.Fields(14 + rs.Fields(4).Value).Value), 0, rs.Fields(14 + rs.Fields(4).Value).Value)
 
-                        SumarizeCerp_dats(DatePart(DateInterval.Day, rs.Fields("time1").Value)) = SumarizeCerp_dats(DatePart(DateInterval.Day, rs.Fields("time1").Value)) + rs.Fields(14 + rs.Fields(4).Value).Value
+                        SumarizeCerp_dats(DatePart(DateInterval.Day, rs.Fields("time1").Value)) = SumarizeCerp_dats(DatePart(DateInterval.Day, rs.Fields("time1").Value)) + VB.IIf(IsDBNull(rs.Fields(14 + rs.Fields(4).Value).Value), 0, rs.Fields(14 + rs.Fields(4).Value).Value)
 
                         If vs1 <> -1 Then
 
 
                             If (TypSmeny = 6 Or TypSmeny = 48 Or TypSmeny = 49 Or TypSmeny = 50 Or
                                 TypSmeny = 7 Or TypSmeny = 32 Or TypSmeny = 33 Or TypSmeny = 34) And
-                                rs.Fields(14 + rs.Fields(4).Value).Value > denpr Then
+                                VB.IIf(IsDBNull(rs.Fields(14 + rs.Fields(4).Value).Value), 0, rs.Fields(14 + rs.Fields(4).Value).Value) > denpr Then
 
                                 sum1 = sum1 + 1
                             End If
