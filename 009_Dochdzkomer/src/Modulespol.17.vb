@@ -234,6 +234,12 @@ Partial Module Modulespol
 				curRs = datadb.OpenRecordset("select date from peciatky order by date")
 				' With no stamps at all there is no month range, so the year view stops here.
 				If curRs.EOF Then
+					zrus_open_recordset(curRs)
+					zrus_open_recordset(dataRs)
+					zrus_open_recordset(personsRs)
+					zrus_open_recordset(settingsAll)
+					.Redraw = True
+					btn.Enabled = True
 					Module1.SetWorkState("")
 					Exit Sub
 				End If
@@ -250,7 +256,7 @@ Partial Module Modulespol
 				If DatePart(DateInterval.Year, FirstSumDay) = DatePart(DateInterval.Year, CDate(curRs.Fields("date").Value)) Then
 					lastMonth = DatePart(DateInterval.Month, CDate(curRs.Fields("date").Value))
 				Else
-					lastMonth = 1
+					lastMonth = 12
 				End If
 				curRs.Close()
 				curRs = Nothing
@@ -563,12 +569,18 @@ Partial Module Modulespol
 				.ColSel = .Cols - 1
 			End If
 		End With
+		zrus_open_recordset(curRs)
+		zrus_open_recordset(yearMinRs)
+		zrus_open_recordset(personSettings)
+		zrus_open_recordset(dataRs)
+		zrus_open_recordset(personsRs)
 		' An error while closing settrs jumps to L0, so the button and work state are still
 		' restored.
 		On Error GoTo L0
 		If settrs IsNot Nothing Then
 			settrs.Close()
 		End If
+		zrus_open_recordset(settingsAll)
 L0:
 		btn.Enabled = True
 		If status = -1 Then
