@@ -90,17 +90,9 @@ Partial Module Modulespol
         readOnlyAttr = 1
         hiddenAttr = 2
         systemAttr = 4
-        ' Counts as a directory only when the attributes are exactly 16 plus any mix of read-only,
-        ' hidden and system. Any other bit makes it false, so a folder with the archive bit (16 +
-        ' 32 = 48) is not a directory here.
-        Extended = (FileAttr_Renamed = 16 Or _
-                FileAttr_Renamed = 16 + hiddenAttr Or _
-                FileAttr_Renamed = 16 + systemAttr Or _
-                FileAttr_Renamed = 16 + readOnlyAttr Or _
-                FileAttr_Renamed = 16 + hiddenAttr + systemAttr Or _
-                FileAttr_Renamed = 16 + hiddenAttr + readOnlyAttr Or _
-                FileAttr_Renamed = 16 + systemAttr + readOnlyAttr Or _
-                FileAttr_Renamed = 16 + systemAttr + hiddenAttr + readOnlyAttr)
+        ' Counts as a directory whenever the directory bit 16 is set, whatever other bits are
+        ' present, so a folder with the archive bit (16 + 32 = 48) is a directory here.
+        Extended = ((FileAttr_Renamed And 16) = 16)
         isDirectory = Extended
     End Function
 
@@ -442,7 +434,7 @@ chybas:
 
         Exit Sub
 chyby_:
-        chyba = chyba & " Neviem otvorit budiky v subore:" & subor & vbCr & vbLf
+        chyba = chyba & " Neviem otvorit budiky v subore:" & dat_.Name & vbCr & vbLf
 
     End Sub
 
