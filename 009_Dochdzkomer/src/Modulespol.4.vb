@@ -20,10 +20,12 @@ Partial Module Modulespol
         ' Processes one daily record rs against the settings in nastrs1: tsxdni gets day counts,
         ' tsxsum gets hour totals, hod_cez_sob gets weekend and holiday hours, and tsxpre gets the
         ' values passed on to the next day. p is not local and records which day category was
-        ' already counted. Because t was just set to the default Date, p is reset for every record
-        ' whose date is not that default.
-        t = Nothing
-        If t <> DateValue(CStr(rs.Fields(1).Value)) Then p = 0
+        ' already counted. t holds the date of the previous record, so p is reset only when the
+        ' day changes or a new recordset (the next person, or a new view) comes in.
+        Static predDen As Date, predRs As DAO.Recordset
+        t = predDen
+        If rs IsNot predRs OrElse t <> DateValue(CStr(rs.Fields(1).Value)) Then p = 0
+        predRs = rs
         'priradi do tsxdni zakladne udaje, pod. na compute(stranu)
         okHW = IIf(IsDBNull((nastrs1.Fields(65).Value)), 0.1, (nastrs1.Fields(65).Value))
 
@@ -331,6 +333,7 @@ pk14:   If rs.Fields(28).Value > 0 Then
             tsxsum.Zakcas(mstl) = tsxsum.Zakcas(mstl) + IIf(IsDBNull(rs.Fields(69).Value), 0, rs.Fields(69).Value)
         End If
         t = CDate(DateValue(CStr(rs.Fields(1).Value)))
+        predDen = t
 
         '************************************
         'sucty ' z rs do rsum  prebera a
@@ -341,7 +344,7 @@ pk14:   If rs.Fields(28).Value > 0 Then
         tsxsum.RD = tsxsum.RD + rs.Fields(19).Value
         tsxsum.PN = tsxsum.PN + rs.Fields(20).Value
         tsxsum.OCR = tsxsum.OCR + rs.Fields(21).Value
-        tsxsum.NV = tsxsum.NV + rs.Fields(22).Value
+        tsxsum.NV = tsxsum.NV + IIf(IsDBNull(rs.Fields(22).Value), 0, rs.Fields(22).Value)
 
         If Not IsDBNull(rs.Fields(23).Value) Then
             If rs.Fields(23).Value > 0 Then
