@@ -165,7 +165,7 @@ Err_preved_pov:
             Dim dataset3 As DAO.Recordset
             dataset3 = datadb.OpenRecordset("select * from nast")
             dataset3.MoveLast(0)
-            While Not dataset3.BOF And Not dataset3.EOF And Not (VB.Trim(dataset3.Fields(0).Value) = Trim(" "))
+            While Not dataset3.BOF AndAlso Not dataset3.EOF AndAlso Not (VB.Trim(dataset3.Fields(0).Value) = Trim(" "))
                 dataset3.MovePrevious()
             End While
 
@@ -195,6 +195,7 @@ DBEngineOpenDatabase_error:
         SQL = "update settings set pindex=pindex+4500 where pindex>=500"
         datadb.Execute(SQL)
         DAODBEngine_definst.Workspaces(0).CommitTrans()
+        updatuj_potrebne_na_5000 = True
         FileDirty = True
         Exit Function
 Err_skonvertuj:
@@ -222,6 +223,7 @@ Err_nacitaj_firmu:
         'zakoduje heslo
 
         On Error GoTo Err_nacitaj_firmu
+        DAODBEngine_definst.Workspaces(0).BeginTrans()
         dataset3 = datadb.OpenRecordset("Select heslo from hesla")
         While Not dataset3.EOF
             dataset3.Edit()
@@ -231,8 +233,12 @@ Err_nacitaj_firmu:
             dataset3.MoveNext()
         End While
         dataset3.Close()
-Err_nacitaj_firmu:
+        DAODBEngine_definst.Workspaces(0).CommitTrans()
         FileDirty = True
+        Exit Sub
+Err_nacitaj_firmu:
+        If Not dataset3 Is Nothing Then dataset3.Close()
+        DAODBEngine_definst.Workspaces(0).Rollback()
     End Sub
 
 #Region "prerob databazu z anglictiny na slovencinu"
@@ -368,6 +374,7 @@ Prerob:
             posledna_zmena()
             dataset3.MoveNext()
         End While
+        dataset3.Close()
         FileDirty = True
     End Sub
 
@@ -494,6 +501,7 @@ DBEngineOpenDatabase_error:
         B = 0
 
         If dataset.RecordCount() = 0 Then
+            dataset.Close()
             frmheslopocet = -1
             nacitajheslo = True
             Exit Function
