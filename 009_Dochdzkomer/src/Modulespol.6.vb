@@ -280,7 +280,7 @@ Partial Module Modulespol
                     Exit For
                 End If
             Next glasti
-            For glasti = 1 To typodchodovPrestavka(0).pocet + 2
+            For glasti = 1 To typodchodovPrestavka(0).pocet + 1
                 If lasti = typodchodovPrestavka(glasti).reprezentovane Then
                     nasiel = true
                     Exit For
