@@ -19,6 +19,7 @@ Partial Module Modulespol
         ' Values are written by field position 0 to 9, so the column order of dovod must match
         ' these indexes.
         dovod_rec = datadb_1.OpenRecordset("Select * from dovod")
+        Try
 
         ' Delete followed by MoveNext walks the whole recordset. An empty table is at EOF at
         ' once and nothing is deleted.
@@ -118,7 +119,7 @@ Partial Module Modulespol
             Call posledna_zmena()
         Next ii
         dovod_rec.AddNew()
-        dovod_rec.Fields(0).Value = 1
+        dovod_rec.Fields(0).Value = 4
         dovod_rec.Fields(1).Value = typodchodovPrestavka(0).pocet
         dovod_rec.Fields(2).Value = 0
         dovod_rec.Fields(3).Value = "aaa"
@@ -132,7 +133,7 @@ Partial Module Modulespol
 
         For ii = 1 To typodchodovPrestavka(0).pocet + 1
             dovod_rec.AddNew()
-            dovod_rec.Fields(0).Value = 1
+            dovod_rec.Fields(0).Value = 4
             dovod_rec.Fields(1).Value = typodchodovPrestavka(0).pocet
             dovod_rec.Fields(2).Value = typodchodovPrestavka(ii).Reprezentovane
             dovod_rec.Fields(3).Value = typodchodovPrestavka(ii).popis
@@ -180,6 +181,9 @@ Partial Module Modulespol
         ' Reached only after every row was written. An exception earlier leaves the flag as it
         ' was.
         FileDirty = True
+        Finally
+            dovod_rec.Close()
+        End Try
 
         ' Runs after the table rewrite and after the flag is set.
         Call Module3.uloz_dovod_2841()
