@@ -52,7 +52,6 @@ Partial Module Modulespol
         While datadovod_1.EOF = False
 
             datadovod_1.Edit()
-            datadovod_1.Fields.Item(5).Value = False
             datadovod_1.Fields.Item(6).Value = False
             datadovod_1.Fields.Item(7).Value = False
             datadovod_1.Fields.Item(8).Value = False
@@ -280,6 +279,7 @@ L2:
 
             ' If the cursor is past the last row, a work-group header with no detail rows is
             ' appended.
+            datadovod_1.MoveNext()
             If datadovod_1.EOF = True Then
                 datadovod_1.AddNew()
                 datadovod_1.Fields.Item(0).Value = 5
@@ -295,10 +295,8 @@ L2:
                 datadovod_1.Update()
                 posledna_zmena()
 
-                datadovod_1.Close()
+                datadovod_1.MoveLast()
 
-            Else
-                datadovod_1.MoveNext()
             End If
 
             ' The work group is read last. Its header must be the row after the break group's
