@@ -69,18 +69,34 @@ Nacitaj:
         rs.Close()
         Exit Sub
 
-' Any failure appends 18 blank rows, marks the file changed and reads again from the start. This
-' includes an empty table at MoveFirst and running out of rows.
+' Any failure after the open fills null cells in the first two columns (a blank code, flag off),
+' appends 18 blank rows, marks the file changed and reads again from the start. This includes an
+' empty table at MoveFirst and running out of rows; each pass adds rows until the 53 are there.
+' A failed open is passed on to the caller.
 Oprav:
+        If rs Is Nothing Then Err.Raise(Err.Number, Err.Source, Err.Description)
+        If Not (rs.BOF And rs.EOF) Then rs.MoveFirst()
+        Do Until rs.EOF
+            If IsDBNull(rs.Fields(0).Value) Or IsDBNull(rs.Fields(1).Value) Then
+                rs.Edit()
+                If IsDBNull(rs.Fields(0).Value) Then rs.Fields(0).Value = " "
+                If IsDBNull(rs.Fields(1).Value) Then rs.Fields(1).Value = False
+                rs.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
+                posledna_zmena()
+            End If
+            rs.MoveNext()
+        Loop
         For i = 1 To 18
             rs.AddNew()
             rs.Fields(0).Value = " "
+            rs.Fields(1).Value = False
             rs.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
             posledna_zmena()
         Next i
         FileDirty = True
         rs.Close()
-        GoTo Nacitaj
+        rs = Nothing
+        Resume Nacitaj
     End Sub
 
     ''' <summary>
@@ -193,8 +209,8 @@ Vytvor_Sobre:
         datadb.TableDefs.Append(tdf)
 
         rs = datadb.OpenRecordset("Select * from exportpam")
-        ' Seeds 52 blank rows with all flags off, for nacitaj_pamkody to read from.
-        For i = 0 To 51
+        ' Seeds 53 blank rows with all flags off, for nacitaj_pamkody to read from.
+        For i = 0 To 52
             rs.AddNew()
             rs.Fields(0).Value = " "
             rs.Fields(1).Value = False
