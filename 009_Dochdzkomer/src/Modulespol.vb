@@ -85,7 +85,7 @@ Partial Module Modulespol
 		Dim lpszProgressTitle As String
 	End Structure
 	Public Declare Function sndPlaySound Lib "WINMM.DLL" Alias "sndPlaySoundA" (ByVal lpszSoundName As String, ByVal uFlags As Integer) As Integer
-	Public Declare Function RegOpenKeyExA Lib "advapi32.dll"  (ByVal hKey As Integer, ByVal lpszSubKey As String, ByRef dwOptions As Integer, ByVal samDesired As Integer, ByRef lpHKey As Integer) As Integer
+	Public Declare Function RegOpenKeyExA Lib "advapi32.dll"  (ByVal hKey As Integer, ByVal lpszSubKey As String, ByVal dwOptions As Integer, ByVal samDesired As Integer, ByRef lpHKey As Integer) As Integer
 	Public Declare Function RegQueryValueExA Lib "advapi32.dll"  (ByVal hKey As Integer, ByVal lpszValueName As String, ByVal lpdwRes As Integer, ByRef lpdwType As Integer, ByVal lpDataBuff As String, ByRef nSize As Integer) As Integer
 	
 	Public Const SWP_SHOWWINDOW As Integer = &H40
@@ -146,9 +146,9 @@ Partial Module Modulespol
 	Public Const STANDARD_RIGHTS_READ As Integer = READ_CONTROL
 	Public Const STANDARD_RIGHTS_WRITE As Integer = READ_CONTROL
 	Public Const STANDARD_RIGHTS_EXECUTE As Integer = READ_CONTROL
-	Public Const KEY_READ As Boolean = True
-	Public Const KEY_WRITE As Boolean = True
-	Public Const KEY_EXECUTE As Boolean = True
+	Public Const KEY_READ As Integer = ((STANDARD_RIGHTS_READ Or KEY_QUERY_VALUE Or KEY_ENUMERATE_SUB_KEYS Or KEY_NOTIFY) And (Not SYNCHRONIZE))
+	Public Const KEY_WRITE As Integer = ((STANDARD_RIGHTS_WRITE Or KEY_SET_VALUE Or KEY_CREATE_SUB_KEY) And (Not SYNCHRONIZE))
+	Public Const KEY_EXECUTE As Integer = (KEY_READ And (Not SYNCHRONIZE))
 	
 	''' <summary>
 	''' Passed as hWndInsertAfter, where the Short widens to Integer -1. The window then stays above
