@@ -30,7 +30,7 @@ Partial Public Class Nastavenie_kodov
         If typodchodov(0).pocet = -1 Then
             SSTab1.TabPages.Remove(SSTab1.TabPages.Item(2 + ktore))
         End If
-        If SSTab1.SelectedTab.TabIndex = 0 Then SSTab1.SelectedTab.TabIndex = 1
+        If SSTab1.SelectedIndex = 0 Then SSTab1.SelectedIndex = 1
         For a As Short = 0 To typodchodov(0).pocet
             Me.frame_ost(ktore, a) = New Panel
             frame_ost(ktore, a).Name = "Frame_" & CStr(ktore) & "_" & CStr(a)
