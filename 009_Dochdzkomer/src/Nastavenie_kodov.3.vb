@@ -60,7 +60,7 @@ Partial Public Class Nastavenie_kodov
       ' " loads Combo1 = 2, Text2 = "AB", no Combo2, Text3 = "X" and Text4 = "7".
       Check1(ii).CheckState = IIf(rsLoad.Fields(1).Value, 1, 0)
       If rsLoad.Fields(0).Value <> " " Then
-        Combo1(ii).SelectedIndex = IIf(VB.Left(rsLoad.Fields(0).Value, 1) = "_", 4, VB.Left(rsLoad.Fields(0).Value, 1))
+        Combo1(ii).SelectedIndex = IIf(VB.Left(rsLoad.Fields(0).Value, 1) = "_", -1, VB.Left(rsLoad.Fields(0).Value, 1))
         Dim kodText As String = Mid(rsLoad.Fields(0).Value, 2)
         Text2(ii).Text = Trim(VB.Left(kodText, 8))
         kodText = Mid(kodText, 9)
