@@ -182,7 +182,7 @@ Hata:
                 ' However, the termination for the user is more user friendly
 
                 x = x + 1
-                If (x > 3) Then
+                If (x > 3) And (ret = &H80001) Then
                     Label1.Text = "Time out i:=" & i
                     Call vypni()
                     Exit Function
@@ -198,7 +198,7 @@ Hata:
             ' remove finger process add that code above this
             ' comment
 
-            If ((ret <> &H80001) And (ret = 0)) Then
+            If ((ret <> &H80001) And (ret <> 0)) Then
                 ' This is not needed since after an error no message is displayed
                 ' However, the termination for the user is more user friendly
                 Label1.Text = "FIUQuerySensor i:=" & i & " ret:= " & ret
@@ -238,8 +238,8 @@ Hata:
             Next j
         Next i
         ' find best
-        ILoop = 1
-        j = C(1)
+        ILoop = 0
+        j = C(0)
         Label1.Text = "Najdem maximum"
         For i = 1 To 2
             If C(i) > j Then
@@ -338,26 +338,26 @@ Hata:
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         Dim dta As DAO.Recordset
         ' When codeperson_ is set, every check except the card code is skipped.
-        If Not codeperson_ And Not Verify(txtName, 0) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(txtName, 0) Then Exit Sub
         ' With databazaBIO, the fingerprint slots (case 5) are checked instead of the card code
         ' against the licence file.
         If Not databazaBIO Then
 
-            If Not codeperson_ And Not Verify(txtCode, 1) Then Exit Sub
+            If Not codeperson_ AndAlso Not Verify(txtCode, 1) Then Exit Sub
         Else
             If Not Verify(txtCode, 5) Then Exit Sub
 
         End If
-        If Not codeperson_ And Not Verify(txtBirth, 2) Then Exit Sub
-        If Not codeperson_ And Not Verify(txtNastup, 3) Then Exit Sub
-        If Not codeperson_ And Not Verify(txtDov, 4) Then Exit Sub
-        If Not codeperson_ And Not Verify(Text2, 4) Then Exit Sub
-        If Not codeperson_ And Not Verify(Text3, 4) Then Exit Sub
-        If Not codeperson_ And Not Verify(Text4, 4) Then Exit Sub
-        If Not codeperson_ And Not Verify(Text5, 4) Then Exit Sub
-        If Not codeperson_ And Not Verify(Text6, 4) Then Exit Sub
-        If Not codeperson_ And Not Verify(Text7, 4) Then Exit Sub
-        If Not codeperson_ And Not Verify(Text8, 4) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(txtBirth, 2) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(txtNastup, 3) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(txtDov, 4) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(Text2, 4) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(Text3, 4) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(Text4, 4) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(Text5, 4) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(Text6, 4) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(Text7, 4) Then Exit Sub
+        If Not codeperson_ AndAlso Not Verify(Text8, 4) Then Exit Sub
         If Not codeperson_ And (Not databazaBIO And bCodeCheck) Then
 
             ' Duplicate codes are looked for only among persons with State = 1. Single quotes are
@@ -367,6 +367,7 @@ Hata:
             If Not dta.NoMatch Then
                 msgbox1(TEXT30 & Chr(13) & TEXT31 & Chr(13) & "Zamestnanec: " & dta.Fields(0).Value, MsgBoxStyle.Information, Text1.Text)
                 txtCode.Focus()
+                dta.Close()
                 Exit Sub
             End If
             dta.Close()
@@ -556,19 +557,19 @@ I01:
                 End If
                 For i = 0 To Check1.Count - 1
                     If Check1(i).CheckState = 1 Then
-                        If pouz1_ And CShort(Text9(i).Text) = 0 Then
+                        If pouz1_ AndAlso CShort(Text9(i).Text) = 0 Then
                             msgbox1(frmperson_10, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "")
                             Text9(i).Focus()
                             Verify = False
                             Exit Function
                         End If
-                        If pouz2_ And CShort(Text10(i).Text) = 0 Then
+                        If pouz2_ AndAlso CShort(Text10(i).Text) = 0 Then
                             msgbox1(frmperson_10, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "")
                             Text10(i).Focus()
                             Verify = False
                             Exit Function
                         End If
-                        If pouz1_ And pouz2_ And (CShort(Text10(i).Text) = CShort(Text9(i).Text)) Then
+                        If pouz1_ AndAlso pouz2_ AndAlso (CShort(Text10(i).Text) = CShort(Text9(i).Text)) Then
                             msgbox1(frmperson_11, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "")
                             Text10(i).Focus()
                             Verify = False
@@ -595,9 +596,10 @@ I01:
                         Do While Len(obsadene) > 0
                             pridaj = CByte(Strings.Left(obsadene, 2))
                             j = CShort(Mid(obsadene, 3, 3))
-                            If pouz1_ And CShort(Text9(pridaj).Text) = j Then
+                            If pouz1_ AndAlso CShort(Text9(pridaj).Text) = j Then
                                 msgbox1(frmperson_12 & Mid(obsadene, 3, 3) & frmperson_13 & Strings.Left(obsadene, 2) & frmperson_14 & dta.Fields(6).Value, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "")
                                 Verify = False
+                                dta.Close()
                                 Exit Function
                             End If
                             ' Drops the entry just checked, so the next one starts at position 1.
@@ -609,9 +611,10 @@ I01:
                         Do While Len(obsadene) > 0
                             pridaj = CByte(Strings.Left(obsadene, 2))
                             j = CShort(Mid(obsadene, 3, 3))
-                            If pouz2_ And CShort(Text10(pridaj).Text) = j Then
+                            If pouz2_ AndAlso CShort(Text10(pridaj).Text) = j Then
                                 msgbox1(frmperson_12 & Mid(obsadene, 3, 3) & frmperson_13 & Strings.Left(obsadene, 2) & frmperson_14 & dta.Fields(6).Value, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "")
                                 Verify = False
+                                dta.Close()
                                 Exit Function
                             End If
                             obsadene = Mid(obsadene, 6)
@@ -619,6 +622,7 @@ I01:
                     End If
                     dta.MoveNext()
                 Loop
+                dta.Close()
         End Select
         Verify = True
         Exit Function
@@ -629,7 +633,7 @@ Hata:
         Exit Function
 Hata5:
         msgbox1(TEXT25, MsgBoxStyle.Exclamation, TEXT23)
-        Text9(i).Focus()
+        If i < Check1.Count Then Text9(i).Focus()
         Exit Function
     End Function
     Private Sub SelComboBox(ByRef Box As Object)
