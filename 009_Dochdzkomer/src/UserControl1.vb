@@ -50,7 +50,9 @@ Public Class UserControl1
 
     Private Sub Text1_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Text1.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        RaiseEvent KeyPress(Me, New KeyPressEventArgs(KeyAscii))
+        Dim pressArgs As New KeyPressEventArgs(KeyAscii)
+        RaiseEvent KeyPress(Me, pressArgs)
+        KeyAscii = pressArgs.KeyAscii
         eventArgs.KeyChar = Chr(KeyAscii)
         ' A zero code marks the key as handled, so the text box does not insert it.
         If KeyAscii = 0 Then
@@ -142,7 +144,7 @@ Public Class UserControl1
         frcombo1.nastav_poziciu(s1)
         ' Zero means no length was set, so the pop-up keeps its own.
         If dlzka <> 0 Then
-            frmcombo1.nastav_dlzku(dlzka)
+            frcombo1.nastav_dlzku(dlzka)
         End If
         If IsNothing(modal) Then frcombo1.Show() Else frcombo1.Show()
         frcombo1.usercontroll1 = Me
