@@ -31,6 +31,7 @@ hError:
         If cakaj_Serialport And mscserial.zoserveru Then
             Exit Sub
         End If
+        On Error GoTo hError
         cakaj_Serialport = True
 
         mscserial.portopen = True
@@ -51,6 +52,13 @@ hError:
         mscserial.portopen = False
         cakaj_Serialport = False
         Me.Close()
+        Exit Sub
+hError:
+        On Error Resume Next
+        rs.Close()
+        mscserial.portopen = False
+        cakaj_Serialport = False
+        msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical, Text1, Nothing, Nothing)
 
     End Sub
 
@@ -74,6 +82,7 @@ hError:
         If SErr Then
         Else
             If cakaj_Serialport And mscserial.zoserveru Then
+                DAODBEngine_definst.Workspaces(0).Rollback()
                 SetWorkState("")
                 Exit Sub
             End If
@@ -110,6 +119,8 @@ hError:
 CommError:
 
         On Error Resume Next
+        mscserial.portopen = False
+        cakaj_Serialport = False
         DAODBEngine_definst.Workspaces(0).Rollback()
         rs = datadb.OpenRecordset("SELECT * FROM Budiky", , , )
         rs.MoveFirst()
