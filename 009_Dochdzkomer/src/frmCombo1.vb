@@ -43,7 +43,7 @@ Friend Class frmcombo1
 	End Sub
 
 	Sub nastav_dlzku(ByVal value As Short)
-		dlzka = 100
+		dlzka = value
 		If dlzka <> 0 Then
 			Me.Height = dlzka
 		End If
