@@ -90,6 +90,8 @@ Err_Nastav:
 
         ' The busy flag is cleared on any error, so later port use is not blocked.
         Modulespol.cakaj_Serialport = False
+        If Not list2 Is Nothing Then list2.Close()
+        mscserial.portopen = False
         ' CommPort 100 is shown as the server port text instead of a number.
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical, Text1)
         Exit Sub
@@ -135,7 +137,7 @@ Err_Nastav:
         Label3(0).Text = displabel3_2
         Label3(1).Text = displabel3_3
         ' The transaction is opened before either branch. The SErr branch rolls it back, and the
-        ' device branch commits it after all 27 rows are written.
+        ' device branch commits it after all 27 rows are written, or rolls it back otherwise.
         DAODBEngine_definst.Workspaces(0).BeginTrans()
         cmdOk.Text = novyzamok
         ' With SErr set, the device is never asked. The fields show the stored times and OK is
@@ -155,10 +157,13 @@ Err_Nastav:
 
             Exit Sub
         Else
-            If cakaj_Serialport = True And mscserial.zoserveru Then Exit Sub
+            If cakaj_Serialport = True And mscserial.zoserveru Then
+                DAODBEngine_definst.Workspaces(0).Rollback()
+                Exit Sub
+            End If
             cakaj_Serialport = True
-            ' Under Resume Next, a failing statement is skipped and the loop carries on with the
-            ' next window.
+            ' Under Resume Next, a failing statement is skipped and the loop stops before that
+            ' window's record is written.
             On Error Resume Next
             mscserial.portopen = True
 
@@ -173,6 +178,7 @@ Err_Nastav:
 
                 tm = TimeValue(mebCasOd(polzariadena).Text)
                 tmc = TimeValue(mebCasDo(polzariadena).Text)
+                If Err.Number <> 0 Then Exit For
 
                 list2.Edit()
                 list2.Fields(0).Value = tm
@@ -185,7 +191,11 @@ Err_Nastav:
             mscserial.portopen = False
             cmdOk.Enabled = True
             list2.Close()
-            DAODBEngine_definst.Workspaces(0).CommitTrans()
+            If Err.Number <> 0 Then
+                DAODBEngine_definst.Workspaces(0).Rollback()
+            Else
+                DAODBEngine_definst.Workspaces(0).CommitTrans()
+            End If
             If frmhesloktory > 0 Or iba_na_citanie = False Then
                 ' And binds tighter than Or, so the inner test reads (frmheslozmeny(...) = False
                 ' And frmhesloktory <> 0) Or iba_na_citanie = False.
