@@ -11,6 +11,7 @@ Friend Class frmGroup
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         ' Both buttons close rs. OK is also the CancelButton, so Escape takes that path too.
         rs.Close()
+        rs = Nothing
         Me.Close()
     End Sub
 
@@ -107,6 +108,7 @@ Chyba:
 
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         rs.Close()
+        rs = Nothing
         Me.Close()
     End Sub
 
@@ -128,6 +130,7 @@ Chyba:
         rs.Close()
         rs = datadb.OpenRecordset("SELECT * FROM Oddelenia WHERE OIndex < 500 ORDER BY Name1", DAO.RecordsetTypeEnum.dbOpenDynaset)
         rs.FindFirst("oindex=" & iOdds(MSFlexGrid1.Row))
+        If rs.NoMatch = True Then Exit Sub
         idxx = rs.Fields(0).Value
         c1 = rs.Fields(1).Value
         c2 = rs.Fields(2).Value
@@ -162,6 +165,11 @@ Chyba:
         End If
         rs.Close()
         rs = datadb.OpenRecordset("SELECT * FROM Oddelenia WHERE OIndex < 500 ORDER BY Name1", DAO.RecordsetTypeEnum.dbOpenDynaset)
+    End Sub
+
+    Private Sub frmGroup_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If Not rs Is Nothing Then rs.Close()
+        rs = Nothing
     End Sub
 
     Private Sub frmGroup_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
