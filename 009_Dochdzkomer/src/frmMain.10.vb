@@ -55,8 +55,8 @@ Partial Friend Class frmMain
                 Loop
 
                 If b <> -1 Then
-                    ' The search starts at Row-1 and only moves forward.
-                    dochpecrs.AbsolutePosition = dbgDoch.Row - 1
+                    ' The search starts at the day-label row minus 1 and only moves forward.
+                    dochpecrs.AbsolutePosition = i - 1
                     b = -1
                     Do While b = -1
                         If dochpecrs.EOF Then Exit Do
@@ -143,6 +143,9 @@ Partial Friend Class frmMain
                     ' is also looked up there.
                     rr = DatePart(DateInterval.Year, CDate(dochpecrs.Fields(1).Value)) & "-" & DatePart(DateInterval.WeekOfYear, CDate(dochpecrs.Fields(1).Value))
 
+                    If frmfotky.Image1.Image IsNot Nothing Then frmfotky.Image1.Image.Dispose() : frmfotky.Image1.Image = Nothing
+                    If frmfotky.Image2.Image IsNot Nothing Then frmfotky.Image2.Image.Dispose() : frmfotky.Image2.Image = Nothing
+
                     If FSys.FolderExists(ulozfotky & rr) Then
                         ' Name is pindex padded or cut to 5 digits, e.g. 42 gives "00042", then
                         ' yyyyMMddHHmmss, then "1"; .jpg is tried before .bmp.
@@ -183,13 +186,13 @@ Partial Friend Class frmMain
         ' Padding to 8 hex digits keeps small values aligned; 100 becomes "00000064".
         st = VB.Right("00000000" & Hex(lParam), 8)
         ' Low 16 bits: &H00C80064 gives &H0064 = 100.
-        GET_X_LPARAM = "&H" & VB.Right(st, 4)
+        GET_X_LPARAM = (lParam And &HFFFF) - ((lParam And &H8000) * 2)
     End Function
 
     Function GET_Y_LPARAM(ByVal lParam As Integer) As Integer
         Dim st As String
         st = VB.Right("00000000" & Hex(lParam), 8)
-        GET_Y_LPARAM = "&H" & VB.Left(st, 4)
+        GET_Y_LPARAM = lParam >> 16
     End Function
 
 
