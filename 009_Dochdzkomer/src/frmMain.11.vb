@@ -288,6 +288,7 @@ Partial Friend Class frmMain
             Call FormX.Close()
         End If
 
+        Call FormX.Dispose()
         FormX = Nothing
 	End Sub
 	
