@@ -11,6 +11,7 @@ Partial Friend Class frmMain
         Load_Statistics_OK = SelPersRS
         Frmstatistika.Frmstatistika_Load()
         Frmstatistika.ShowDialog()
+        Frmstatistika.Dispose()
         Frmstatistika = Nothing
         f_state = ""
         SetWorkState(f_state)
@@ -51,7 +52,7 @@ vstup:  'vstupny datum
         GoTo uloz1
 err_datum:
         msgbox1("Nesprávny format datumu ")
-        GoTo vstup
+        Resume vstup
 
         ' a ulozi nazov suboru pre ulozenie zaznamu 
 uloz1:
@@ -90,6 +91,7 @@ uloz1:
                 db_zal_pec_Table.MoveNext()
             End While
 er2:
+            On Error GoTo -1
             On Error GoTo err1
             datadb1.Properties(prop_cis).Value = 0
             datadb1.Properties.Refresh()
@@ -101,6 +103,7 @@ er2:
             UpgradeSupport.DAODBEngine_definst.CompactDatabase(new_name2, new_name, , , ";PWD =<database-password-1>")
             GoTo vytaz
 err2:
+            On Error GoTo -1
             On Error GoTo err3
             UpgradeSupport.DAODBEngine_definst.CompactDatabase(new_name2, new_name, , , ";PWD =<database-password-2>")
             GoTo vytaz
