@@ -268,6 +268,7 @@ Partial Friend Class frmMain
             ' menu and toolbar texts above stay applied, while suborsjaz, tabodchod and the
             ' typodchod defaults keep their earlier values.
             If .AtEndOfStream = True Then
+                .Close()
                 Exit Function
             Else
                 For zkod = 0 To 5
@@ -1262,6 +1263,7 @@ L0:
 L1:
         ' No format warning is shown for an empty path. From here on, the result is False
         ' whatever the retry does.
+        If Not TStream Is Nothing Then TStream.Close()
         If se <> "" Then msgbox1("Zlý formát  Musíte znovu spustiť program", MsgBoxStyle.OkOnly, "", Nothing, Nothing)
         nastavjak = False
         ' The file names are compared case-insensitively. If the default file is itself the
