@@ -129,7 +129,6 @@ Partial Friend Class frmMain
                             hodnota = Mid(hodnota, 6)
                         End While
                     End If
-                Else
                     hodnota = IIf(IsDBNull(oDoch.Fields(7).Value), "", oDoch.Fields(7).Value)
                     If oDoch.Fields(6).Value Then
                         While Len(hodnota) > 0
@@ -141,6 +140,7 @@ Partial Friend Class frmMain
                             hodnota = Mid(hodnota, 6)
                         End While
                     End If
+                Else
                     .set_TextArray(riadok * 2 + 1, oDoch.Fields(1).Value)
                 End If
             End With
@@ -209,6 +209,7 @@ Partial Friend Class frmMain
             oprava.MoveNext()
             Continue For
 prvyraz:
+            On Error GoTo -1
             oprava.AddNew()
             oprava.Fields(0).Value = frmheslomena(kk)
             oprava.Fields(1).Value = zakoduj(frmheslohesla(kk))
@@ -225,6 +226,7 @@ prvyraz:
         On Error GoTo koniec
         While Not oprava.EOF
             oprava.Delete()
+            oprava.MoveNext()
         End While
 koniec:
         oprava.Close()
@@ -313,7 +315,7 @@ koniec:
 	
 	Private Sub ScrollBoxX1_onmousewheelEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxScrollBoxXControl1.IScrollBoxXEvents_onmousewheelEvent) Handles ScrollBoxX1.onmousewheel
 		If eventArgs.wheeldelta < 0 Then
-			If dbgPersons.TopRow < dbgPersons.Rows Then dbgPersons.TopRow = dbgPersons.TopRow + 1
+			If dbgPersons.TopRow < dbgPersons.Rows - 1 Then dbgPersons.TopRow = dbgPersons.TopRow + 1
 		Else 
 			If dbgPersons.TopRow > dbgPersons.FixedRows Then dbgPersons.TopRow = dbgPersons.TopRow - 1
 		End If
