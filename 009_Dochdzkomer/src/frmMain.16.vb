@@ -31,8 +31,8 @@ Partial Friend Class frmMain
         Dim cols As Short = CType(dbgDoch.Cols, Short)
 
         Dim Tindex As Byte = 0, tchindex As Byte = 0, tmp As String = ""
+        Dim rspeciatky As DAO.Recordset = Nothing
         If dbgDoch.Row > 0 Then
-            Dim rspeciatky As DAO.Recordset
             ' Sorting by Time1 lets FindLast pick the latest settings row whose Time1 falls on or
             ' before the day being recalculated.
             rspeciatky = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & frmRow & " ORDER BY Time1,time2")
@@ -121,11 +121,11 @@ Partial Friend Class frmMain
                             If dochpecrs.AbsolutePosition = dbgDoch.Row - 1 Then tchindex = Tindex
                             ' Only the edited row gets the editor's name and change appended to
                             ' its note. For example, "old" becomes "old;NAME : change".
-                            If propravy(3) And zmenavtabulke <> "" And dochpecrs.AbsolutePosition = dbgDoch.Row - 1 Then vp100 = tmp & IIf(Len(tmp) = 0, "", ";") & IIf(frmhesloktory >= 0, UCase(frmheslomena(frmhesloktory)), "") & " : " & zmenavtabulke Else vp100 = tmp
+                            If propravy(3) And zmenavtabulke <> "" And dochpecrs.AbsolutePosition = dbgDoch.Row - 1 Then vp100 = tmp & IIf(Len(tmp) = 0, "", ";") & If(frmhesloktory >= 0, UCase(frmheslomena(frmhesloktory)), "") & " : " & zmenavtabulke Else vp100 = tmp
                         Else
                             tmp = Trim(CStr(IIf(IsDBNull(DenPrePrichody.Fields(56).Value), "", DenPrePrichody.Fields(56).Value)))
-                            If dochpecrs.AbsolutePosition = dbgDoch.Row - 1 Then tchindex = Tindex
-                            If propravy(3) And zmenavtabulke <> "" And DenPrePrichody.AbsolutePosition + t = dbgDoch.Row Then vp100 = tmp & IIf(Len(tmp) = 0, "", ";") & IIf(frmhesloktory >= 0, UCase(frmheslomena(frmhesloktory)), "") & " : " & zmenavtabulke Else vp100 = tmp
+                            If DenPrePrichody.AbsolutePosition + t = dbgDoch.Row Then tchindex = Tindex
+                            If propravy(3) And zmenavtabulke <> "" And DenPrePrichody.AbsolutePosition + t = dbgDoch.Row Then vp100 = tmp & IIf(Len(tmp) = 0, "", ";") & If(frmhesloktory >= 0, UCase(frmheslomena(frmhesloktory)), "") & " : " & zmenavtabulke Else vp100 = tmp
                         End If
                         zaznamy(Tindex).vp100 = vp100
                         vp100 = ""
@@ -210,6 +210,7 @@ Partial Friend Class frmMain
             End If
             Dim rspeciatky1 As DAO.Recordset = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & frmRow & " AND DateValue(date) = DateValue('" & IIf(knihapravidiel, dochpecrs.Fields(1).Value, DenPrePrichody.Fields(1).Value) & "')  AND Type < 2 ORDER BY Time1")
 
+            If Not rspeciatky1.EOF Then rspeciatky1.MoveLast(0)
             If rspeciatky1.NoMatch = False AndAlso rspeciatky1.RecordCount > 1 Then
                 rspeciatky1.MoveLast(0)
                 rspeciatky1.MovePrevious()
@@ -254,7 +255,7 @@ Partial Friend Class frmMain
                     ' cancels everything without redrawing.
                     If TimeValue(Strings.Left(tmp, 5)) > TimeValue(Mid(tmp, 11, 5)) Then ' pec cez noc
                         skd = frmNewPec.zistidatum1(dtum)
-                        If skd = "" Then rspeciatky.Close() : Exit Sub
+                        If skd = "" Then rspeciatky.Close() : rspeciatky1.Close() : DenPrePrichody.Close() : Exit Sub
                         dtum = CDate(DateValue(skd))
                     End If
                     zaznamy(tchindex).prichod = CDate(DateValue(CStr(IIf(knihapravidiel, dochpecrs.Fields(1).Value, DenPrePrichody.Fields(1).Value)))) & " " & TimeValue(Strings.Left(tmp, 5))
@@ -266,7 +267,7 @@ Partial Friend Class frmMain
                 If TimeValue(Strings.Left(tmp, 5)) > TimeValue(Mid(tmp, 11, 5)) Then ' pec cez noc 
 
                     skd = frmNewPec.zistidatum1(rspeciatky1.Fields(1).Value)
-                    If skd = "" Then rspeciatky.Close() : Exit Sub
+                    If skd = "" Then rspeciatky.Close() : rspeciatky1.Close() : DenPrePrichody.Close() : Exit Sub
                     dtum = CDate(DateValue(skd))
                 End If
 
@@ -289,6 +290,7 @@ Partial Friend Class frmMain
             ' afterwards.
             vypocitaj(rspeciatky)
             rspeciatky.Close()
+            rspeciatky = Nothing
 
         End If
         FileDirty = True
@@ -299,12 +301,14 @@ Partial Friend Class frmMain
         Else
             showpeciatky2(DochSQL, "f", posldatum)
         End If
+        DenPrePrichody.Close()
         Exit Sub
 ' This falls through into nemapeciatky so the view is redrawn after the message. FileDirty stays
 ' unchanged on both error paths.
 chyba:
         msgbox1("   Neplatný údaj!   ")
 nemapeciatky:
+        If rspeciatky IsNot Nothing Then rspeciatky.Close()
         Me.Refresh()
         If posldatum = "" Then
             showpeciatky(DochSQL)
@@ -312,6 +316,7 @@ nemapeciatky:
         Else
             showpeciatky2(DochSQL, "f", posldatum)
         End If
+        DenPrePrichody.Close()
     End Sub
 
 
