@@ -103,14 +103,6 @@ Partial Friend Class frmMain
                     ziskanadova = ziskanadova + datatbl.Fields(40).Value
                 End If
             End If
-            If datatbl.Fields(4).Value = 33 Then
-                If datatbl.Fields(22).Value >= datatbl.Fields(40).Value Then
-                    datatbl.Fields(22).Value = datatbl.Fields(22).Value - datatbl.Fields(40).Value
-                    ziskanadova = datatbl.Fields(40).Value
-                Else
-                    ziskanadova = ziskanadova + datatbl.Fields(40).Value
-                End If
-            End If
             If datatbl.Fields(4).Value = 58 Then
                 If datatbl.Fields(22).Value >= datatbl.Fields(65).Value Then
                     datatbl.Fields(22).Value = datatbl.Fields(22).Value - datatbl.Fields(65).Value
@@ -233,7 +225,7 @@ Partial Friend Class frmMain
                 '******** ak je zaskrtnute v moznostiach
                 If propravy(3) And Not (zmenavtabulke = "") Then
                     '*** vloz oznacenie zmeny
-                    retazec = retazec & IIf(Len(Trim(retazec)) = 0, "", ";") & IIf(frmhesloktory >= 0, UCase(frmheslomena(frmhesloktory)), "") & " : " & zmenavtabulke
+                    retazec = retazec & IIf(Len(Trim(retazec)) = 0, "", ";") & If(frmhesloktory >= 0, UCase(frmheslomena(frmhesloktory)), "") & " : " & zmenavtabulke
                 End If
                 datatbl.Fields(56).Value = retazec
             End If
@@ -256,10 +248,13 @@ Partial Friend Class frmMain
         ' With no such record, the edited record's field 22 is reset from field 18 or field
         ' 40.
         If datatbl.NoMatch Then
-            datatbl2.Edit()
-            datatbl2.Fields(22).Value = datatbl2.Fields(indexsmena).Value
-            datatbl2.Update()
-            posledna_zmena()
+            If Not datatbl2 Is Nothing Then
+                datatbl2.Edit()
+                datatbl2.Fields(22).Value = datatbl2.Fields(indexsmena).Value
+                datatbl2.Update()
+                posledna_zmena()
+            End If
+            datatbl.Close()
         Else
             ' Field 22 is written only when there is a net change.
             If ziskanadova <> 0 Then
@@ -283,6 +278,7 @@ Partial Friend Class frmMain
             End If
             datatbl.Close()
         End If
+        If Not datatbl2 Is Nothing Then datatbl2.Close()
         '*************  konec prepocitavania hodinaspolu a zostatkynadcasov denneho vykazu
         Me.Refresh()
         ' Which view is reloaded depends on posldatum. ShowSumar is called only on the
