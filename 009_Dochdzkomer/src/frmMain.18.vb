@@ -75,6 +75,9 @@ Partial Friend Class frmMain
                     ' On success, the jump skips the error handler that follows.
                     GoTo vypocetcasu
 testchyby: 
+                    dbgDoch.Col = LastCol
+                    dbgDoch.Redraw = True
+                    If Not rs3 Is Nothing Then rs3.Close()
                     msgbox1(text70)
                     edt.Visible = False
                     mshflexgrid.Focus()
@@ -91,12 +94,18 @@ vypocetcasu:
                     If rs3.Fields(14).Value = 1 Then
                         'übordinated hodiny mozu byt aj alikvotne dvojky
                     ElseIf rs3.Fields(14).Value = 15 Then 
-                        num2 = Pocet1.Text
+                        num2 = Int(Pocet1.Text)
                         If (Pocet1.Text - num2 = 0.25) Or (Pocet1.Text - num2 = 0.5) Or (Pocet1.Text - num2 = 0.75) Or (Pocet1.Text - num2 = 0) Then
                             'ok
+                        Else
+                            msgbox1(text70)
+                            edt.Visible = False
+                            mshflexgrid.Focus()
+                            rs3.Close()
+                            Exit Sub
                         End If
                     ElseIf rs3.Fields(14).Value = 30 Then 
-                        num2 = Pocet1.Text
+                        num2 = Int(Pocet1.Text)
                         If (Pocet1.Text - num2 = 0.5) Or (Pocet1.Text - num2 = 0) Then
                             'ok
                         Else
@@ -128,6 +137,7 @@ vypocetcasu:
                     End If
                     
                     rs3.Close()
+                    rs3 = Nothing
                     
                     dbgDoch.Col = LastCol
                     dbgDoch.Redraw = True
@@ -241,6 +251,8 @@ vypocetcasu:
                                             rs4.Update(1, False)
                                             posledna_zmena()
                                             rs4.Close()
+                                        Else
+                                            rs4.Close()
                                         End If
                                     Else
                                         dbgDoch.Text = combo4.Text
@@ -331,6 +343,7 @@ vypocetcasu:
                                                     End If
                                                     
                                                     rs3.Close()
+                                                    rs3 = Nothing
                                                 End If
                                                 ' Same floor at zero for field 22 after the
                                                 ' adjustments above.
@@ -345,7 +358,7 @@ vypocetcasu:
                                             ' A null note is treated as a single space.
                                             poznamka = IIf(IsDBNull(rs4.Fields(56).Value), " ", rs4.Fields(56).Value)
                                             If propravy(3) = True And zmenavtabulke <> vbNullString Then
-                                                poznamka = poznamka & IIf(Len(Trim(poznamka)) = 0, "", ";") & IIf(frmhesloktory >= 0, UCase(frmheslomena(frmhesloktory)), "") & " : " & zmenavtabulke
+                                                poznamka = poznamka & IIf(Len(Trim(poznamka)) = 0, "", ";") & If(frmhesloktory >= 0, UCase(frmheslomena(frmhesloktory)), "") & " : " & zmenavtabulke
                                             End If
                                             
                                             
@@ -465,6 +478,7 @@ vypocetcasu:
                                                 rs3.FindLast("DateValue(Time1) <= DateValue('" & dochpecrs.Fields(1).Value & "')")
                                                 ReCalculate3(rs3)
                                                 rs3.Close()
+                                                rs3 = Nothing
                                             Else
                                                 
                                                 FileDirty = True
@@ -479,6 +493,7 @@ vypocetcasu:
                                         Else
                                             ' The record was not found by its PecCounter, so
                                             ' nothing is written and the grid is reloaded.
+                                            rs4.Close()
                                             msgbox1("Niekto už tento záznam zmenil,načitam znova ")
                                             If posldatum <> vbNullString Then
                                                 ShowPeciatky2(DochSQL, "f", posldatum)
@@ -499,6 +514,7 @@ vypocetcasu:
                                 ' afterwards, even when the loop leaves early.
                                 trebae = False
                                 Do While testvstup = dbgDoch.TextArray(findrow * dbgDoch.Cols) Or "" = dbgDoch.TextArray(findrow * dbgDoch.Cols)
+                                    dbgDoch.Row = findrow
                                     If dbgDoch.Text <> vbNullString Then
                                         dbgDoch.Text = Combo3.Text
                                         addrow = dbgDoch.Row
@@ -530,6 +546,7 @@ vypocetcasu:
                             rs3.FindLast("DateValue(Time1) <= DateValue('" & dochpecrs.Fields(1).Value & "')")
                             ReCalculate3(rs3)
                             rs3.Close()
+                            rs3 = Nothing
                         End If
                     Else
                         dbgDoch.Text = combo1.Text
