@@ -164,6 +164,9 @@ Partial Friend Class frmMain
 
 
 
+    Private hbrMenuBar As Integer
+    Private hbrMenuDrop As Integer
+
     Sub prekresli_menu()
         Dim tMenuInfo As MENUINFO
 
@@ -171,7 +174,8 @@ Partial Friend Class frmMain
             ' SetMenuInfo reads cbSize to know the structure's size.
             .cbSize = Len(tMenuInfo)
             .fMask = MIM_BACKGROUND
-            .hbrBack = CreateSolidBrush(RGB(121, 133, 234))
+            If hbrMenuBar = 0 Then hbrMenuBar = CreateSolidBrush(RGB(121, 133, 234))
+            .hbrBack = hbrMenuBar
 
 
             SetMenuInfo(GetMenu(Me.Handle.ToInt32), tMenuInfo)
@@ -179,7 +183,8 @@ Partial Friend Class frmMain
 
         With tMenuInfo
             .fMask = MIM_BACKGROUND
-            .hbrBack = CreateSolidBrush(System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.White))
+            If hbrMenuDrop = 0 Then hbrMenuDrop = CreateSolidBrush(System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.White))
+            .hbrBack = hbrMenuDrop
         End With
 
             ' The same structure, now holding a white brush, is applied to each of the first seven
