@@ -305,7 +305,7 @@ L0:
                     ' read as keys.
                     Case "frmautom_pocet ="
                         pomocpocet = .ReadLine()
-                        frmautom_pocet = CShort(IIf(IsNumeric(pomocpocet), CShort(pomocpocet), 0))
+                        frmautom_pocet = CShort(If(IsNumeric(pomocpocet), CShort(pomocpocet), 0))
                         ReDim frmautom_jednotlive(frmautom_pocet)
                         For i = 1 To frmautom_pocet
                             frmautom_jednotlive(i) = .ReadLine()
@@ -471,7 +471,7 @@ L0:
             autom_fso = CreateObject("Scripting.FileSystemObject")
             ' Overwrite is False; the log is then opened for appending (8) with the system default
             ' encoding (-2).
-            autom_fso.CreateTextFile(SOUBOR & ".log", False)
+            autom_fso.CreateTextFile(SOUBOR & ".log", False).Close()
             autom_f = autom_fso.GetFile(SOUBOR & ".log")
             autom_ts = autom_f.OpenAsTextStream(8, -2)
             autom_ts.Write("Automaticke doplnenie:" & Now & vbCrLf)
