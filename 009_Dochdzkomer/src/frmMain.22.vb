@@ -117,7 +117,7 @@ err_handler:
             If Not old_portopen Then mscserial.portopen = True   ''nastavenie portu, dolok je po skoncani portu vrateny povodny stav
 
             ' VerifyOnLine returning True aborts the clear, and the busy flag is released first.
-            If VerifyOnLine() Then cakaj_Serialport = False : Exit Sub
+            If VerifyOnLine() Then mscserial.portopen = old_portopen : cakaj_Serialport = False : Exit Sub
 
             Dim cas As Short
             Zisti_verziu(cas)
@@ -241,7 +241,7 @@ err_handler:
         ' Only person indexes below 5000 are taken into account.
         rsw = datadb.OpenRecordset("select max(pindex) from persons where pindex<5000", DAO.RecordsetTypeEnum.dbOpenDynaset)
         rsw.MoveFirst()
-        If cakaj_Serialport And mscserial.zoserveru Then Exit Sub
+        If cakaj_Serialport And mscserial.zoserveru Then rsw.Close() : Exit Sub
 
         cakaj_Serialport = True
         Dim old_portopen As Boolean = mscserial.portopen       ''nastavenie portu, dolok je po skoncani portu vrateny povodny stav
@@ -249,7 +249,7 @@ err_handler:
         ' message.
         On Error GoTo err_handler
         mscserial.portopen = True
-        If VerifyOnLine() Then cakaj_Serialport = False : Exit Sub
+        If VerifyOnLine() Then mscserial.portopen = old_portopen : cakaj_Serialport = False : rsw.Close() : Exit Sub
         ' Pri zmene count kontroloru. ktora je VA, pretoze sa nezmeni prestane to chodit v Sync_all
         Zisti_verziu(maximum)
         ' The highest index is rounded down to hundreds and 100 is added, so 150 gives Chr(200)
@@ -261,7 +261,7 @@ err_handler:
         Exit Sub
 err_handler:
         cakaj_Serialport = False
-
+        If Not rsw Is Nothing Then rsw.Close()
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Text1)
     End Sub
     Public Sub mnuClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuclose.Click
@@ -334,8 +334,8 @@ err_handler:
                 msgbox1(text76, MsgBoxStyle.OkOnly, "")
 
             End If
-            ' Save stops here only when zdopln is set, whichever message was shown.
-            If zdopln Then Exit Sub
+            ' Save stops here when zdopln is set or the file is open read-only.
+            If zdopln Or Not iba_na_citanie Then Exit Sub
         End If
         If FileNew Then
             DBName = GetFileName(True)
