@@ -14,7 +14,7 @@ Partial Friend Class frmMain
         Dim kontrola As String = ""
 
         skontroluj_subor = True
-        On Error GoTo err2
+        On Error GoTo Err1
         If FSys.fileexists(strName) Then
 
             DBEngineOpenDatabase_(db, strName, False, False, ";PWD=DB_PASSWORD")
@@ -24,12 +24,14 @@ Err2:
                 skontroluj_subor = False
             End If
             db.Close()
+            db = Nothing
 
 
         End If
 Err1:
-        ' The check passes when the file is absent or its prop_cis is 0. Only then is the open
-        ' database's prop_cis reset.
+        If Not db Is Nothing Then db.Close()
+        ' The check passes when the file is absent, cannot be read or its prop_cis is 0. Only
+        ' then is the open database's prop_cis reset.
         If skontroluj_subor = True Then
             datadb.Properties(prop_cis).Value = 0
             datadb.Properties.Refresh()
@@ -294,6 +296,8 @@ Online:
                         DelToltPec2(dytaj1, p, True)
                         PridajPec(rs0, p, 1, rs21, dytaj1)
                     End If
+                    rs0.Close()
+                    rs0 = Nothing
 
                     rs23.MoveNext()
 
@@ -317,13 +321,16 @@ Online:
             End If
             If rs0.EOF = True Then GoTo Dalsi1
             rs0.Filter = "DateValue(Date) > DateValue('" & od(j) & "')"
+            rs1 = rs0.OpenRecordset()
+            rs0.Close()
+            rs0 = rs1
             If (ll = True) And (rs0.EOF = True) Then GoTo el_alebo_vstup
             ' With no stamp on or before od(j), filling starts from od(j) itself.
             If ll = True Then dytaj2 = od(j)
 
             qq = ll
-            rs0.MoveFirst()
-            dytaj1 = rs0.Fields(6).Value
+            ' With no stamp after od(j), the gap runs up to do1.
+            If rs0.EOF Then dytaj1 = do1 Else rs0.MoveFirst() : dytaj1 = rs0.Fields(6).Value
             ' A negative zost means the two dates leave no day to fill.
             zost = DateDiff1(DateInterval.Day, dytaj2, dytaj1) - 2
             If Not (zost < 0) Then
@@ -338,6 +345,8 @@ Online:
                 End If
             End If
             rs2.Close()
+            rs2 = Nothing
+            If rs0.EOF Then GoTo Dalsi1
 
             Do While rs0.EOF = False
                 dytaj2 = dytaj1
@@ -359,6 +368,7 @@ Online:
 
             If zost >= 0 Then DoplnVolno2(dytaj2, zost, rs0, rs21)
             rs0.Close()
+            rs0 = Nothing
 
 
             GoTo Dalsi1
@@ -378,6 +388,11 @@ el_alebo_vstup:
                 Next c
             End If
 Dalsi1:
+            On Error GoTo -1
+            If Not rs0 Is Nothing Then rs0.Close()
+            If Not rs2 Is Nothing Then rs2.Close()
+            rs0 = Nothing
+            rs2 = Nothing
             rs21.Close()
             rs25.MoveNext()
             j = j + 1
