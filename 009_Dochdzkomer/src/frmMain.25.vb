@@ -201,6 +201,7 @@ Partial Friend Class frmMain
 730:    rvse = datadb.OpenRecordset("SELECT * FROM Touch", DAO.RecordsetTypeEnum.dbOpenDynaset)
 740:    Do While Not rvse.EOF
 750:        On Error GoTo errortouch
+        po = 0
 770:        prdoch = DAODBEngine_definst.OpenDatabase(rvse.Fields("Subor").Value, False, False)
 800:        rs = prdoch.OpenRecordset("select pindex,type,date,type_1 from zaloha where pindex>=0 ")
 805:        If Not rs.EOF Then
@@ -219,7 +220,7 @@ Partial Friend Class frmMain
 836:            rs.Delete()
 838:            rs.MoveNext()
 840:        Loop
-841:        uloz_pecitaky(po, poc, peciat, True)
+841:        uloz_pecitaky(po, poc, peciat, True) : po = 0
 
 842:        rs.Close()
 844:        prdoch.Close()
@@ -237,6 +238,10 @@ Partial Friend Class frmMain
         ' An error while reading one touch database lands here, so the loop moves on to the next
         ' Touch row instead of stopping the whole load.
         errortouch:
+        On Error GoTo -1
+        On Error Resume Next
+        If po > 0 Then uloz_pecitaky(po, poc, peciat, True) : po = 0
+        If Not prdoch Is Nothing Then prdoch.Close() : prdoch = Nothing
 876:        rvse.MoveNext()
 880:    Loop
 890:    rvse.Close()
@@ -272,7 +277,7 @@ Partial Friend Class frmMain
 1210:           Exit Sub
 1220:       End If
 1240:       mscserial.portopen = True
-1250:       If VerifyOnLine() Then posledna_zmen_nacit = False : Exit Sub
+1250:       If VerifyOnLine() Then cakaj_Serialport = False : posledna_zmen_nacit = False : Exit Sub
 1260:       spravdopln = ComReceiv(3, Chr(23))
 1270:       SetWorkState("Prebieha doplnenie údajov")
 1272:       po = 0
