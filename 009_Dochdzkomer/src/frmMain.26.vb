@@ -292,6 +292,7 @@ Partial Friend Class frmMain
 
 		If IsNothing(QQQ) Then
 			mscserial.portopen = False
+			cakaj_Serialport = False
 			Exit Sub
 		End If
 
@@ -318,6 +319,7 @@ Partial Friend Class frmMain
 
 ' Clearing the flag here keeps a failed exchange from blocking later serial actions.
 chyba: 
+		If mscserial.portopen Then mscserial.portopen = False
 		cakaj_Serialport = False
 
 		' CommPort 100 is reported as " ServerCommport " instead of a port number.
