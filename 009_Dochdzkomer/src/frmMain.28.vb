@@ -261,6 +261,7 @@ err_Renamed:
 			cakaj_Serialport = False
 			Exit Sub
 		End If
+		On Error GoTo err_Renamed
 		mscserial.portopen = True
 		' With obmedznia the reply carries an eighth byte holding the weekday.
 		Dasda = ComReceiv(IIf(obmedznia, 8, 7), Chr(2))
@@ -277,7 +278,8 @@ err_Renamed:
 			If Dasda(7) = 6 Then Date_Renamed = "Ne"
 		End If
 		lblTime.Text = VB6.Format(DochTime, "h:nn dd.mm.yyyy") & "  " & Date_Renamed
-		mscserial.portopen = False
+err_Renamed: 
+		If mscserial.portopen = True Then mscserial.portopen = False
 		timTime.Enabled = True
 		cakaj_Serialport = False
 	End Sub
@@ -396,7 +398,7 @@ L2:
 			mnuViewInperson.Enabled = Value
 			mnuVPracOkne.Enabled = Value
 			Dim i As Short
-			For i = 3 To 5
+			For i = 4 To 5
 				tbToolbar.Items(i).enabled = Value
 			Next 
 			' Item 9 is changed only when the grid has rows.
