@@ -202,10 +202,10 @@ L27:
                                         .TextArray(col * (f + 1) + (f - 2)) = stsx
                                         If Not IsDBNull(pecrs.Fields(68).Value) Then .TextArray(col * (f + 1) + (f - 1)) = preved_hod(pecrs.Fields(68).Value)
                                         If Not IsDBNull(pecrs.Fields(69).Value) Then .TextArray(col * (f + 1) + (f - 0)) = preved_hod(pecrs.Fields(69).Value)
-                                        zrus_bold(dbgDoch, row)
+                                        zrus_bold(dbgDoch, col)
                                         If Not zobrazene_zakazky Then .RowHeight(col) = 0
                                         If pecrs.Fields(42).Value = 0 Then .TextArray(col * (f + 1) + (f - 3 - 15)) = "" Else .TextArray(col * (f + 1) + (f - 3 - 15)) = preved_hod(pecrs.Fields(42).Value)
-                                        .TextArray(col * (f + 1) + (f - 3 - 1)) = pecrs.Fields(43).Value
+                                        If Not IsDBNull(pecrs.Fields(43).Value) Then .TextArray(col * (f + 1) + (f - 3 - 1)) = pecrs.Fields(43).Value
                                         If Not IsDBNull(pecrs.Fields(63).Value) Then .TextArray(col * (f + 1) + (f - 3)) = pecrs.Fields(63).Value ' cinnost_priradenie
                                     End If
                                 ElseIf pecrs.Fields(11).Value > 3 Then
@@ -229,7 +229,7 @@ L27:
                                                 ' A merged total of "0" with an empty time column
                                                 ' hides the row when frmzobrazdovolenkanulove_p is
                                                 ' True for this code.
-                                                If .TextArray(row * (f + 1) + (f - 3 - 16)) = "0" And Trim$(.TextArray(col * (f + 1) + 1)) = "" And frmzobrazdovolenkanulove_p(pecrs.Fields(4).Value) Then
+                                                If .TextArray(row * (f + 1) + (f - 3 - 16)) = "0" And Trim$(.TextArray(row * (f + 1) + 1)) = "" And frmzobrazdovolenkanulove_p(pecrs.Fields(4).Value) Then
                                                     .RowHeight(row) = 0
                                                 Else
                                                     zrus_bold(dbgDoch, row)
@@ -245,7 +245,7 @@ L27:
                                     If (.TextArray(row * (f + 1) + (f - 3 - 17)) = stsx And povt) And _
                                      IIf(IsDBNull(pecrs.Fields("spectyp").Value), 0, pecrs.Fields("spectyp").Value) = 0 And .RowHeight(row) <> 0 Then
                                         If Not IsDBNull(pecrs.Fields(14 + pecrs.Fields(4).Value).Value) Then .TextArray(row * (f + 1) + (f - 3 - 16)) = preved_hod(preved_pov(.TextArray(row * (f + 1) + (f - 3 - 16))) + pecrs.Fields(14 + pecrs.Fields(4).Value).Value) 'NA
-                                        If .TextArray(row * (f + 1) + (f - 3 - 16)) = "0" And Trim$(.TextArray(col * (f + 1) + 1)) = "" And frmzobrazdovolenkanulove_p(pecrs.Fields(4).Value) Then
+                                        If .TextArray(row * (f + 1) + (f - 3 - 16)) = "0" And Trim$(.TextArray(row * (f + 1) + 1)) = "" And frmzobrazdovolenkanulove_p(pecrs.Fields(4).Value) Then
                                             .RowHeight(row) = 0
                                         Else
                                             zrus_bold(dbgDoch, row)
@@ -269,7 +269,7 @@ L27:
                                     If .TextArray(row * (f + 1) + f - 3 - 17) = "" Then col = row Else col = row + 1
                                     riadok = col
                                     If povt Then
-                                        If IIf(IsDBNull(pecrs.Fields(14 + pecrs.Fields(4).Value).Value), pecrs.Fields(14 + pecrs.Fields(4).Value).Value, 0) = 0 And _
+                                        If IIf(IsDBNull(pecrs.Fields(14 + pecrs.Fields(4).Value).Value), 0, pecrs.Fields(14 + pecrs.Fields(4).Value).Value) <> 0 Or _
                                          Not frmzobrazdovolenkanulove_p(pecrs.Fields(4).Value) Then
                                             .TextArray(col * (f + 1) + (f - 3 - 17)) = GetSmena(pecrs.Fields(4).Value, IIf(IsDBNull(pecrs.Fields(65).Value), 0, pecrs.Fields(65).Value))
                                             If Not IsDBNull(pecrs.Fields(14 + pecrs.Fields(4).Value).Value) Then .TextArray(col * (f + 1) + (f - 3 - 16)) = preved_hod(pecrs.Fields(14 + pecrs.Fields(4).Value).Value) 'NA
@@ -292,7 +292,7 @@ L27:
                                                 zrus_bold(dbgDoch, col)
                                             End If
                                             If pecrs.Fields(42).Value = 0 Then .TextArray(col * (f + 1) + (f - 3 - 15)) = "" Else .TextArray(col * (f + 1) + (f - 3 - 15)) = preved_hod(pecrs.Fields(42).Value)
-                                            .TextArray(col * (f + 1) + (f - 3 - 1)) = pecrs.Fields(43).Value
+                                            If Not IsDBNull(pecrs.Fields(43).Value) Then .TextArray(col * (f + 1) + (f - 3 - 1)) = pecrs.Fields(43).Value
                                             If Not IsDBNull(pecrs.Fields(63).Value) Then .TextArray(col * (f + 1) + (f - 3)) = pecrs.Fields(63).Value
                                         End If
                                     End If
@@ -434,7 +434,7 @@ L27:
                                     End If
 
                                     If pecrs.Fields(42).Value = 0 Then .TextArray(col * (f + 1) + (f - 3 - 15)) = "" Else .TextArray(col * (f + 1) + (f - 3 - 15)) = preved_hod(pecrs.Fields(42).Value)
-                                    .TextArray(col * (f + 1) + (f - 3 - 1)) = pecrs.Fields(43).Value
+                                    If Not IsDBNull(pecrs.Fields(43).Value) Then .TextArray(col * (f + 1) + (f - 3 - 1)) = pecrs.Fields(43).Value
                                     If Not IsDBNull(pecrs.Fields(63).Value) Then .TextArray(col * (f + 1) + (f - 3)) = pecrs.Fields(63).Value
 
                                     If pecrs.Fields(25).Value > 0 And pecrs.Fields(10).Value > 0 Then
@@ -509,6 +509,7 @@ ide:            .Rows = .Rows - 1
                 .Redraw = True
             End With
             settrs.Close()
+            meno.Close()
             'actualize_aux_array
 
             For r = 3 To f - 3 - 21 Step 3
