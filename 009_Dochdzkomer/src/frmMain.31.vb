@@ -181,7 +181,9 @@ Partial Friend Class frmMain
                                     End If
 
 
-                                    .set_TextArray(pocriad2 * (pocdni + 1) + 24, rs2(43).Value)
+                                    If Not IsDBNull(rs2(43).Value) Then
+                                        .set_TextArray(pocriad2 * (pocdni + 1) + 24, rs2(43).Value)
+                                    End If
                                     If Not IsDBNull(rs2(63).Value) Then
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 25, rs2(63).Value)
                                     End If
@@ -337,7 +339,9 @@ Partial Friend Class frmMain
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 9, preved_hod(rs2(42).Value))
                                     End If
 
-                                    .set_TextArray(pocriad2 * (pocdni + 1) + 24, rs2(43).Value)
+                                    If Not IsDBNull(rs2(43).Value) Then
+                                        .set_TextArray(pocriad2 * (pocdni + 1) + 24, rs2(43).Value)
+                                    End If
                                     If Not IsDBNull(rs2(63).Value) Then
                                         .set_TextArray(pocriad2 * (pocdni + 1) + 25, rs2(63).Value)
                                     End If
@@ -455,6 +459,8 @@ Partial Friend Class frmMain
         ' Clears the filter so that recordsets opened from dochpecrs later are not limited to the
         ' last person.
         dochpecrs.Filter = ""
+        If rs2 IsNot Nothing Then rs2.Close()
+        TimeRS.Close()
         cmdCloseDoch.Enabled = True
         PrintingType = 2
         SetWorkState("")
