@@ -47,6 +47,9 @@ Partial Friend Class frmMain
 
             Elem = 1
             dochpecrs.Filter = "Type = 2"
+            s1 = dochpecrs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset)
+            dochpecrs.Close()
+            dochpecrs = s1
             If Not Pritomne Then 'zobrazuje vsetkych co nie su pritomni
                 s1 = SelPersRS.OpenRecordset
                 ' DAO RecordCount is exact only after MoveLast. The EOF guard keeps an empty
@@ -130,6 +133,7 @@ Partial Friend Class frmMain
                 ' s3 holds just this person's records.
                 s3 = s1.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
                 sett_rs.Filter = "PIndex = " & s2.Fields(9).Value 'nastavnia
+                If Elem > 0 Then settrs.Close()
                 settrs = sett_rs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
                 'urci zostatok
@@ -152,6 +156,7 @@ Partial Friend Class frmMain
                 End If
                 ' Whole days and rounded hours are shown together, e.g. "12+2.0 h".
                 .set_TextArray(Elem * 2 + 1, VB6.Format(Fix(Zostatok), "0") & "+" & VB6.Format(hodZost, "0.0 h"))
+                s3.Close()
                 s2.MoveNext()
                 Elem = Elem + 1
             End While
@@ -162,6 +167,9 @@ Partial Friend Class frmMain
             End If
         End With
         settrs.Close()
+        sett_rs.Close()
+        s1.Close()
+        s2.Close()
         cmdCloseDoch.Enabled = True
         PrintingType = 3
         SetWorkState("")
@@ -197,18 +205,18 @@ Partial Friend Class frmMain
             SetWorkState(TEXT44)
             s1 = datadb.OpenRecordset(CreatePersonsSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot)
             ' With no persons the method skips straight to clearing the work state.
-            If s1.EOF Then GoTo LastPass
+            If s1.EOF Then s1.Close() : GoTo LastPass
             s1.AbsolutePosition = dbgDoch.get_TextArray(dbgDoch.Row * dbgDoch.Cols + 2)
             j = s1.Fields(9).Value
             lblDoch.Text = lblDoch.Text & " - " & s1.Fields(0).Value
 
             s1.Close()
             settrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & j & " ORDER BY Time1,time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-            s1 = datadb.OpenRecordset(DataSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot)
+            s4 = datadb.OpenRecordset(DataSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot)
             ' podmienka_plus is put directly in front of the PIndex test, so it must end with a
             ' conjunction such as " and ".
-            s1.Filter = podmienka_plus & " PIndex = " & j
-            s1 = s1.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+            s4.Filter = podmienka_plus & " PIndex = " & j
+            s1 = s4.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
             dbgDoch.FixedRows = 1
             dbgDoch.MergeCells = MSFlexGridLib.MergeCellsSettings.flexMergeNever
@@ -323,7 +331,7 @@ Partial Friend Class frmMain
                     .Text = "Počet hodín"
                 End If
                 .Row = .Row + 1
-                While Not s1.NoMatch
+                While Not s1.NoMatch AndAlso Not s1.EOF
                     ' The hours value sits in field 14 plus the shift code in field 4, and a
                     ' DBNull counts as 0. Zero rows are skipped only when
                     ' frmzobrazdovolenkanulove_p is true for that code. The jump lands at
@@ -462,7 +470,7 @@ rewhile1:
                     If Elem < FILE_ATTRIBUTE_ARCHIVE And Elem > 25 Then
                         .set_TextArray((.Rows - 1) * 2 + 1, SumarizeCerp(s1, s3, Elem, x))
                     Else
-                        .set_TextArray((.Rows - 1) * 2 + 1, SumarizeCerp(s1, s3, Elem, x))
+                        .set_TextArray((.Rows - 1) * 2 + 1, preved_hod(SumarizeCerp(s1, s3, Elem, x)))
                     End If
                 Else
                     i = (.Rows - 1) * 2
@@ -481,6 +489,8 @@ rewhile1:
                 .Redraw = True
             End With
             settrs.Close()
+            s1.Close()
+            s4.Close()
             bDataHist = False
             mnuDataUp.Enabled = True
             CType(Toolbar2.Items.Item(1), System.Windows.Forms.ToolStripButton).Checked = False
