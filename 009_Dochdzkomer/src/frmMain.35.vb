@@ -57,7 +57,10 @@ Partial Friend Class frmMain
 		On Error GoTo capture
 		
 		mscserial.portopen = True
-		If VerifyOnLine() Then Exit Function
+		If VerifyOnLine() Then
+			mscserial.portopen = False
+			Exit Function
+		End If
 		dRet = ComReceiv(3, ChrW(&H17))
 		
 		' If the free index exceeds dRet(2) times 100, nothing is written to the terminal, but the
@@ -79,7 +82,14 @@ Partial Friend Class frmMain
 			startt = (nextind1 \ 100) * 100
 			
 			endt = startt + 100
-			dRet = ComReceiv(2, ChrW(&H14) & Chr(startt))
+			RS = datadb.OpenRecordset("SELECT * FROM Persons WHERE State = 1 AND PIndex >= " & startt & " AND PIndex < " & endt & " ORDER BY PIndex", DAO.RecordsetTypeEnum.dbOpenSnapshot)
+			temp = (nextind1 Mod 100) + 1
+			If RS.BOF = False Then
+				RS.MoveLast(0)
+				If (RS.Fields(9).value Mod 100) + 1 > temp Then temp = (RS.Fields(9).value Mod 100) + 1
+			End If
+			RS.Close()
+			dRet = ComReceiv(2, ChrW(&H14) & Chr(temp))
 		End If
 		
 		mscserial.portopen = False
@@ -96,6 +106,9 @@ Error_Handler:
 		
 		Exit Function
 capture: 
+		If mscserial.portopen = True Then
+			mscserial.portopen = False
+		End If
 		msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Text1)
 		
 	End Function
@@ -223,8 +236,8 @@ ReSet:
 		od1 = datadb.OpenRecordset("SELECT * FROM Oddelenia")
 		od1.FindFirst("OIndex = " & oddel1)
 		Name2 = od1.Fields(1).value
-		' Archive copies of departments start at OIndex 500. oddel2 counts up by one per
-		' non-matching entry, so it assumes those indexes are consecutive from 500. With 500 and
+		' Archive copies of departments start at OIndex 500. A new copy gets one more than the
+		' highest archive index seen. With 500 and
 		' 501 taken under other names, a new copy becomes 502.
 		oddel2 = 500
 		od1.FindFirst("OIndex > 499")
@@ -237,8 +250,11 @@ ReSet:
 			posledna_zmena()
 		Else
 OdelPop: 
-			If od1.Fields(1).value = Name2 Then GoTo odel_e
-			oddel2 = oddel2 + 1
+			If od1.Fields(1).value = Name2 Then
+				oddel2 = od1.Fields(0).value
+				GoTo odel_e
+			End If
+			If od1.Fields(0).value >= oddel2 Then oddel2 = od1.Fields(0).value + 1
 			od1.FindNext("OIndex > 499")
 			If od1.NoMatch Then
 				od1.MoveLast(0)
@@ -435,7 +451,10 @@ mscnesedigral:
 			Exit Function
 		End If
 		mscserial.portopen = True
-		If VerifyOnLine() = True Then Exit Function
+		If VerifyOnLine() = True Then
+			mscserial.portopen = False
+			Exit Function
+		End If
 		
 		
 		Zisti_verziu(TT)
@@ -470,6 +489,9 @@ Error_Handler:
 		msgbox1(TEXT22, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Text1)
 		Exit Function
 reader: 
+		If mscserial.portopen = True Then
+			mscserial.portopen = False
+		End If
 		msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Text1)
 		
 	End Function
