@@ -104,11 +104,11 @@ chyba:
         ' Windows handle
         NewIcon.hwnd = OurWindow.hWnd
         ' Id of icon
-        NewIcon.uID = CInt(CObj(Icon))
+        NewIcon.uID = Icon.Handle.ToInt32()
         ' Message to be sent
         NewIcon.uCallbackMessage = OurMsg
         ' Icon to use
-        NewIcon.hIcon = CInt(CObj(Icon))
+        NewIcon.hIcon = Icon.Handle.ToInt32()
         ' Get the size
         NewIcon.cbSize = Len(NewIcon)
         ' Add the icon to the taskbar
@@ -185,6 +185,7 @@ skus_novy_port:
             datadb3.Close()
         Else
 vytvor_zaz:
+            If odstran = True Then datadb3.Close()
         End If
         If zrus_server = True And Vzajomny_Server.CtlState <> SocketMasterOCX.SockState.sckOpen Then Vzajomny_Server.CloseSck()
     End Sub
@@ -301,14 +302,17 @@ vytvor_zaz:
                     poz2012 = datadb.OpenRecordset("select max(pindex) from persons where pindex<5000", RecordsetTypeEnum.dbOpenDynaset)
                     poz2012.MoveFirst()
                     If cakaj_Serialport And mscserial.zoserveru Then
-                        Exit Sub
+                        poz2012.Close()
+                        GoTo preskoc_dalsie
                     End If
                     cakaj_Serialport = True
                     temp_plati = mscserial.portopen
                     On Error GoTo vypining_porty
                     mscserial.portopen = True
                     If VerifyOnLine() Then
+                        mscserial.portopen = temp_plati
                         cakaj_Serialport = False
+                        poz2012.Close()
                         GoTo preskoc_dalsie
                     End If
                     odpoved = ComReceiv(2, Chr(20) & Chr(100 + 100 * (poz2012.Fields(0).Value \ 100)))
@@ -320,6 +324,8 @@ vytvor_zaz:
 
 vypining_porty:
                     cakaj_Serialport = False
+                    If mscserial.portopen <> temp_plati Then mscserial.portopen = temp_plati
+                    poz2012.Close()
                     Call msgbox1(TEXT23 & IIf(mscserial.CommPort = 100#, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical, Text1, Nothing, Nothing)
                 End If
 preskoc_dalsie:
