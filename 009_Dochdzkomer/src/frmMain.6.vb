@@ -53,6 +53,7 @@ Partial Friend Class frmMain
         datadb.TableDefs.Append(hromTable)
 ret1:
         'vymaza starne obsah pomocnej tabulky
+        On Error GoTo -1
         On Error GoTo ret2
         ' Rows left in the buffer table by an earlier run are deleted before new ones are
         ' read.
@@ -65,11 +66,11 @@ ret1:
         hromadne_rs = datadb.OpenRecordset("select name,kod,pindex from hromadne")
         mscserial.portopen = True
         'tuto musi selektovat
-        If verifyOnLine() Then Exit Sub
+        If verifyOnLine() Then hromadne_rs.Close() : hromadne_rs = Nothing : Exit Sub
         'zistenie ci je tam nejake zariadenie
         i = 0
         ' From here on, any error, including one while adding persons, jumps to pokracuj1,
-        ' which ends without a message. Persons already added stay in the database.
+        ' which reports it to the user. Persons already added stay in the database.
         On Error GoTo pokracuj1
         vaha = 100
         text1 = "zistenie uzivatelov"
@@ -138,6 +139,8 @@ ret1:
         Call TreeView1_AfterSelect(TreeView1, Nothing)
         Exit Sub
 pokracuj1:
+        datadbstring = "Načítanie pracovníkov z dochádzkomera bolo prerušené" & vbCr & vbLf & Err.Description
+        Call msgbox1(datadbstring, MsgBoxStyle.OkOnly, "", Nothing, Nothing)
         hromadne_rs.Close()
         hromadne_rs = Nothing
         Call SetWorkState("")
@@ -267,7 +270,7 @@ vybral:
         If Len(odkialfile) > 0 Then odkialfile = VB.Left(odkialfile, Len(odkialfile) - 1)
         ' Codes that appear more than once in the sheet are listed together and stop the
         ' import.
-        recordsets = db.OpenRecordset("select trim(kod),count(*)  from [zosit$] where TRIM(KOD)<>'' group by kod having count(*)>1")
+        recordsets = db.OpenRecordset("select trim(kod),count(*)  from [zosit$] where TRIM(KOD)<>'' group by trim(kod) having count(*)>1")
         If recordsets.EOF Then
         Else
             MenoSveta = ""
