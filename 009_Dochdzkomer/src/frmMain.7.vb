@@ -225,10 +225,15 @@ Partial Friend Class frmMain
         frmprez_expl = New frmPrez
 
         Label5.Visible = False
-        If dbgPersons.Row = -1 Then Exit Sub
+        If dbgPersons.Row = -1 Then
+            tabsum(17) = povodny_sum
+            dbgDoch.Redraw = True
+            Exit Sub
+        End If
 
         buffdka = 1
         For ktoryriadok = 1 To dbgPersons.Rows
+            If frmprez_expl.IsDisposed Then frmprez_expl = New frmPrez
 
             ' The recordset is assumed to list the persons in the same order as dbgPersons.
             ' AbsolutePosition is zero-based.
@@ -277,6 +282,8 @@ Partial Friend Class frmMain
                 Refresh()
                 showpeciatky(DochSQL, MSFlexGrid1)
                 ShowSumar(False)
+            Else
+                dbgSumar.Clear()
             End If
 
             If (ktory = 0) Then
@@ -302,6 +309,11 @@ Partial Friend Class frmMain
             ' Names go into column 0 only without grouping, because in grouped mode that column
             ' holds the packed group rows.
             If (Not oddelen) Then dbgDoch.TextArray(buffdka * dbgDoch.Cols) = SelectedName
+            If (ktory <> 0 And Not CBool(oddelen)) Then
+                For j = 1 To dbgDoch.Cols - 1
+                    dbgDoch.TextArray(buffdka * dbgDoch.Cols + j) = ""
+                Next j
+            End If
 
             With dbgDoch
                 For forward = 1 To dbgSumar.Rows - 1
@@ -380,6 +392,7 @@ Partial Friend Class frmMain
 
             If ktory <> 0 Then
                 dochod_text = Trim(dbgDoch.TextArray(buffdka * dbgDoch.Cols + 6))
+                zlomok = 0
 
                 If dochod_text <> "" Then
                     If Mid(dochod_text, Len(dochod_text), 1) = "h" Then
