@@ -61,6 +61,7 @@ Partial Friend Class frmMain
 	Private Sub Combo4_KeyPress(ByVal Sender As System.Object, ByVal e As Dochádzkomer.UserControl1.KeyPressEventArgs) Handles combo4.KeyPress
 		Dim KeyAscii As Short = e.KeyAscii
 		If KeyAscii = 13 Then KeyAscii = 0
+		e.KeyAscii = KeyAscii
 		' The combo stays locked from key press until KeyUp or Click releases it.
 		combo4.Locked = True
 	End Sub
@@ -87,6 +88,8 @@ Partial Friend Class frmMain
 		sav = mscserial.portopen
 		If sav = False Then mscserial.portopen = True
 		If VerifyOnLine Then
+			mscserial.portopen = sav
+			Call SetWorkState("")
 			cakaj_Serialport = False
 			Exit Sub
 		End If
@@ -115,6 +118,7 @@ Partial Friend Class frmMain
 			End If
 			.Close()
 		End With
+		mscserial.portopen = sav
 		cakaj_Serialport = False
 		Call SetWorkState("")
 	End Sub
@@ -143,7 +147,7 @@ Partial Friend Class frmMain
 					db.MoveNext()
 					If db.EOF Then Exit Do
 					' Going online stops the upload partway, but the count below is still sent
-					' with the highest index uploaded so far.
+					' rounded up from the highest index uploaded so far.
 					If VerifyOnLine Then Exit Do
 					buf = ComReceiv(2, Chr(22) & Chr((db.Fields(2).Value \ 100)))
 					buf = ComReceiv(2, Chr(14) & Chr(db.Fields(2).Value Mod 100) + convert(db.Fields(0).Value))
@@ -151,11 +155,11 @@ Partial Friend Class frmMain
 					If maxindex < db.Fields(2).Value Then maxindex = db.Fields(2).Value
 				Loop
 			End If
-		Else
-			' With no staff rows maxindex is still -1, and -1 \ 100 truncates to 0, so the count
-			' sent is 100, the same value Command3 sends.
-			maxindex = (maxindex \ 100) * 100 + 100
 		End If
+		db.Close()
+		' With no staff rows maxindex is still -1, and -1 \ 100 truncates to 0, so the count
+		' sent is 100, the same value Command3 sends.
+		maxindex = (maxindex \ 100) * 100 + 100
 		buf = ComReceiv(2, Chr(20) & Chr(maxindex))
 		' Puts the port back the way it was found.
 		mscserial.portopen = sav
