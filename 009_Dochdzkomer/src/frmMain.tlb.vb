@@ -239,9 +239,9 @@ Partial Friend Class frmMain
         'budiky, cakaj, vypomoc
         rs = datadb.OpenRecordset("SELECT * FROM Budiky")
 
-        ' From here on, a failed read or insert skips to the next step instead of reaching
-        ' errhandler. errhandler then only covers the first port open and the Budiky query.
-        On Error Resume Next
+        ' From here on, a failed read or insert also goes to errhandler, so no row is saved
+        ' from a missing or short reply.
+        On Error GoTo errhandler
 
         mscserial.portopen = True
 
@@ -283,6 +283,7 @@ Partial Friend Class frmMain
         Exit Sub
 
 errhandler:
+        If mscserial.portopen Then mscserial.portopen = False
         ' Port number 100 is shown as " ServerCommport " rather than as a number.
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical, Text1)
 
