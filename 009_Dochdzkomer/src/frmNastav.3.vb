@@ -357,7 +357,7 @@ Partial Public Class frmNastav
         ' kept. A node with no selection or no Tag fails here. Only records with PIndex below 5000
         ' are listed.
         Dim zamestnanci As DAO.Recordset = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex < 5000 AND " + Mid(CStr(TreeView1.SelectedNode.Tag), 8) + " ORDER BY Name1", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        If zamestnanci.EOF Then Exit Sub
+        If zamestnanci.EOF Then zamestnanci.Close() : Exit Sub
 
         Do While Not zamestnanci.EOF
             ' Fields(0) is the first column of Persons as SELECT * returns it, so the list shows
