@@ -59,7 +59,7 @@ Partial Public Class frmNastav
             ' one picked, two later entries match, so r moves from the third row back to the
             ' first.
             For e = Combo2.SelectedIndex + 1 To Combo2.Items.Count - 1
-                If Strings.Left(VB6.GetItemString(Combo2, e), Len(r.Fields(0).Value)) = CStr(r.Fields(0).Value) Then
+                If Strings.Left(VB6.GetItemString(Combo2, e), Len(CStr(r.Fields(0).Value))) = CStr(r.Fields(0).Value) Then
                     r.MovePrevious()
                 End If
             Next e
