@@ -125,6 +125,7 @@ Partial Class frmNastav
                 ' fails here and ends in ErrH.
                 p_subor = Db.Fields(9).Value
                 Db.Close()
+                Db = Nothing
                 ' The last period starting on or before the Combo3 date, by Time1 then time2.
                 ' Its fields 2 onward seed the new period in change-from-date mode.
                 Cas2 = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & CStr(p_subor) & " AND DateValue(Time1) <= DateValue('" & DateValue(Combo3.Text) & "') ORDER BY Time1,time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
@@ -137,6 +138,7 @@ Partial Class frmNastav
                     If DateValue(mebZmenyOd.Text) < Db.Fields(0).Value Then
                         msgbox1(text71, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Nastavenia", Nothing, Nothing)
                         Db.Close()
+                        Cas2.Close()
                         SetWorkState("")
                         Me.Cursor = System.Windows.Forms.Cursors.Default
                         Exit Sub
@@ -152,7 +154,7 @@ Partial Class frmNastav
                     ' with three periods starting 1.3.2024 and the third selected, it moves
                     ' twice.
                     For Ii = 0 To Combo2.SelectedIndex - 1
-                        If VB.Left(VB6.GetItemString(Combo2, Ii), Len(Db.Fields(0).Value)) = CStr(Db.Fields(0).Value) Then Db.MoveNext()
+                        If VB.Left(VB6.GetItemString(Combo2, Ii), Len(CStr(Db.Fields(0).Value))) = CStr(Db.Fields(0).Value) Then Db.MoveNext()
                     Next
                 End If
 
@@ -190,6 +192,7 @@ Partial Class frmNastav
                         ' 1.1.2020–1.3.2024, a new tail 1.6.2024–1.1.2999 with the old values,
                         ' and 1.3.2024–1.6.2024 added below.
                         If Len(Trim(Text7.Text)) <> 0 AndAlso DateValue(Text7.Text) < zaznam(1) Then
+                            If Len(Trim(Text6.Text)) = 0 Then Db.Delete()
                             Db.AddNew()
                             Db.Fields(0).Value = Text7.Text
                             Db.Fields(1).Value = zaznam(1)
@@ -255,6 +258,7 @@ Partial Class frmNastav
                                 SetWorkState("")
                                 Me.Cursor = System.Windows.Forms.Cursors.Default
                                 Db.Close()
+                                Cas2.Close()
                                 Exit Sub
                             End If
                         End If
@@ -284,6 +288,7 @@ Partial Class frmNastav
                                 Db.CancelUpdate()
                                 posledna_zmena()
                                 Db.Close()
+                                Cas2.Close()
                                 SetWorkState("")
                                 Me.Cursor = System.Windows.Forms.Cursors.Default
                                 Exit Sub
@@ -294,6 +299,7 @@ Partial Class frmNastav
                 End If
 
                 Cas2.Close()
+                Cas2 = Nothing
                 ' Each chkMenit box gates one group of fields, so unticked groups keep each
                 ' employee's stored values. Fields 4, 6, 21, 44, 45 and 49 are written on
                 ' every save.
@@ -481,6 +487,7 @@ Partial Class frmNastav
                 Db.Update()
                 posledna_zmena()
                 Db.Close()
+                Db = Nothing
             End If
         Next
         ' Cleared only after every employee is written, so an early exit leaves the change
@@ -493,7 +500,8 @@ Partial Class frmNastav
         Exit Sub
 
 ErrH:
-        Db.Close()
+        If Not Db Is Nothing Then Db.Close()
+        If Not Cas2 Is Nothing Then Cas2.Close()
         msgbox1("Chybné údaje", MsgBoxStyle.OkOnly, "", Nothing, Nothing)
         SetWorkState("")
         Me.Cursor = System.Windows.Forms.Cursors.Default
