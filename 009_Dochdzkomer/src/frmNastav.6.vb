@@ -113,14 +113,15 @@ Partial Public Class frmNastav
 					End If
 				Next 
 			End If
+			rs.Close()
 		End If
 		
 		i = 0
 		' This searches TableDefs by position for the "Settings" table.
-		Do Until datadb.TableDefs.Item(i).Name = "Settings" Or datadb.TableDefs.Count - 1 < i
+		Do Until datadb.TableDefs.Count - 1 < i OrElse datadb.TableDefs.Item(i).Name = "Settings"
 			i = i + 1
 		Loop 
-		If datadb.TableDefs.Item(i).Name = "Settings" Then
+		If i < datadb.TableDefs.Count AndAlso datadb.TableDefs.Item(i).Name = "Settings" Then
 			' Combo4 is shown only when the Settings table has at least 59 fields. A table with
 			' fewer fields hides it.
 			If datadb.TableDefs.Item(i).Fields.Count >= 59 Then
