@@ -76,7 +76,7 @@ chyba:              rs1.FindLast("DateValue(Time1) <= DateValue('" & Replace(IIf
 chyba1:
                     ' From here to the end of the Sub, runtime errors are skipped instead of
                     ' raised.
-                    On Error Resume Next : If Not vypis1() Then Exit Sub
+                    On Error Resume Next : If Not vypis1() Then rs1.Close() : Exit Sub
 
                     If LastCol <> 8 Then
                         ' Redraw is off while the current column moves to 8 for the check. Both
@@ -109,7 +109,7 @@ chyba1:
                     Exit Sub
                 End If
                 zmenavtabulke = TEXT56 & mshflexgrid.Text & " na " & edt.Text & "?"
-                If Trim(mshflexgrid.ToString) = Trim(edt.ToString) Then zmenavtabulke = ""
+                If Trim(mshflexgrid.Text) = Trim(edt.Text) Then zmenavtabulke = ""
                 If Me.Visible Then
                     mshflexgrid.Focus()
                 End If
@@ -148,15 +148,16 @@ chyba1:
                                 rs1.FindLast("DateValue(Time1) <= DateValue('" & DateValue(Combo5.Text) & "')")
                                 Select Case Combo3.Text
                                     ' Shift 2 requires settings field 7 to be at least 1, and
-                                    ' shift 3 requires at least 2.
+                                    ' shift 3 requires at least 2. With no settings row in force
+                                    ' that day, neither is accepted.
                                     Case "2" & tabsmena
-                                        If rs1.Fields(7).Value < 1 Then
+                                        If rs1.NoMatch OrElse rs1.Fields(7).Value < 1 Then
                                             Call msgbox1("   Neplatný údaj!   ", 0, "")
                                         Else
                                             dbgDoch.Text = Combo3.Text
                                         End If
                                     Case "3" & tabsmena
-                                        If rs1.Fields(7).Value < 2 Then
+                                        If rs1.NoMatch OrElse rs1.Fields(7).Value < 2 Then
                                             Call msgbox1("   Neplatný údaj!   ", 0, "")
                                         Else
                                             dbgDoch.Text = Combo3.Text
@@ -165,6 +166,7 @@ chyba1:
                                         dbgDoch.Text = Combo3.Text
                                 End Select
 
+                                rs1.Close()
                                 LastRow1 = dbgDoch.Row : LastCol1 = dbgDoch.Col : Combo3.Visible = False
                             End If
                         Else
