@@ -245,6 +245,7 @@ Partial Public Class frmNewPec
                         ' record, so it lands on the record just saved (AbsolutePosition is
                         ' zero-based). The adjustment after the loop uses the last record
                         ' positioned this way.
+                        If Not rsdnovy Is Nothing Then rsdnovy.Close()
                         rsdnovy = rsdoch.OpenRecordset
                         For j = 1 To rsdoch.AbsolutePosition
                             rsdnovy.MoveNext()
@@ -254,7 +255,7 @@ Partial Public Class frmNewPec
                 ' Order data is written only when the order columns are shown. It is written
                 ' only if at least one of columns 11–13 has text.
                 If zobrazene_zakazky Then
-                    If Not .TextArray(r * pocetcol + 2) = "bdatnovy" Then
+                    If Not .TextArray(r * pocetcol + 2) = "bdatnovy" And Not (Not .TextArray(r * pocetcol + 7) = "" And .TextArray(r * pocetcol + 1) = "" And preved_pov(preved_pov(.TextArray(r * pocetcol + 8))) = 0) Then
                         If Not .TextArray(r * pocetcol + 11) = "" Or Not .TextArray(r * pocetcol + 12) = "" Or Not .TextArray(r * pocetcol + 13) = "" Then
                             rsdoch.Edit()
                             ' A blank order code is stored as a single space, not an empty
@@ -274,7 +275,7 @@ Partial Public Class frmNewPec
                 ' A non-empty hours cell makes a new row a timed entry. An empty one can still
                 ' add an order-only row, in the ElseIf below.
                 If .TextArray(r * pocetcol + 8) <> "" Then
-                    If preved_pov(.TextArray(r * pocetcol + 8)) <> 0 And .TextArray(r * pocetcol + 2) = "bdatnovy" And (.TextArray(r * pocetcol + 7) <> "" Or .TextArray(r * pocetcol + 7) <> " ") Then
+                    If preved_pov(.TextArray(r * pocetcol + 8)) <> 0 And .TextArray(r * pocetcol + 2) = "bdatnovy" And (.TextArray(r * pocetcol + 7) <> "" And .TextArray(r * pocetcol + 7) <> " ") Then
                         ' On a new timed row, only type 13 adjusts hodmenu. Hours of the other
                         ' types are stored without changing the day total.
                         rsdoch.AddNew()
@@ -408,6 +409,7 @@ Partial Public Class frmNewPec
                         rsdoch.Fields(63).Value = 0
                         rsdoch.Update()
                         Call posledna_zmena()
+                        If Not rsdnovy Is Nothing Then rsdnovy.Close()
                         rsdnovy = rsdoch.OpenRecordset
                         For j = 1 To rsdoch.AbsolutePosition
                             rsdnovy.MoveNext()
@@ -467,6 +469,7 @@ Partial Public Class frmNewPec
                             rsdoch.Fields(63).Value = 2
                             rsdoch.Update()
                             Call posledna_zmena()
+                            If Not rsdnovy Is Nothing Then rsdnovy.Close()
                             rsdnovy = rsdoch.OpenRecordset
                             For j = 1 To rsdoch.AbsolutePosition
                                 rsdnovy.MoveNext()
@@ -502,6 +505,7 @@ Partial Public Class frmNewPec
 ' All three concurrency checks jump here, before any row has been written, so a conflicting save
 ' changes nothing.
 Koniec:
+            If Not rsdnovy Is Nothing Then rsdnovy.Close()
             rsdoch.Close()
         End With
     End Sub
