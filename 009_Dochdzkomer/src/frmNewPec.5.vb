@@ -37,6 +37,11 @@ l0:
             r = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & SelectedIndex & " ORDER BY Time1,time2")
             ' Uses the newest settings row whose Time1 date is on or before the selected day.
             r.FindLast("DateValue(Time1) <= DateValue('" & VB.DateValue(Combo5.Text) & "')")
+            If r.NoMatch Then
+                r.Close()
+                .Redraw = True
+                Exit Sub
+            End If
 
             x = 0
             ' Row 0 is the header. Rows with an empty arrival cell are skipped, so zaznamy is
