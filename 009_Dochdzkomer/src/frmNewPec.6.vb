@@ -98,6 +98,7 @@ CmdHelp_Click_Error:
 	Private Sub Combo1_KeyPress(ByVal Sender As System.Object, ByVal e As UserControl1.KeyPressEventArgs) Handles combo1.KeyPress
 		Dim KeyAscii As Short = e.KeyAscii
 		If KeyAscii = 13 Then KeyAscii = 0
+		e.KeyAscii = KeyAscii
 		' The control stays locked from a key press until the key is released or the control is
 		' clicked.
 		combo1.Locked = True
@@ -125,6 +126,7 @@ CmdHelp_Click_Error:
 	Private Sub Combo2_KeyPress(ByVal Sender As System.Object, ByVal e As UserControl1.KeyPressEventArgs) Handles combo2.KeyPress
 		Dim KeyAscii As Short = e.KeyAscii
 		If KeyAscii = 13 Then KeyAscii = 0
+		e.KeyAscii = KeyAscii
 		combo2.Locked = True
 	End Sub
 	
@@ -177,6 +179,7 @@ CmdHelp_Click_Error:
 	Private Sub Combo4_KeyPress(ByVal Sender As System.Object, ByVal e As UserControl1.KeyPressEventArgs) Handles combo4.KeyPress
 		Dim KeyAscii As Short = e.KeyAscii
 		If KeyAscii = 13 Then KeyAscii = 0
+		e.KeyAscii = KeyAscii
 		combo4.Locked = True
 
 	End Sub
@@ -201,6 +204,7 @@ CmdHelp_Click_Error:
 		combo2.Visible = False
 		Combo3.Visible = False
 		combo4.Visible = False
+		Textt1.Visible = False
 		TextFix1.Visible = False
 		Pocet1.Visible = False
 	End Sub
