@@ -57,7 +57,7 @@ Partial Public Class frmNewPec
         rs = datadb.OpenRecordset("SELECT * FROM Peciatky  " & " ORDER BY Time1,time2")
         frm = New frmPrez
 
-        If Not rs.NoMatch Then
+        If Not (rs.BOF And rs.EOF) Then
 
             rs.MoveLast()
 
@@ -66,6 +66,7 @@ Partial Public Class frmNewPec
             ' frmPrez instead.
             On Error GoTo zaciatok_empty
             zaciatok_mesiaca = CDate(dochpecrs.Fields(1).Value)
+            On Error GoTo 0
 
 
             GoTo nieje_empty
@@ -172,7 +173,7 @@ nieje_empty:
         Dim AExportCas As String
         FileDirty2 = False
         rs = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & SelectedIndex & " AND Year(Time1) = " & Year(CDate(dochpecrs.Fields(1).Value)) & " AND Month(Time1) = " & Month(CDate(dochpecrs.Fields(1).Value)) & " ORDER BY Time1")
-        If rs.NoMatch = False Then
+        If Not (rs.BOF And rs.EOF) Then
             rs.MoveLast()
             For I = 1 To CShort(Microsoft.VisualBasic.DateAndTime.Day(CDate(rs.Fields(6).Value)))
                 VB6.SetItemString(Combo5, I - 1, I & "." & Month(CDate(rs.Fields(6).Value)) & "." & Year(CDate(rs.Fields(6).Value)))
