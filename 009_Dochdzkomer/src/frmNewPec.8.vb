@@ -76,7 +76,7 @@ chyba1:
         Dim pok As Boolean = True
         Dim datstr As String
         Dim vratdatum As String = ""
-        On Error GoTo nast
+        On Error GoTo chyba
 ' An unparseable date raises an error that jumps back here, so the prompt repeats until the user
 ' gives a later date or cancels.
 nast:
@@ -85,11 +85,13 @@ nast:
         datstr = DateValue(datstr)
         If pok = True And DateValue(datstr) <= DateValue(Datum) Then GoTo nast
         Return datstr
+chyba:
+        Resume nast
     End Function
 
 
     Private Function zistidatum(ByRef plus As Boolean, ByRef Datum As Date) As String
-        On Error GoTo nast
+        On Error GoTo chyba
 nast:
         Dim datstr As String
         datstr = InputBox(TEXT54, "", IIf(plus = True, DateAdd(DateInterval.Day, 1, DateValue(Datum)), DateValue(Datum)))
@@ -102,6 +104,8 @@ nast:
         If plus = False And DateValue(datstr) < DateValue(Datum) Then GoTo nast
 
         Return datstr
+chyba:
+        Resume nast
     End Function
 
 
