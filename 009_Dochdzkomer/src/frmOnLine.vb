@@ -4,9 +4,13 @@ Friend Class frmOnLine
 	Inherits System.Windows.Forms.Form
 	
 	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
-        ' CShort throws on empty, non-numeric or out-of-range text (over 32767), so none of the
-        ' settings below are stored. The box is read even when disabled.
-        OnLineSek = CShort(Text1.Text)
+        ' Empty, non-numeric or out-of-range text (over 32767) keeps the previous seconds value;
+        ' the settings below are still stored. The box is read even when disabled.
+        Try
+            OnLineSek = CShort(Text1.Text)
+        Catch ex As InvalidCastException
+        Catch ex As OverflowException
+        End Try
         ' CheckState 1 is Checked. An indeterminate box counts as off.
         If Check1.CheckState = 1 Then Trvale = True Else Trvale = False
         If Check2.CheckState = 1 Then zvuk = True Else zvuk = False
