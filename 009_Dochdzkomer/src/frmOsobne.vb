@@ -106,6 +106,7 @@ err_:
         ' returns before the dialog opens.
         tbd = datadb.OpenRecordset(poslloadtable, DAO.RecordsetTypeEnum.dbOpenDynaset)
         If tbd.EOF Then
+            tbd.Close()
             Exit Sub
 
         End If
@@ -161,7 +162,11 @@ err_:
         Me.Refresh()
 
         ' Cancel skips saving and the terminal, but the grid is still reloaded.
-        If frmnovyzam.Cancel Then GoTo Ide_rovno
+        If frmnovyzam.Cancel Then
+            tbd.Close()
+            frmnovyzam.Dispose()
+            GoTo Ide_rovno
+        End If
         novyzam = frmnovyzam.pName2
         zariadenie = frmnovyzam.pCode
         Datum = frmnovyzam.pBirth
@@ -248,7 +253,7 @@ err_:
         On Error GoTo err_
         mscserial.portopen = True
         If frmMain.VerifyOnLine() Then GoTo ide_rovno
-        If obmedznia = False Then GoTo ide_rovno
+        If obmedznia = False Then mscserial.portopen = False : GoTo ide_rovno
         Zisti_verziu(verziatouch)
         Dim pomcislo As Short
 
@@ -261,6 +266,7 @@ err_:
         mscserial.portopen = False
         GoTo ide_rovno
 err_:
+        If mscserial.portopen Then mscserial.portopen = False
         ' Port 100 is reported by name instead of by number.
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Text1)
         Exit Sub
@@ -277,7 +283,7 @@ ide_rovno:
             riadok = .MouseRow
             bunka = .MouseCol
             ' A header double-click on columns 5 to 9 renames CellName1 to CellName5.
-            If riadok = 0 And bunka > 3 Then
+            If riadok = 0 And bunka > 4 Then
                 Select Case bunka
                     Case 5
                         ' A single space in the property means no name has been set.
@@ -379,6 +385,7 @@ ide_rovno:
             ' Zero rows also removes the header row. The search loop and VisibleChanged rely on
             ' Rows for that case.
             dbgOsobne.Rows = 0
+            tbd.Close()
             Exit Sub
         End If
 
@@ -455,7 +462,7 @@ ide_rovno:
 	Private Sub ScrollBoxX1_onmousewheelEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxScrollBoxXControl1.IScrollBoxXEvents_onmousewheelEvent) Handles ScrollBoxX1.onmousewheel
 		If eventArgs.wheeldelta < 0 Then
 			' Each wheel notch moves one row. Scrolling up stops at the first non-fixed row.
-			If dbgOsobne.TopRow < dbgOsobne.Rows Then dbgOsobne.TopRow = dbgOsobne.TopRow + 1
+			If dbgOsobne.TopRow < dbgOsobne.Rows - 1 Then dbgOsobne.TopRow = dbgOsobne.TopRow + 1
 		Else
 			If dbgOsobne.TopRow > dbgOsobne.FixedRows Then dbgOsobne.TopRow = dbgOsobne.TopRow - 1
 		End If
