@@ -29,7 +29,7 @@ L0:
         ' Called directly so the grid is filtered by the node ShowGroups selected. This replaces
         ' the rows loaded just above and needs SelectedNode to be set.
         TreeView1_AfterSelect(Me.TreeView1, Nothing)
-        If dbgOsobne.Rows > 0 Then
+        If dbgOsobne.Rows > 1 Then
             dbgOsobne.Row = 1
             dbgOsobne.Col = 1
             dbgOsobne.ColSel = dbgOsobne.Cols - 1
@@ -75,8 +75,9 @@ L0:
 
         ReDim kolonky(5)
         Dim RS As DAO.Recordset
-        RS = datadb.OpenRecordset(CreatePersonsSQLpom & " order by name1", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        RS = datadb.OpenRecordset(poslloadtable, DAO.RecordsetTypeEnum.dbOpenDynaset)
         If RS.EOF Then
+            RS.Close()
             Exit Sub
         End If
         ' Grid row 0 is the header, so grid row N is record N-1 here. This holds only while the
@@ -125,6 +126,7 @@ L0:
         RSo.Close()
         frmperson.ShowDialog()
         If frmperson.Cancel Then
+            RS.Close()
 
         Else
             sf1 = frmperson.PName
@@ -279,6 +281,7 @@ L0:
         If RS.EOF Then
             ' With no rows, only the header row is left in the grid.
             dbgOsobne.Rows = 1
+            RS.Close()
             Exit Sub
         End If
         With dbgOsobne
@@ -343,7 +346,7 @@ L0:
         ' The wheel over the tree box scrolls the grid one row per event. TopRow never goes above
         ' FixedRows, so the header stays fixed.
         If eventArgs.wheeldelta < 0 Then
-            If dbgOsobne.TopRow < dbgOsobne.Rows Then
+            If dbgOsobne.TopRow < dbgOsobne.Rows - 1 Then
                 dbgOsobne.TopRow = dbgOsobne.TopRow + 1
             End If
         Else
