@@ -55,7 +55,7 @@ errorhandler:
         If kolko = 0 Then
             Najdi_vo_vsetkych = True : Exit Function
         End If
-        For es = maximalne_moze_oznacit To 1 Step -1
+        For es = Math.Min(maximalne_moze_oznacit, kolko) To 1 Step -1
             Dim stred As Byte = 1
             While stred <= 25
                 If Najdi_v_jednej_banke(es, 0, stred, pocet, kolko - es, es) Then
