@@ -128,8 +128,9 @@ Partial Friend Class frmPerson
     End Property
     WriteOnly Property CodePerson() As Boolean
         Set(ByVal Value As Boolean)
-            ' Frame1 is hidden unless databazaBIO is set and Value is False. The form width
-            ' switches between 4900 and 9075 twips to match.
+            ' Frame1 (the personal data) is hidden only when databazaBIO is set and Value is True;
+            ' Frame2 (the fingerprint slots) then moves to the left edge. The form width switches
+            ' between 4900 and 9075 twips to match.
             Frame1.Visible = Not Value Or Not databazaBIO
             Frame2.Left = VB6.TwipsToPixelsX(IIf(databazaBIO And Value, 0, 4800))
             Me.Width = VB6.TwipsToPixelsX(IIf(Not databazaBIO Or Value, 4900, 9075))
@@ -504,8 +505,11 @@ Partial Friend Class frmPerson
                 Hladaj_(I) = False
             End If
         Next
-        I = IIf(Label9.Text = moddennypraccas.frmPerson_2, 1, 0) + IIf(Label10.Text = moddennypraccas.frmPerson_2, 1, 0)
-        If I = 0 Then Exit Sub
+        I = IIf(Label10.Text = moddennypraccas.frmPerson_2, 1, 0) + IIf(Label11.Text = moddennypraccas.frmPerson_2, 1, 0)
+        If I = 0 Then
+            rs.Close()
+            Exit Sub
+        End If
         If Najdi_vo_vsetkych(oc, 2, oc) Then
             For I = 0 To 20
                 For K = 0 To 32
