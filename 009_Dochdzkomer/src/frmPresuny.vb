@@ -40,14 +40,23 @@ L0:
                 For g = 1 To presGrid.Cols - 1
                     presGrid.Col = g
                     If presGrid.Text = "X" Then
+                        Err.Clear()
                         SelPersRSQ.Edit()
                         ' The department name is the column's header. Apostrophes are doubled so a
                         ' name like O'Neil keeps the criteria valid.
                         GroupsRSQ.FindFirst("Name = '" & Replace(presGrid.get_TextArray(presGrid.Col), "'", "''") & "'")
                         ' Field 12 of the person receives field 0 of the department record found
                         ' by name.
+                        If GroupsRSQ.NoMatch Or Err.Number <> 0 Then
+                            SelPersRSQ.CancelUpdate()
+                            Exit Sub
+                        End If
                         SelPersRSQ.Fields(12).Value = GroupsRSQ.Fields(0).Value
                         SelPersRSQ.Update(1, False)
+                        If Err.Number <> 0 Then
+                            SelPersRSQ.CancelUpdate()
+                            Exit Sub
+                        End If
                         Call posledna_zmena()
                     End If
                 Next g
@@ -150,6 +159,8 @@ L9999:
 
             Else
 
+                PersonsRSQ.Close()
+                PersonsRSQ = Nothing
                 Return False
 
             End If
@@ -163,7 +174,7 @@ L9999:
 
 
             selection = " true "
-            If frmGroup.MSFlexGrid1.Row = frmGroup.posledny_z_treeview1 Then
+            If frmGroup.MSFlexGrid1.Row >= frmGroup.posledny_z_treeview1 Then
                 selection = "oindex=" & frmGroup.iOdds(frmGroup.MSFlexGrid1.Row)
             Else
 
@@ -282,7 +293,7 @@ L9999:
 
     Private Sub ScrollBoxX1_onmousewheelEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxScrollBoxXControl1.IScrollBoxXEvents_onmousewheelEvent) Handles ScrollBoxX1.onmousewheel
         If eventArgs.wheeldelta < 0 Then
-            If presGrid.TopRow < presGrid.Rows Then
+            If presGrid.TopRow < presGrid.Rows - 1 Then
                 presGrid.TopRow = presGrid.TopRow + 1
             End If
         Else
