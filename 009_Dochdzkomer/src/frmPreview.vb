@@ -151,7 +151,7 @@ ErrHandler:
 		PrintDocument1.PrinterSettings.ToPage = tlac_do
 		PrintDialog1.PrinterSettings = PrintDocument1.PrinterSettings
 		
-		PrintDialog1.ShowDialog()
+		If PrintDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		PrintDocument1.PrinterSettings = PrintDialog1.PrinterSettings
 		
 		' And binds tighter than Or: this is Col = 0 Or (Cols > 5 And (PrintingType 4 or 5)). In
@@ -467,8 +467,8 @@ ErrHandler:
 				cmbStrana.SelectedIndex = 0
 			Case "Pred"
 				If PrintPreviewControl1.StartPage > 0 Then
-					PrintPreviewControl1.StartPage = 1
-					cmbStrana.SelectedIndex = 0
+					PrintPreviewControl1.StartPage = PrintPreviewControl1.StartPage - 1
+					cmbStrana.SelectedIndex = PrintPreviewControl1.StartPage
 					cmbStrana.Text = VB6.GetItemString(cmbStrana, cmbStrana.SelectedIndex)
 				End If
 			Case "Nasl"
@@ -505,7 +505,7 @@ ErrHandler:
 		If eventArgs.wheeldelta < 0 Then
 			' The wheel scrolls one row at a time, bounded by Rows going down and FixedRows going
 			' up.
-			If dbgPersons.TopRow < dbgPersons.Rows Then
+			If dbgPersons.TopRow < dbgPersons.Rows - 1 Then
 				dbgPersons.TopRow = dbgPersons.TopRow + 1
 			End If
 		Else
