@@ -38,6 +38,7 @@ Public Class frmPrez
 		If optweekvalue = True Then
 			query1 = " DatePart('ww', Time1, 2) = " & rok
 			FirstSumDay = Module3.zisti_pondelok(rok, tyzd)
+			Modulespol.FirstSumDay = FirstSumDay
 			query1 = " Datevalue(time1)>=datevalue('" & FirstSumDay & "') and Datevalue(time1)<=datevalue('" & DateAdd(Microsoft.VisualBasic.DateInterval.Day, 6, FirstSumDay) & "') "
 			sLabel = VB6.Format(rok, "00") & "." & cotyzd & tyzd
 		End If
@@ -190,7 +191,7 @@ Public Class frmPrez
 			Dim tydden As Short
 			' sWeek is 0 to 4. If the 1st of the month is in week 9 and the third option is
 			' chosen, tydden is 11.
-			tydden = DatePart(Microsoft.VisualBasic.DateInterval.WeekOfYear, secondsumday) + sWeek
+			tydden = DatePart(Microsoft.VisualBasic.DateInterval.WeekOfYear, secondsumday, Microsoft.VisualBasic.FirstDayOfWeek.Monday) + sWeek
 			query1 = "DatePart('ww', Time1, 2) = " & tydden & " AND DatePart('m', Time1) = " & tyzd
 			
 			Query = Query & (IIf((SelectedIndex = 1000 And SelDatabase > 1), "", " AND ")) & query1
@@ -309,6 +310,7 @@ chyba1:
 		
 L100: 
 		
+		If Not rsTemp Is Nothing Then rsTemp.Close()
 		fdate = Now
 		ldate = Now
 L101: 
@@ -514,7 +516,7 @@ chyba:
 			aWeek = Module3.ISOWeekNum(fdate, rok)
 			tyzdzac = Module3.ISOWeekNum(ldate, rok1)
 			
-			If aWeek = tyzdzac And fdate > ldate Then
+			If aWeek = tyzdzac And fdate > ldate And rok = CShort(Combo1.Text) Then
 				.Items.Add(VB6.Format(aWeek, "00") & "." & rok)
 			End If
 			' Hidden, the newest entry is selected, which also writes it to txtYear through
@@ -563,10 +565,11 @@ chyba:
 		i = 0
 		vyhovujuceh = 0
 		ukaz = False
+		repase = txtYear.Text
 		' Prefix match: the first match is selected, and a single match completes the text.
 		Do While i <= lstSelect.Items.Count - 1
 			If Microsoft.VisualBasic.Left(VB6.GetItemString(lstSelect, i), pocpism) = txtYear.Text Then
-				If Not ukaz Then lstSelect.SelectedIndex = i
+				If Not ukaz Then lstSelect.SelectedIndex = i : txtYear.Text = repase : txtYear.SelectionStart = Len(repase)
 				ukaz = True
 				vyhovujuceh = vyhovujuceh + 1
 			End If
