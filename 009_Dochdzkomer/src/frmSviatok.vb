@@ -78,7 +78,9 @@ L0:
 	End Sub
 	
 	Private Sub frmSviatok_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
-		If Me.Text = sviatkoprav Then
+		Static nacitane As Boolean
+		If Me.Text = sviatkoprav And Not nacitane Then
+			nacitane = True
 			With frmSviatky.grdSviatky
 				.Col = 0
 				mebDatum.Text = VB6.Format(.Text, "##.##.")
