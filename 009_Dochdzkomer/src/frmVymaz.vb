@@ -84,7 +84,7 @@ Friend Class frmVymaz
         rs = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex < 5000 AND " & priz1 & " ORDER BY Name1", DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
 
-        If rs.EOF = True Then Exit Sub
+        If rs.EOF = True Then rs.Close() : Exit Sub
         Do While Not rs.EOF
             lstPersons.Items.Add(rs.Fields(0).Value)
             rs.MoveNext()
@@ -132,7 +132,7 @@ chyba:
         rs = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex < 5000 AND " & Mid$(TreeView1.SelectedNode.Tag, 8) & " ORDER BY Name1", DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
 
-        If rs.EOF = True Then Exit Sub
+        If rs.EOF = True Then rs.Close() : Exit Sub
         Do While Not rs.EOF
             ' Person i is matched to list item i, so this query must keep the same filter and
             ' Name1 order that ShowZamestnanci used to fill lstPersons.
@@ -281,6 +281,7 @@ chyba:
 
         If rs.EOF Then
             maxdatum = "1.1.2100"
+            rs.Close()
         Else
             rs.MoveLast()
             maxdatum = DateValue(rs.Fields(0).Value)
