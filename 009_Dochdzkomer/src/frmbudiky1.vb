@@ -55,7 +55,7 @@ ErrorHandler:
         If cakaj_Serialport And mscserial.zoserveru Then Exit Sub
         cakaj_Serialport = True
         mscserial.portopen = True
-        If frmMain.VerifyOnLine Then Exit Sub
+        If frmMain.VerifyOnLine Then cakaj_Serialport = False : Exit Sub
         For pole = 1 To 13
 
             zac_cas = TimeValue(mebTime(pole).Text)
@@ -73,6 +73,7 @@ ERRORIK:
         ' Port number 100 is shown as text instead of as a number.
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical, Text1, Nothing, Nothing)
         If mscserial.portopen Then mscserial.portopen = False
+        cakaj_Serialport = False
 
     End Sub
     Private Sub frmbudiky1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -320,6 +321,7 @@ Private Sub Command6_Click()
 ' inside upravostatnetouch_budiky.
 ERRORIK:
     msgbox1("Údaje sa nezapísali. Zlyhalo pripojenie na dochádzkový terminál TOUCH. Skontrolujte sieťové pripojenie, alebo cestu k dochádzkovému terminálu v menu: Nastavenie/Terminál TOUCH a skúste to znovu. ", MsgBoxStyle.OkOnly, "", Nothing, Nothing)
+    If Not servis Is Nothing Then servis.Close()
     Me.Close()
 End Sub
 End Class
