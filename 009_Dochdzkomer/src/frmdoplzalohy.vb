@@ -82,7 +82,7 @@ Friend Class frmdoplzalohy
             datadb3 = DAODBEngine_definst.OpenDatabase(s)
             ' The default backup stores the timestamp in column datum, while files listed in Touch
             ' use date.
-            sqlstr = IIf(s = FileName & ".doch_zaznam.zal", "select pindex,type,datum from zaloha1 where pindex<>-1 and datevalue(datum)>=datevalue('" & obd1 & "') and datevalue(datum)<=datevalue('" & obd2 & "')", "select pindex,type,date from zaloha1 where pindex<>-1 and datevalue(date)>=datevalue('" & obd1 & "') and datevalue(date)<=datevalue('" & obd2 & "') and pindex in (" & s1 & ")")
+            sqlstr = IIf(s = FileName & ".doch_zaznam.zal", "select pindex,type,datum from zaloha1 where pindex<>-1 and datevalue(datum)>=datevalue('" & obd1 & "') and datevalue(datum)<=datevalue('" & obd2 & "') and pindex in (" & s1 & ")", "select pindex,type,date from zaloha1 where pindex<>-1 and datevalue(date)>=datevalue('" & obd1 & "') and datevalue(date)<=datevalue('" & obd2 & "') and pindex in (" & s1 & ")")
             ' kolko is a Short, so a count above 32767 raises an overflow and ends at Err2.
             kolko = kolko_je_peciatok(uniq, sqlstr)
             datadb3.Close()
@@ -118,7 +118,7 @@ Friend Class frmdoplzalohy
                 Next i
                 If uniq = False Then
                     r.Close()
-                    dab = datadb3.TableDefs("zaloha1").CreateField("zonline", DAO.DataTypeEnum.dbBoolean)
+                    dab = datadb3.TableDefs("zaloha1").CreateField("type_1", DAO.DataTypeEnum.dbByte)
                     dab.DefaultValue = 0
                     datadb3.TableDefs("zaloha1").Fields.Append(dab)
                     r = datadb3.OpenRecordset("SELECT * FROM zaloha1")
@@ -136,7 +136,7 @@ Friend Class frmdoplzalohy
                     r.Close()
                     ' Existing rows get poradie 1, 2, 3 in table order, so the "order by ...,
                     ' poradie" below has values to sort on.
-                    datadb3.TableDefs("zaloha1").Fields.Append(datadb3.TableDefs("zaloha1").CreateField("poradie", DAO.DataTypeEnum.dbBoolean))
+                    datadb3.TableDefs("zaloha1").Fields.Append(datadb3.TableDefs("zaloha1").CreateField("poradie", DAO.DataTypeEnum.dbLong))
                     r = datadb3.OpenRecordset("SELECT * FROM zaloha1")
                     If Not r.EOF Then
                         i = 1
@@ -246,8 +246,9 @@ Err2:
                 foundcount = foundcount + 1
             End If
         Next i
-        ' foundindex is never assigned, so with no match the first item is selected.
-        If lstPersons.SelectedIndex = -1 Then lstPersons.SelectedIndex = foundindex
+        ' foundindex is never assigned, so with no match the first item is selected; an empty list
+        ' keeps no selection.
+        If lstPersons.SelectedIndex = -1 And lstPersons.Items.Count > 0 Then lstPersons.SelectedIndex = foundindex
         ' A single match completes the search text to the full name.
         If foundcount = 1 Then txtSearch.Text = VB6.GetItemString(lstPersons, lstPersons.SelectedIndex)
 
@@ -279,7 +280,7 @@ Err2:
         ' The node Tag minus its first 7 characters is used as the WHERE condition, so a node must
         ' be selected.
         perso = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex < 5000 AND " & Mid(TreeView1.SelectedNode.Tag, 8) & " ORDER BY Name1", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        If perso.EOF Then Exit Sub
+        If perso.EOF Then perso.Close() : Exit Sub
         Do While Not perso.EOF
             lstPersons.Items.Add(perso.Fields(0).Value)
             perso.MoveNext()
@@ -303,7 +304,7 @@ Err2:
         d = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex < 5000 AND " & Mid(TreeView1.SelectedNode.Tag, 8) & " ORDER BY Name1", DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
         ' With no persons in the group, this returns False and s1 stays as the caller passed it.
-        If d.EOF Then Exit Function
+        If d.EOF Then d.Close() : Exit Function
         s1 = ""
         Do While Not d.EOF
 
