@@ -30,7 +30,7 @@ Public Class frmfind
         ' A record matches when either its arrival (time1) or its departure (time2) falls at or
         ' after the entered date and time, limited further by smena<3 and type<=2.
         rs1 = datadb.OpenRecordset("select persons.name, peciatky.time1, peciatky.time2, peciatky.date  from peciatky,persons where peciatky.pindex=persons.pindex and  (((datevalue(time1)>datevalue('" & Datum & "')) or ((datevalue(time1)=datevalue('" & Datum & "')) and (timevalue(time1)>=timevalue('" & Cas & "')))) or ((datevalue(time2)>datevalue('" & Datum & "')) or ((datevalue(time2)=datevalue('" & Datum & "')) and (timevalue(time2)>=timevalue('" & Cas & "'))))) and smena<3 and type<=2")
-        If Not rs1.EOF Then
+        If Not rs1 Is Nothing AndAlso Not rs1.EOF Then
             ' DAO's RecordCount counts only the rows visited so far, so the cursor goes to the
             ' last row before the grid is sized, then back to the first.
             rs1.MoveLast()
