@@ -184,8 +184,8 @@ Friend Class frmjheslo
                 zafajkni_rekuzivne(TreeView1.Nodes(i), TreeView1.Nodes(0).Checked)
             Next
         End If
-        uz_moze = False
         If TreeView1.Nodes(0).Equals(Node) = False And Node.Checked = False Then TreeView1.Nodes(0).Checked = False
+        uz_moze = False
 
     End Sub
     Private Sub frmjheslo_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
@@ -206,6 +206,9 @@ Friend Class frmjheslo
             ' The tree is rebuilt before any check state is applied, so the previous user's marks
             ' never carry over.
             frmMain.ShowGroups(TreeView1, Nothing, Nothing, Nothing)
+            ' The name box is enabled again here; only an existing user's edit without the list
+            ' disables it below.
+            Text1.Enabled = True
             ' stav11 = 4 means a new user, and all departments start checked.
             If stav11 = 4 Then 'pridaj užívateľa
                 For i = 0 To TreeView1.Nodes.Count - 1
@@ -214,6 +217,8 @@ Friend Class frmjheslo
                 Text = frmjheslonovy
                 Text1.Text = ""
                 txtPopis.Text = ""
+                TreeView1.Visible = True
+                Label3.Visible = True
                 If frmnastheslo.Label3.Text = "" Then
                     Check1.Visible = False
                     Check2.Visible = False
