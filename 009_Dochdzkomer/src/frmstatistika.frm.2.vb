@@ -266,6 +266,7 @@ Partial Public Class Frmstatistika
                 zamestpom = zamestpom & "PINDEX=" & kolkohod.Fields(0).Value & " "
                 kolkohod.MoveNext()
             Loop
+            kolkohod.Close()
         End If
         datzaciatku = zazzac
         datkonca = koncas
@@ -274,7 +275,6 @@ Partial Public Class Frmstatistika
             kolko = kolko + zmena(pred, datzaciatku)
             pred = datzaciatku
             'Ak je pindex prac dňa
-            If Weekday(datzaciatku) >= 2 And Weekday(datzaciatku) <= 6 Then
 
                 ' Upper case lets a lowercase "pindex=" in the filter match too.
                 Dim pom As String = VB.UCase(zamestnanci)
@@ -317,8 +317,8 @@ Partial Public Class Frmstatistika
                             End If
                         End If
                     End If
+                    zistena.Close()
                 Loop
-            End If
             datzaciatku = DateAdd(Microsoft.VisualBasic.DateInterval.Day, 1, datzaciatku)
         Loop
         SetWorkState("")
