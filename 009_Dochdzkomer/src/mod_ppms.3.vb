@@ -41,7 +41,7 @@ Partial Module mod_ppms
 
 
         ' Everything below assumes a non-zero gap and at least one earlier stamp.
-        If rozdiel = 0 Or Peciatky.EOF Then Exit Sub
+        If rozdiel = 0 Or Peciatky.EOF Then Peciatky.Close() : Exit Sub
 
 
 
@@ -160,7 +160,7 @@ Partial Module mod_ppms
                     If nastrs.Fields(77).Value Then
 
                         spoc(zaznamy(0).pindex, 41, zaznamy(0).prichod, Rodicka)
-                        nlpv = IIf(Rodicka.EOF, 0, Rodicka.Fields(0).Value) + IIf(Year(zaznamy(0).prichod) = personsrsw.Fields(17).Value, personsrsw.Fields(18).Value, 0)
+                        nlpv = If(Rodicka.EOF, 0, Rodicka.Fields(0).Value) + IIf(Year(zaznamy(0).prichod) = personsrsw.Fields(17).Value, personsrsw.Fields(18).Value, 0)
 
                     Else
 
@@ -205,7 +205,7 @@ neprenes_do_zapis:
                     Else
                         Rodicka = datadb.OpenRecordset("Select sum(zpdpv) from peciatky where smena=46 and year(date)=" & Year(zaznamy(0).prichod) & " and  pindex=" & zaznamy(0).pindex & _
                           " and datevalue(date)<=datevalue(' " & DateValue(CStr(zaznamy(0).prichod)) & "')")
-                        zpdpv = IIf(IsDBNull(Rodicka.Fields(0).Value), 0, Rodicka.Fields(0).Value)
+                        zpdpv = IIf(IsDBNull(Rodicka.Fields(0).Value), 0, Rodicka.Fields(0).Value) + IIf(Year(zaznamy(0).prichod) = personsrsw.Fields(17).Value, personsrsw.Fields(23).Value, 0)
 
                     End If
                     Rodicka.Close()
@@ -458,12 +458,12 @@ neprenes_dov:
                     If nastrs.Fields(77).Value Then
 
                         spoc(zaznamy(0).pindex, 41, zaznamy(0).prichod, Rodicka)
-                        nlpv = IIf(Rodicka.EOF, 0, Rodicka.Fields(0).Value)
+                        nlpv = IIf(Rodicka.EOF, 0, Rodicka.Fields(0).Value) + IIf(Year(zaznamy(0).prichod) = personsrsw.Fields(17).Value, personsrsw.Fields(18).Value, 0)
 
                     Else
                         Rodicka = datadb.OpenRecordset("Select sum(nlpv) from peciatky where smena=41 and year(date)=" & Year(zaznamy(0).prichod) & " and  pindex=" & zaznamy(0).pindex & _
                           " and datevalue(date)<=datevalue(' " & DateValue(CStr(zaznamy(0).prichod)) & "')")
-                        nlpv = IIf(IsDBNull(Rodicka.Fields(0).Value), 0, Rodicka.Fields(0).Value)
+                        nlpv = IIf(IsDBNull(Rodicka.Fields(0).Value), 0, Rodicka.Fields(0).Value) + IIf(Year(zaznamy(0).prichod) = personsrsw.Fields(17).Value, personsrsw.Fields(19).Value, 0)
 
                     End If
                     Rodicka.Close()
@@ -615,7 +615,7 @@ neprenes_dov:
                 Case 7 : druh_nl = 5 : VP12 = 0
                 Case 9 : druh_nl = 11 : VP18 = 0
                 Case 13 : vp51 = 0 : vp52 = 0
-                Case 15 : vp52 = 0 : vp53 = 0
+                Case 15 : vp52 = 0 : vp53 = 0 : vp54 = 0
                 Case 17 : vp50 = 0
                 Case 19 : VP20 = 0
                 Case 21 : VP16 = 0
