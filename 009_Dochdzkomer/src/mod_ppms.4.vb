@@ -64,7 +64,7 @@ Partial Module mod_ppms
                 pocet_zaznamov += 1
 
 
-            ElseIf zaznamy1(i).prichod >= koniec And zaznamy1(i).odchod <= koniec Then
+            ElseIf zaznamy1(i).prichod >= zaciatok And zaznamy1(i).odchod <= koniec Then
                 For pzz = i To pocet_zaznamov - 1
                     zaznamy1(pzz).prichod = zaznamy1(pzz + 1).prichod
                     zaznamy1(pzz).odchod = zaznamy1(pzz + 1).odchod
@@ -125,7 +125,7 @@ Partial Module mod_ppms
             zac = CDate(DateValue(CStr(IIf(nastrs.Fields(11 + zaznamy(0).smena).Value < nastrs.Fields(8 + zaznamy(0).smena).Value, DateAdd(DateInterval.Day, 1, zaznamy(0).prichod), zaznamy(0).prichod))) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value)
             DVOH2 = vypocet_prip_jeden_zaznam(dd, zac, zaznamy1(i).prichod, zaznamy1(i).odchod, zaznamy(0).smena, nastrs)
             ' Leave is taken from the start of the trimmed records, in order, until none remains.
-            If DVOH2 >= dovolenka_ktora_sa_doplna And zaznamy(i).prichod < zaznamy(i).odchod Then
+            If DVOH2 >= dovolenka_ktora_sa_doplna And zaznamy1(i).prichod < zaznamy1(i).odchod Then
 
 
                 ' Delays arrival by the leave in minutes, with at least 1 minute. For example, 1.5
@@ -324,7 +324,7 @@ Partial Module mod_ppms
                 ' On a holiday the worked hours already went to vp31, so Sunday pay gets none of
                 ' them.
                 vp30 = IIf(je_sviatok = True, 0, vp23)
-                vp45 = CDec(vp19)
+                vp45 = CDec(vp28)
                 vp28 = IIf(nastrs.Fields(108).Value, vp28, 0)
 
             End If
