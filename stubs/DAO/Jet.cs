@@ -384,9 +384,12 @@ namespace DAO
 
     internal abstract class DatePartBase : SqliteFunction
     {
-        internal static object Part(object interval, object date)
+        internal static object Part(object interval, object date, object firstDay = null)
         {
             var o = Jet.ArgDate(date);
+            // firstdayofweek: 1 (or 0, none) Sunday, 2 Monday, ... 7 Saturday.
+            var n = Jet.IsNull(firstDay) ? 1 : Convert.ToInt32(firstDay);
+            var first = (DayOfWeek)((n < 1 ? 1 : n) - 1);
             if (o == null || Jet.IsNull(interval)) return DBNull.Value;
             var d = (DateTime)o;
             switch (Convert.ToString(interval).ToLowerInvariant())
@@ -396,8 +399,8 @@ namespace DAO
                 case "m": return (long)d.Month;
                 case "y": return (long)d.DayOfYear;
                 case "d": return (long)d.Day;
-                case "w": return (long)d.DayOfWeek + 1;
-                case "ww": return (long)CultureInfo.InvariantCulture.Calendar.GetWeekOfYear(d, CalendarWeekRule.FirstDay, DayOfWeek.Sunday);
+                case "w": return (long)(((int)d.DayOfWeek - (int)first + 7) % 7) + 1;
+                case "ww": return (long)CultureInfo.InvariantCulture.Calendar.GetWeekOfYear(d, CalendarWeekRule.FirstDay, first);
                 case "h": return (long)d.Hour;
                 case "n": return (long)d.Minute;
                 case "s": return (long)d.Second;
@@ -410,7 +413,7 @@ namespace DAO
     internal class FnDatePart2 : DatePartBase { public override object Invoke(object[] a) { return Part(a[0], a[1]); } }
 
     [SqliteFunction(Name = "jet_datepart", Arguments = 3, FuncType = FunctionType.Scalar)]
-    internal class FnDatePart3 : DatePartBase { public override object Invoke(object[] a) { return Part(a[0], a[1]); } }
+    internal class FnDatePart3 : DatePartBase { public override object Invoke(object[] a) { return Part(a[0], a[1], a[2]); } }
 
     [SqliteFunction(Name = "jet_year", Arguments = 1, FuncType = FunctionType.Scalar)]
     internal class FnYear : SqliteFunction { public override object Invoke(object[] a) { return DatePartBase.Part("yyyy", a[0]); } }
