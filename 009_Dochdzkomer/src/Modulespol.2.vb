@@ -190,7 +190,7 @@ GetValue_Error:
 
         RegGetValue = ""
         If MainKey >= HKEY_CLASSES_ROOT And MainKey <= &H80000006 Then 'Checks if MainKey holds a valid value
-            LongResult = RegOpenKeyExA(MainKey, SubKey, 0, -1, hKey) 'Then opens thru the specified key
+            LongResult = RegOpenKeyExA(MainKey, SubKey, 0, KEY_READ, hKey) 'Then opens thru the specified key
             If LongResult <> ERROR_SUCCESS Then 'If it fail, return ""
                 RegGetValue = ""
             Else

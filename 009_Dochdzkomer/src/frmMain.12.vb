@@ -85,7 +85,7 @@ l1:
                 If pomBool = False Then
                     mscserial.portopen = True
                 End If
-                If VerifyOnLine = True Then Exit Sub
+                If VerifyOnLine = True Then timDoch.Enabled = timteraz : timTime.Enabled = pomTIME : SetWorkState("") : cakaj_Serialport = False : Exit Sub
 
                 info = ComReceiv((0 Or 3), Chr(&H17))
 
@@ -229,7 +229,7 @@ l1:
 
 3:
 
-        If VerifyOnLine = True Then Exit Sub
+        If VerifyOnLine = True Then timDoch.Enabled = timteraz : timTime.Enabled = pomTIME : SetWorkState("") : cakaj_Serialport = False : Exit Sub
         info = ComReceiv(&H0 Or 3, Chr(&H17))
         Dim velkost As Short
 

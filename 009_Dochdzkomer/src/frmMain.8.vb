@@ -425,6 +425,7 @@ Partial Friend Class frmMain
 	Private Sub Combo1_KeyPress(ByVal Sender As Object, ByVal e As UserControl1.KeyPressEventArgs) Handles combo1.KeyPress
 		Dim KeyAscii As Short = e.KeyAscii
 		If KeyAscii = 13 Then KeyAscii = 0
+		e.KeyAscii = KeyAscii
 		' The control stays locked from the key press until the key up in Combo1_KeyUp.
 		combo1.Locked = True
 	End Sub
@@ -456,6 +457,7 @@ Partial Friend Class frmMain
 	Private Sub usercontrol11_KeyPress(ByVal Sender As Object, ByVal e As UserControl1.KeyPressEventArgs) Handles UserControl11.KeyPress
 		Dim KeyAscii As Short = e.KeyAscii
 		If KeyAscii = 13 Then KeyAscii = 0
+		e.KeyAscii = KeyAscii
 		'UPGRADE_WARNING: Couldn't resolve default property of object UserControl11. Click for more: 'ms-help://MS.VSCC.1033/QuestionDebug/vbup1037.htm'
 		UserControl11.Locked = True
 	End Sub

@@ -212,6 +212,7 @@ L0:
         If KeyAscii = 13 Then
             KeyAscii = 0
         End If
+        e.KeyAscii = KeyAscii
         ' The combo is locked from a key press until the key is released. Both a key release and a
         ' click unlock it.
         combo1.Locked = True
@@ -547,7 +548,7 @@ L0:
 
 
         ' k stays 0 here, so when nothing matches, the first item is selected.
-        If lstPersons.SelectedIndex = -1 Then lstPersons.SelectedIndex = k
+        If lstPersons.SelectedIndex = -1 And lstPersons.Items.Count > 0 Then lstPersons.SelectedIndex = k
 
 
         ' The full name is filled in only when the prefix is unique.

@@ -79,7 +79,9 @@ L0:
 
 
     Private Sub frmddpdok_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
-        If Me.Text = ddpdoprav Then
+        Static nacitane As Boolean
+        If Me.Text = ddpdoprav And Not nacitane Then
+            nacitane = True
             With frmDDPP.grdSviatky
                 .Col = 0
                 mebDatum.Text = VB6.Format(.Text, "##.##.")

@@ -354,7 +354,7 @@ L1:
         If (eventArgs.wheeldelta < 0) Then
             ' A negative wheel delta scrolls the list down one row, and upward scrolling stops at
             ' the first non-fixed row.
-            If dbgpersons.TopRow < dbgpersons.Rows Then dbgpersons.TopRow = dbgpersons.TopRow + 1
+            If dbgpersons.TopRow < dbgpersons.Rows - 1 Then dbgpersons.TopRow = dbgpersons.TopRow + 1
         Else
             If dbgpersons.TopRow > dbgpersons.FixedRows Then dbgpersons.TopRow = dbgpersons.TopRow - 1
         End If

@@ -258,7 +258,7 @@ Partial Module Modulepruzpracsmenysosmenou
         NoveRS.AddNew()
 
 
-        If (IsDBNull(PeciRS.Fields(0).Value)) Or (PeciRS.EOF) Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(0).Value) Then
             NoveRS.Fields(0).Value = pecirs0
         Else
             NoveRS.Fields(0).Value = PeciRS.Fields(0).Value
@@ -267,7 +267,7 @@ Partial Module Modulepruzpracsmenysosmenou
         NoveRS.Fields(1).Value = DajDen
         NoveRS.Fields(2).Value = DajDen
         NoveRS.Fields(3).Value = 4
-        If (IsDBNull(PeciRS.Fields(5).Value)) Or (PeciRS.EOF) Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(5).Value) Then
             NoveRS.Fields(4).Value = 4
         Else
             NoveRS.Fields(4).Value = GetDochType(PeciRS, nastrs, DajDen)
@@ -279,7 +279,7 @@ Partial Module Modulepruzpracsmenysosmenou
             NoveRS.Fields(4).Value = 6
         End If
 
-        If (IsDBNull(PeciRS.Fields(5).Value)) Or (PeciRS.EOF) Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(5).Value) Then
             NoveRS.Fields(5).Value = pecirs5
         Else
             NoveRS.Fields(5).Value = PeciRS.Fields(5).Value
