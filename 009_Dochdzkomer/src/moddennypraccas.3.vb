@@ -456,14 +456,14 @@ DelToltPec_Err:
         ' Walk back from the last record (ordered by time1) to the last one starting before Datum.
         ' The forward pass then also checks the record that may still be running at Datum.
         If Not r2.EOF Then r2.MoveLast()
-        While Not r2.EOF
+        While Not r2.EOF And Not r2.BOF
             If r2.Fields(1).Value >= Datum Then
                 If Not r2.BOF Then r2.MovePrevious()
             Else
                 Exit While
             End If
         End While
-        If r2.EOF Then r2.MoveFirst()
+        If r2.BOF And Not r2.EOF Then r2.MoveFirst()
         While Not r2.EOF
             If r2.Fields(4).Value = 11 Then
                 znizit = znizit + r2.Fields(18).Value

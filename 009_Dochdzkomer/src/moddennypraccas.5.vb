@@ -41,6 +41,7 @@ Partial Module moddennypraccas
         Dim hodpoctak As Decimal
         Dim bezzlomk As Date
         Dim hododpoc As Decimal
+        Dim odpocitane, VP22znizene As Boolean
 
         ' These run before the error handler is set, so an unparsable shift time here raises to
         ' the caller instead of reaching pitie_hen. rs field 4 offsets into nastrs, so it must
@@ -277,6 +278,7 @@ Partial Module moddennypraccas
         ' records that this was done. A null field 60 counts as zero, and VP19 and VP26 to VP31
         ' are floored at zero afterwards.
         If VP22 >= nastrs.Fields(59).Value And Not rs1.Fields(37).Value Then
+            odpocitane = True
             If VP8 > 0 Then VP8 = VP8 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             If VP9 > 0 Then VP9 = VP9 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             If VP10 > 0 Then VP10 = VP10 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
@@ -321,8 +323,9 @@ Partial Module moddennypraccas
         VP32 = rs1.Fields(32).Value
         VP33 = rs1.Fields(33).Value
         VP34 = rs1.Fields(34).Value
+        ' Late from the break: the return in rs comes after the break end in the settings.
         If rs1.Fields(5).Value = 11 Then
-            If rs.Fields(1).Value > string1 Then VP34 = 1
+            If TimeValue(rs.Fields(1).Value) > TimeValue(nastrs.Fields(17 + rs.Fields(4).Value).Value) Then VP34 = 1
         End If
 
         If nastrs.Fields(47).Value = True Then
@@ -332,7 +335,7 @@ Partial Module moddennypraccas
                 hododpoc = ((Hour(rs.Fields(1).Value) * 60 + Minute(rs.Fields(1).Value)) \ nastrs.Fields(14).Value) * nastrs.Fields(14).Value / 60
                 VP33 = hododpoc + (DateDiff1(DateInterval.DayOfYear, rs1.Fields(2).Value, rs.Fields(1).Value) * 24) - hodpoctak
                 hodpoctak = VP31
-                If nastrs.Fields(47).Value And 11 = GetDochType(rs1, nastrs, rs1.Fields(2).Value) AndAlso (DatePart(DateInterval.Minute, rs.Fields(1).Value) \ nastrs.Fields(14).Value) * 60 <> DatePart(DateInterval.Minute, rs.Fields(1).Value) Then
+                If nastrs.Fields(47).Value And 11 = GetDochType(rs1, nastrs, rs1.Fields(2).Value) AndAlso (DatePart(DateInterval.Minute, rs.Fields(1).Value) \ nastrs.Fields(14).Value) * nastrs.Fields(14).Value <> DatePart(DateInterval.Minute, rs.Fields(1).Value) Then
                     VP33 = VP33 + (nastrs.Fields(14).Value / 60)
                 End If
                 PridajPecPo(rs1, nastrs, rs1.Fields(2).Value, DateValue(rs.Fields(1).Value), rs1.Fields(2).Value)
@@ -355,11 +358,11 @@ Partial Module moddennypraccas
 ' Reached on any runtime error after the handler is set.
 pitie_hen:
         VP28 = VP19
-        rs.Fields(37).Value = False
+        rs.Fields(37).Value = odpocitane
         pitie = True
-        ' Below field 59, pitie stays True on exit. Otherwise the deduction is applied, rs is
-        ' flagged and pitie is reset.
-        If VP22 >= nastrs.Fields(59).Value Then
+        ' Below field 59, or when the deduction above has already run, pitie stays True on exit.
+        ' Otherwise the deduction is applied, rs is flagged and pitie is reset.
+        If VP22 >= nastrs.Fields(59).Value And Not odpocitane Then
             rs.Fields(37).Value = True
 
             If VP8 > 0 Then VP8 = VP8 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
@@ -369,13 +372,14 @@ pitie_hen:
                 VP23 = VP23 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
                 If VP22 >= nastrs.Fields(59).Value Then
                     VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
+                    VP22znizene = True
                 End If
             Else
                 If VP19 < 0 Then VP19 = 0
             End If
             If VP19 >= nastrs.Fields(59).Value Then
                 VP19 = VP19 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
-                VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
+                If Not VP22znizene Then VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             End If
             VP28 = VP19
             VP26 = VP26 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)

@@ -199,7 +199,7 @@ Partial Module moddennypraccas
         Dim rs, PersonRS As DAO.Recordset
         rs = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         rs.AddNew()
-        If IsDBNull(PeciRS.Fields(0).Value) Or PeciRS.EOF Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(0).Value) Then
             rs.Fields(0).Value = pecirs0
         Else
             rs.Fields(0).Value = PeciRS.Fields(0).Value
@@ -207,7 +207,7 @@ Partial Module moddennypraccas
         rs.Fields(1).Value = DajDen
         rs.Fields(2).Value = DajDen
         rs.Fields(3).Value = 4
-        If IsDBNull(PeciRS.Fields(5).Value) Or PeciRS.EOF Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(5).Value) Then
             rs.Fields(4).Value = 4
         Else
             rs.Fields(4).Value = GetDochType(PeciRS, nastrs, DajDen)
@@ -216,7 +216,7 @@ Partial Module moddennypraccas
         If rs.Fields(4).Value = 14 Then
             rs.Fields(4).Value = 6
         End If
-        If IsDBNull(PeciRS.Fields(5).Value) Or PeciRS.EOF Then
+        If PeciRS.EOF OrElse IsDBNull(PeciRS.Fields(5).Value) Then
             rs.Fields(5).Value = pecirs5
         Else
             rs.Fields(5).Value = PeciRS.Fields(5).Value

@@ -13,6 +13,7 @@ Partial Module moddennypraccas
         PeciRS1 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) <= DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
         ' With two or more matches the second-latest by Time2 is used; with one, that one.
+        PeciRS1.MoveLast(0)
         If PeciRS1.RecordCount > 1 Then
             PeciRS1.MoveLast(0)
             PeciRS1.MovePrevious()
@@ -40,7 +41,9 @@ Partial Module moddennypraccas
             GoTo update_surov
         End If
         If PeciRS1.Fields(5).Value = 11 Then
-            If (zaznam1.Fields(1).Value = DajDen1 & zaznam1.Fields(2).Value) = (DajDen2.ToOADate <> 0) Then
+            ' A record with exactly these times is saved as it is.
+            If zaznam1.Fields(1).Value = DajDen1 And zaznam1.Fields(2).Value = DajDen2 Then
+                zaznam1.Edit()
                 GoTo update_surov
             End If
             ' A record whose times differ from both dates is not edited; a new one is added.

@@ -19,6 +19,7 @@ Partial Module modpruzpracden
         Dim dnes_PecOd As Date
         Dim intervalROV As Short
         Dim rs4 As DAO.Recordset
+        Dim odpocitane, VP22znizene As Boolean
 
         ' These defaults are built before On Error is set, so a failure here reaches the caller
         ' instead of prpracden_Err1. The type 11 branch overwrites both with time-only values.
@@ -284,6 +285,7 @@ Partial Module modpruzpracden
         ' counts as 0) was already applied for reaching the threshold in field 59. It is set below
         ' so the deduction happens once.
         If VP22 >= nastrs.Fields(59).Value And Not rs4.Fields(37).Value Then
+            odpocitane = True
 
             If VP8 > 0 Then
 
@@ -365,10 +367,9 @@ Partial Module modpruzpracden
         VP32 = rs4.Fields(32).Value
         VP33 = rs4.Fields(33).Value
         VP34 = rs4.Fields(34).Value
-        ' In this branch dnes_PecOd2 holds the time-only previous end, not the default built at
-        ' the top.
+        ' Late from the break: the return in rs comes after the break end in the settings.
         If (rs4.Fields(5).Value = 11) Then
-            If (rs.Fields(1).Value > dnes_PecOd2) Then
+            If (TimeValue(rs.Fields(1).Value) > TimeValue(nastrs.Fields(17 + rs.Fields(4).Value).Value)) Then
                 VP34 = 1
             End If
         End If
@@ -383,7 +384,7 @@ Partial Module modpruzpracden
                 VP33 = rozPor + DateDiff1(DateInterval.DayOfYear, rs4.Fields(2).Value, rs.Fields(1).Value) * 24 - rozPoc
                 ' VP31 is saved and restored so PridajPecPo leaves it unchanged.
                 rozPoc = VP31
-                If nastrs.Fields(47).Value And 11 = GetDochType(rs4, nastrs, rs4.Fields(2).Value) AndAlso (DatePart(DateInterval.Minute, rs.Fields(1).Value) \ nastrs.Fields(14).Value) * 60 <> DatePart(DateInterval.Minute, rs.Fields(1).Value) Then
+                If nastrs.Fields(47).Value And 11 = GetDochType(rs4, nastrs, rs4.Fields(2).Value) AndAlso (DatePart(DateInterval.Minute, rs.Fields(1).Value) \ nastrs.Fields(14).Value) * nastrs.Fields(14).Value <> DatePart(DateInterval.Minute, rs.Fields(1).Value) Then
 
                     VP33 = VP33 + (nastrs.Fields(14).Value / 60)
                 End If
@@ -409,15 +410,16 @@ Partial Module modpruzpracden
         VP28 = VP19
         Exit Sub
 ' Reached on any error, including having no earlier punch. With no stored record flag, the
-' threshold deduction is applied here against the running totals and recorded only on rs.
+' threshold deduction is applied here against the running totals, unless it already ran above,
+' and recorded only on rs.
 prpracden_Err1:
 
         VP28 = VP19
-        rs.Fields(37).Value = False
+        rs.Fields(37).Value = odpocitane
         ' KontrolujDoch goes back to False only inside the threshold branch; below the threshold
         ' it stays True.
         KontrolujDoch = True
-        If VP22 >= nastrs.Fields(59).Value Then
+        If VP22 >= nastrs.Fields(59).Value And Not odpocitane Then
             rs.Fields(37).Value = True
             If VP8 > 0 Then
 
@@ -442,6 +444,7 @@ prpracden_Err1:
 
                 If VP22 >= nastrs.Fields(59).Value Then
                     VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
+                    VP22znizene = True
                 End If
             ElseIf VP19 < 0 Then
                 VP19 = 0
@@ -450,7 +453,7 @@ prpracden_Err1:
 
             If VP19 >= nastrs.Fields(59).Value Then
                 VP19 = VP19 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
-                VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
+                If Not VP22znizene Then VP22 = VP22 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)
             End If
             VP28 = VP19
             VP26 = VP26 - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value)

@@ -14,6 +14,7 @@ Partial Module modpruzpracden
         posledny = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) <= DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Time2", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ' With more than one row, the second-to-last stamp by Time2 is used. With a single row,
         ' that row is used.
+        posledny.MoveLast()
         If posledny.RecordCount > 1 Then
             posledny.MoveLast()
             posledny.MovePrevious()
@@ -40,7 +41,8 @@ Partial Module modpruzpracden
 
 
         If posledny.Fields(5).Value = 11 Then
-            If (prerus.Fields(1).Value = DajDen1 & prerus.Fields(2).Value) = (DajDen2.ToOADate <> 0) Then GoTo kon
+            ' A type 11 record with exactly this start and end is saved as it is.
+            If prerus.Fields(1).Value = DajDen1 And prerus.Fields(2).Value = DajDen2 Then prerus.Edit() : GoTo kon
             ' A type 11 record whose start or end differs from DajDen1/DajDen2 is not edited. A
             ' new record is added at CHYBA instead.
             If prerus.Fields(1).Value <> DajDen1 Or prerus.Fields(2).Value <> DajDen2 Then GoTo CHYBA

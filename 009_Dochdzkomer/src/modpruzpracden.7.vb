@@ -43,9 +43,9 @@ Partial Module modpruzpracden
 			'UPGRADE_WARNING: Couldn't resolve default property of object DajDen2. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			'UPGRADE_WARNING: Couldn't resolve default property of object DajDen1. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			'UPGRADE_WARNING: Couldn't resolve default property of object DajDen2 and RS2(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-			If (RS2.Fields(1).Value = DajDen1 & RS2.Fields(2).Value) = (DajDen2.ToOADate <> 0) Then GoTo KoniecDP
-			' After a type 11 stamp, the found row is edited only if its fields 1 and 2 match
-			' DajDen1 and DajDen2. Otherwise a new row is added.
+			' After a type 11 stamp, a found row whose fields 1 and 2 match DajDen1 and DajDen2 is
+			' saved as it is. Otherwise a new row is added.
+			If RS2.Fields(1).Value = DajDen1 And RS2.Fields(2).Value = DajDen2 Then RS2.Edit() : GoTo KoniecDP
 			If RS2.Fields(1).Value <> DajDen1 Or RS2.Fields(2).Value <> DajDen2 Then GoTo LabPridaj
 		End If
 		RS2.Edit()

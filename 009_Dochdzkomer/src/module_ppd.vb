@@ -397,7 +397,7 @@ preskok:
             ' before Weekday.
             If Weekday(Date.FromOADate(dat1.ToOADate - 1)) = 7 Then
                 VP30 = VP23
-                vp45 = VP19
+                vp45 = VP28
                 VP28 = IIf(nastrs.Fields(108).Value, VP28, 0)
             End If
             If Weekday(Date.FromOADate(dat1.ToOADate - 1)) = 6 Then
