@@ -100,4 +100,19 @@ Public Class BackupTests
                         Assert.Contains("|D01|15.00", rows)
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub PamColumnWithNoItemIsShownWithNoItem()
+        Harness.Run(Sub()
+                        Dim f = ExportTests.TwoPeople()
+                        ' The third column is saved with no item chosen; opening the dialog again shows none.
+                        PamCodes(f, Sub(v)
+                                        EnterCodes(v, "HODINY")
+                                        v.Combo1(2).SelectedIndex = -1
+                                    End Sub)
+                        Dim seen = 0
+                        PamCodes(f, Sub(v) seen = v.Combo1(2).SelectedIndex, False)
+                        Assert.Equal(-1, seen)
+                    End Sub)
+    End Sub
 End Class

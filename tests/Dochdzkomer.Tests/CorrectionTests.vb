@@ -64,4 +64,53 @@ Public Class CorrectionTests
                         Assert.Equal({CStr(Today.AddHours(7)) & ";" & CStr(Today.AddHours(15.5)), CStr(Today.AddHours(16)) & ";" & CStr(Today.AddHours(18))}, Rows("SELECT Time1, Time2 FROM Peciatky WHERE PIndex = 1 ORDER BY Time1").ToArray())
                     End Sub)
     End Sub
+
+    ''' <summary>Job 22: a departure day mistyped twice is asked again each time, and the day is then saved.</summary>
+    <Fact>
+    Public Sub NewPecAsksAgainAfterTwoMistypedDays()
+        Harness.Run(Sub()
+                        Dim f = PersonView()
+                        f.Toolbar1.Items(3).PerformClick()   ' Vlož
+                        Dim d = Global.Dochádzkomer.My.MyProject.Forms.frmNewPec
+                        d.cmdPridat.PerformClick()
+                        d.dbgDoch.Row = 2 : d.dbgDoch.Col = 1
+                        Harness.CallPrivate(d, "dbgDoch_DblClick", d.dbgDoch, EventArgs.Empty)
+                        d.TextFix1.Text = "16:00  -  18:00"
+                        d.editkeycode(d.dbgDoch, d.TextFix1, 13, 0, 0)
+                        ' The first row's day is mistyped twice, then given; the second row's is given.
+                        Dim typed As New Queue(Of String)({"x", "y", CStr(Today.Date), CStr(Today.Date)})
+                        Dim answer As Action(Of Form) = Nothing
+                        answer = Sub(b)
+                                     b.Controls.OfType(Of TextBox)().First().Text = typed.Dequeue()
+                                     b.DialogResult = DialogResult.OK
+                                     If typed.Count > 0 Then Harness.DialogHandlers("Form") = answer
+                                 End Sub
+                        Harness.DialogHandlers("Form") = answer
+                        d.cmdOk.PerformClick()
+                        Harness.DialogHandlers.Remove("Form")
+                        Assert.Empty(typed)
+                        Assert.Equal({CStr(Today.AddHours(7)) & ";" & CStr(Today.AddHours(15.5)), CStr(Today.AddHours(16)) & ";" & CStr(Today.AddHours(18))}, Rows("SELECT Time1, Time2 FROM Peciatky WHERE PIndex = 1 ORDER BY Time1").ToArray())
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Today's editable day view: new times typed for a person's second stamp of the day go to
+    ''' that stamp, and the first one keeps its times.
+    ''' </summary>
+    <Fact>
+    Public Sub DayViewEditOfSecondStampChangesThatStamp()
+        Harness.Run(Sub()
+                        Dim f = ViewTests.NewDatabaseWithEmployee()
+                        ViewTests.Stamps(Today.AddHours(7), Today.AddHours(11), Today.AddHours(12), Today.AddHours(15.5))
+                        f.mnuDataNow_Click(f.mnuDataNow, EventArgs.Empty)
+                        Assert.Equal("   12:00  -  15:30", f.dbgDoch.get_TextArray(2 * f.dbgDoch.Cols + 1))
+                        ' The stamp column's editor, confirmed with Enter.
+                        f.dbgDoch.Row = 2 : f.dbgDoch.Col = 1
+                        f.dbgDoch.Text = "   12:00  -  16:00"
+                        f.ReCalculate()
+                        Assert.Equal({CStr(Today.AddHours(7)) & ";" & CStr(Today.AddHours(11)), CStr(Today.AddHours(12)) & ";" & CStr(Today.AddHours(16))},
+                                     Rows("SELECT Time1, Time2 FROM Peciatky WHERE PIndex = 1 AND Type < 2 ORDER BY Time1").ToArray())
+                        Assert.Empty(Harness.Messages)
+                    End Sub)
+    End Sub
 End Class

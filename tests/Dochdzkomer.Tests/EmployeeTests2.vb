@@ -219,4 +219,48 @@ Public Class EmployeeTests2
                         Assert.Equal("Novák Ján", Trim(Zmenavtabulke_1_2(logged)))
                     End Sub)
     End Sub
+
+    ''' <summary>Job 52: a new user with one of two departments unchecked keeps the other; Vymaž with no user marked leaves the main user.</summary>
+    <Fact>
+    Public Sub UserDepartmentsAndDeleteWithNoUserMarked()
+        Harness.Run(Sub()
+                        Dim f = FileWith("Novák Ján")
+                        datadb.Execute("INSERT INTO Oddelenia (OIndex, Name, Name1, Parent) VALUES (2, 'Sklad', 'SKLAD', -1)")
+                        Dim mainUser = frmheslomena(0)
+                        Harness.DialogHandlers("Frmnastheslo") = Sub(n) n.BeginInvoke(New Action(Sub()
+                                                                                                    Dim u = DirectCast(n, Frmnastheslo)
+                                                                                                    u.Text1.Text = "4"
+                                                                                                    OnUserForm(Sub(d)
+                                                                                                                   d.Text1.Text = "Jana"
+                                                                                                                   d.txtPopis.Text = "abcd"
+                                                                                                                   d.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(x) x.Text = "Sklad").Checked = False
+                                                                                                                   d.cmdOK.PerformClick()
+                                                                                                               End Sub)
+                                                                                                    u.cmdNovy.PerformClick()
+                                                                                                    ' The main user is marked (Label3), so no list entry is.
+                                                                                                    u.List1.SelectedIndex = -1
+                                                                                                    Harness.Answers.Enqueue(DialogResult.Yes)
+                                                                                                    u.cmdVymaz.PerformClick()
+                                                                                                    Harness.Answers.Clear()
+                                                                                                    u.cmdOK.PerformClick()
+                                                                                                End Sub))
+                        f.mnuheslo_Click(f.mnuheslo, EventArgs.Empty)
+                        Dim users = Rows("SELECT meno, oddelenie FROM hesla")
+                        Assert.Equal({mainUser, "Jana"}, users.Select(Function(r) r.Split(";"c)(0)).ToArray())
+                        ' One character per department number: 0 the root ("all"), 1 Výroba, 2 Sklad.
+                        Assert.Equal("010", users(1).Split(";"c)(1).Substring(0, 3))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The reasons of a new database are stored group by group, each row with its group's code:
+    ''' 1 SC, 2 PV (with the added "PV 60%"), 3 NPV, 4 break, 5 work.
+    ''' </summary>
+    <Fact>
+    Public Sub ReasonsAreStoredUnderTheirGroupCode()
+        Harness.Run(Sub()
+                        Harness.NewDatabaseFile()
+                        Assert.Equal({"1", "2", "2", "3", "4", "5"}, Rows("SELECT typ FROM dovod").ToArray())
+                    End Sub)
+    End Sub
 End Class

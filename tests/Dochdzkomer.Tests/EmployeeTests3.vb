@@ -210,4 +210,53 @@ Public Class EmployeeTests3
                         Assert.Equal(Rows("SELECT PIndex FROM Persons WHERE TRIM(Name) = 'Novák Ján'"), Rows("SELECT PIndex FROM Peciatky"))
                     End Sub)
     End Sub
+
+    ''' <summary>Job 39: a rule changed for a range with no start (up to 1.6.2024) gives one period up to that date, then the old ones.</summary>
+    <Fact>
+    Public Sub RuleChangedUpToADateGivesOnePeriodBeforeIt()
+        Harness.Run(Sub()
+                        Dim f = EmployeeTests2.FileWith("Novák Ján")
+                        ' A new employee has 1.1.1900 - day of entry and day of entry - 1.1.2999.
+                        Dim before = Rows("SELECT Time1, Time2 FROM Settings WHERE PIndex = 0 ORDER BY Time1, Time2")
+                        Harness.DialogHandlers("frmNastav") = Sub(x) x.BeginInvoke(New Action(Sub()
+                                                                                                 Dim n = DirectCast(x, frmNastav)
+                                                                                                 n.lstPersons.SelectedIndex = 0
+                                                                                                 n.lstPersons.SetItemChecked(0, True)
+                                                                                                 n._Option1_2.Checked = True
+                                                                                                 n.Text7.Text = "1.6.2024"
+                                                                                                 n.txtPracUvazok.Text = "7,5"
+                                                                                                 Harness.Answers.Enqueue(DialogResult.Yes)
+                                                                                                 n.cmdOK.PerformClick()
+                                                                                             End Sub))
+                        f.mnuNast_Click(f.mnunast, EventArgs.Empty)
+                        Dim entry = before(0).Split(";"c)(1)
+                        Assert.Equal({CStr(#1/1/1900#) & ";" & CStr(#6/1/2024#), CStr(#6/1/2024#) & ";" & entry, before(1)},
+                                     Rows("SELECT Time1, Time2 FROM Settings WHERE PIndex = 0 ORDER BY Time1, Time2").ToArray())
+                    End Sub)
+    End Sub
+
+    ''' <summary>Job 31: Os. ú. in the former view opens once the only former employee is back: only the header row.</summary>
+    <Fact>
+    Public Sub FormerPersonalDataOpenWithNoFormerEmployee()
+        Harness.Run(Sub()
+                        Dim f = EmployeeTests2.FileWith("Novák Ján", "Kováč Peter")
+                        EmployeeTests2.SelectPerson(f, "Novák Ján")
+                        EmployeeTests2.AnswerInputBox("15.3.2024")
+                        Harness.Answers.Enqueue(DialogResult.Yes)
+                        f._tbPersons_Button6.PerformClick()
+                        f._mnuDBase_3.PerformClick()
+                        EmployeeTests2.SelectPerson(f, "Novák Ján")
+                        EmployeeTests2.AnswerPerson()
+                        f.mnuPresun_zam_Click(f.mnuPresun_zam, EventArgs.Empty)
+                        f._mnuDBase_3.PerformClick()
+                        Dim gridRows = -1
+                        Harness.DialogHandlers("frmOsobne2") = Sub(x)
+                                                                   Dim o = DirectCast(x, frmOsobne2)
+                                                                   gridRows = o.dbgOsobne.Rows
+                                                                   o.BeginInvoke(New Action(AddressOf o.cmdOk.PerformClick))
+                                                               End Sub
+                        f.ToolStripButton2.PerformClick()
+                        Assert.Equal(1, gridRows)
+                    End Sub)
+    End Sub
 End Class

@@ -70,4 +70,15 @@ Public Class ExportTests
                         Assert.True(rs.EOF)
                     End Sub)
     End Sub
+
+    ''' <summary>A code given twice in the sheet, once with a trailing space, stops the import: nobody is added.</summary>
+    <Fact>
+    Public Sub ImportStopsAtACodeGivenTwice()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        Import(f, {({"meno", "kod"}), ({"Adam", "0000000000000A01"}), ({"Beata", "0000000000000A01 "})})
+                        Assert.Contains(Harness.Messages, Function(m) m.Contains("0000000000000A01 je spomenutý 2 krát"))
+                        Assert.Empty(Rows("SELECT Name FROM Persons"))
+                    End Sub)
+    End Sub
 End Class

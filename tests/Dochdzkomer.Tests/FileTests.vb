@@ -204,4 +204,21 @@ Public Class FileTests
                         Assert.Equal(1, Count(name, "SELECT Count(*) FROM Peciatky"))
                     End Sub)
     End Sub
+
+    ''' <summary>Save as over an existing file that is no database (here a text file): it is overwritten with the database.</summary>
+    <Fact>
+    Public Sub SaveAsOverAFileThatIsNoDatabaseOverwritesIt()
+        Harness.Run(Sub()
+                        Dim f = Harness.NewDatabaseFile()
+                        Dim other = Path.Combine(Path.GetDirectoryName(FileName), "poznamky.tin")
+                        File.WriteAllText(other, "nie je to databaza")
+                        AddStamps(Today)
+                        ' The user's "replace it?" answer: Mono's own prompt inside the file dialog is not answered here.
+                        CType(f.dlgCommonDialog1, SaveFileDialog).OverwritePrompt = False
+                        Harness.AnswerFileDialog(f.dlgCommonDialog1, other)
+                        f.mnuSaveas_Click(f.mnuSaveas, EventArgs.Empty)
+                        Assert.Equal(other, FileName)
+                        Assert.Equal(1, Count(other, "SELECT Count(*) FROM Peciatky"))
+                    End Sub)
+    End Sub
 End Class

@@ -170,4 +170,45 @@ Public Class OptionTests
                         Assert.Contains("Priečinok programu: " & Harness.ProgramDir, m)
                     End Sub)
     End Sub
+
+    ''' <summary>Job 48: a reader name typed when the dialog is opened a second time is saved.</summary>
+    <Fact>
+    Public Sub ReaderNameTypedOnSecondOpeningIsSaved()
+        Harness.Run(Sub()
+                        Dim f = Harness.BehindLicence()
+                        frmcitackypocet = 1 : nazovcit(1) = "Brána"
+                        Harness.DialogHandlers("Frmcitacky") = Sub(x) x.BeginInvoke(New Action(Sub() DirectCast(x, Frmcitacky).Command4.PerformClick()))
+                        f.mnunazvycit_Click(f.mnunazvycit, EventArgs.Empty)
+                        ' The box the user sees is the first one on the tab (front of the z-order).
+                        Harness.DialogHandlers("Frmcitacky") = Sub(x) x.BeginInvoke(New Action(Sub()
+                                                                                                  Dim c = DirectCast(x, Frmcitacky)
+                                                                                                  c.Controls.Find("text1obj1", True).First().Text = "Vrátnica"
+                                                                                                  c.Command3.PerformClick()
+                                                                                              End Sub))
+                        f.mnunazvycit_Click(f.mnunazvycit, EventArgs.Empty)
+                        Assert.Equal("Vrátnica", nazovcit(1))
+                    End Sub)
+    End Sub
+
+    ''' <summary>Job 19: with the seconds box emptied, the online window's other options are still saved.</summary>
+    <Fact>
+    Public Sub OnlineOptionsAreSavedWithAnEmptySecondsBox()
+        Harness.Run(Sub()
+                        Dim f = Harness.BehindLicence()
+                        OnLineSek = 7 : zvuk = False
+                        Harness.DialogHandlers("frmOnLine") = Sub(x) x.BeginInvoke(New Action(Sub()
+                                                                                                 Dim o = DirectCast(x, frmOnLine)
+                                                                                                 o.Text1.Text = ""
+                                                                                                 o.Check2.CheckState = CheckState.Checked
+                                                                                                 Try
+                                                                                                     o.cmdOK.PerformClick()
+                                                                                                 Finally
+                                                                                                     If o.Visible Then o.Close()
+                                                                                                 End Try
+                                                                                             End Sub))
+                        f.mnuOnLineOkno_Click(f.mnuOnLineOkno, EventArgs.Empty)
+                        Assert.True(zvuk)
+                        Assert.Equal(7S, OnLineSek)
+                    End Sub)
+    End Sub
 End Class

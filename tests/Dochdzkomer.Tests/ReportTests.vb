@@ -45,4 +45,21 @@ Public Class ReportTests
                         Assert.EndsWith(":  1", label)
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub CompanyHeadcountChartHasASeriesPerDepartment()
+        Harness.Run(Sub()
+                        Dim f = ViewTests.NewDatabaseWithEmployee()
+                        Dim chart = ""
+                        Harness.DialogHandlers("Frminfo") = Sub(d)
+                                                                Dim c = CType(d, Frminfo).Chartfx1
+                                                                c.ThisSerie = 0
+                                                                chart = c.NSeries & "|" & c.get_Value(0)
+                                                                CType(d, Frminfo).Command1.PerformClick()
+                                                            End Sub
+                        f.mnuinfofirme_Click(f.mnuinfofirme, EventArgs.Empty)
+                        ' One department, "Výroba", with one employee: one series holding 1.
+                        Assert.Equal("1|1", chart)
+                    End Sub)
+    End Sub
 End Class

@@ -84,4 +84,91 @@ Public Class ViewTests
                         Assert.StartsWith("Odpracovaných spolu:|37,5 h|", RowText(f.dbgSumar, 1))
                     End Sub)
     End Sub
+
+    ''' <summary>
+    ''' The read-only day view (ShowVedladnes) with the option that hides zero-hour vacation rows
+    ''' (doch.ini dovolenkanulove = 32) still lists a vacation day that has its hours.
+    ''' </summary>
+    <Fact>
+    Public Sub ReadOnlyDayViewKeepsAVacationWithHoursWhenZeroRowsAreHidden()
+        Harness.Run(Sub()
+                        Dim f = NewDatabaseWithEmployee()
+                        frmzobrazdovolenkanulove = 32
+                        ' A vacation day as Vlož záznamy stores it: type 4, code 5, 7.5 h in RD.
+                        Dim rs = datadb.OpenRecordset("SELECT * FROM Peciatky")
+                        rs.AddNew()
+                        rs.Fields(0).Value = 1 : rs.Fields(1).Value = Today : rs.Fields(2).Value = Today : rs.Fields(3).Value = 4
+                        rs.Fields(4).Value = 5 : rs.Fields(5).Value = 0 : rs.Fields(6).Value = Today : rs.Fields(7).Value = 1
+                        For i = 8 To 35 : rs.Fields(i).Value = 0 : Next
+                        rs.Fields(12).Value = 7.5D : rs.Fields(24).Value = 1 : rs.Fields(36).Value = " "
+                        rs.Update()
+                        rs.Close()
+                        f.Toolbar2.Items(1).PerformClick()
+                        f.mnuDataNow_Click(f.mnuDataNow, EventArgs.Empty)
+                        Assert.Contains("|7,5|", AllRows(f.dbgDoch))
+                        Assert.Empty(Harness.Messages)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Flexible working time (Settings 47) by month with shifts (48), by month and by week (66), overtime
+    ''' allowed: the hours the download stores for 7:00-20:00 lose the 0.5 h break (Settings 60, due after
+    ''' 4.5 h, Settings 59) once, though both the time in the plan 7:00-15:00 and the overtime pass 4.5 h.
+    ''' </summary>
+    <Fact>
+    Public Sub FlexibleTimeTakesTheBreakOffALongDayOnce()
+        Harness.Run(Sub()
+                        Dim hours As New List(Of String)
+                        For Each mode In {48, 47, 66}
+                            NewDatabaseWithEmployee()
+                            datadb.Execute("UPDATE Settings SET Nadcas = True")
+                            Dim rs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
+                            rs.Edit() : rs.Fields(47).Value = True : rs.Fields(mode).Value = True : rs.Update() : rs.Close()
+                            Stamps(#3/5/2024 7:00#, #3/5/2024 20:00#)
+                            rs = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = 1")
+                            hours.Add(CStr(rs.Fields(22).Value))
+                            rs.Close()
+                        Next
+                        Assert.Equal({"12,5", "12,5", "12,5"}, hours)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Daily mode, overtime allowed: the download takes the 0.5 h break (Settings 60, due after 4.5 h,
+    ''' Settings 59) off the hours of a long day 7:00-20:00 once, though both the time in the plan
+    ''' 7:00-15:00 and the overtime pass 4.5 h.
+    ''' </summary>
+    <Fact>
+    Public Sub DailyModeTakesTheBreakOffALongDayOnce()
+        Harness.Run(Sub()
+                        NewDatabaseWithEmployee()
+                        datadb.Execute("UPDATE Settings SET Nadcas = True")
+                        Stamps(#3/5/2024 7:00#, #3/5/2024 20:00#)
+                        Assert.Equal({"12,5"}, Harness.Rows("SELECT HodinySpolu FROM Peciatky WHERE PIndex = 1"))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Daily mode: after a departure for the break (type 11), a return before the break end 12:00
+    ''' is not late from the break (OnesPrichodZPrest, Peciatky 34); a return after it is.
+    ''' </summary>
+    <Fact>
+    Public Sub ReturnFromTheBreakIsLateOnlyAfterTheBreakEnd()
+        Harness.Run(Sub()
+                        NewDatabaseWithEmployee()
+                        For Each back In {#3/5/2024 11:55#, #3/6/2024 12:10#}
+                            Dim day = back.Date
+                            Dim p(3) As Modulespol.TPecs
+                            p(0).time = day.AddHours(7) : p(0).Type = 0
+                            p(1).time = day.AddHours(11.5) : p(1).Type = 11
+                            p(2).time = back : p(2).Type = 0
+                            p(3).time = day.AddHours(15.5) : p(3).Type = 1
+                            For i = 0 To 3
+                                p(i).pindex = 1
+                            Next
+                            sprav(3, p, True, "")
+                        Next
+                        Assert.Equal({"0", "0", "0", "1"}, Harness.Rows("SELECT OnesPrichodZPrest FROM Peciatky WHERE PIndex = 1 ORDER BY Time1"))
+                    End Sub)
+    End Sub
 End Class
