@@ -98,22 +98,14 @@ vypocetcasu:
                         If (Pocet1.Text - num2 = 0.25) Or (Pocet1.Text - num2 = 0.5) Or (Pocet1.Text - num2 = 0.75) Or (Pocet1.Text - num2 = 0) Then
                             'ok
                         Else
-                            msgbox1(text70)
-                            edt.Visible = False
-                            mshflexgrid.Focus()
-                            rs3.Close()
-                            Exit Sub
+                            GoTo testchyby
                         End If
                     ElseIf rs3.Fields(14).Value = 30 Then 
                         num2 = Int(Pocet1.Text)
                         If (Pocet1.Text - num2 = 0.5) Or (Pocet1.Text - num2 = 0) Then
                             'ok
                         Else
-                            msgbox1(text70)
-                            edt.Visible = False
-                            mshflexgrid.Focus()
-                            rs3.Close()
-                            Exit Sub
+                            GoTo testchyby
                         End If
                     End If
                     
