@@ -40,17 +40,23 @@ Public Class CorrectionTests
                     End Sub)
     End Sub
 
+    ''' <summary>Vlož in the person view, with a second row of 16:00-18:00 typed in frmNewPec.</summary>
+    Private Shared Function NewPecWithAStampFrom16To18() As frmNewPec
+        Dim f = PersonView()
+        f.Toolbar1.Items(3).PerformClick()   ' Vlož
+        Dim d = Global.Dochádzkomer.My.MyProject.Forms.frmNewPec
+        d.cmdPridat.PerformClick()
+        d.dbgDoch.Row = 2 : d.dbgDoch.Col = 1
+        Harness.CallPrivate(d, "dbgDoch_DblClick", d.dbgDoch, EventArgs.Empty)
+        d.TextFix1.Text = "16:00  -  18:00"
+        d.editkeycode(d.dbgDoch, d.TextFix1, 13, 0, 0)
+        Return d
+    End Function
+
     <Fact>
     Public Sub NewPecAddsAStampToTheDay()
         Harness.Run(Sub()
-                        Dim f = PersonView()
-                        f.Toolbar1.Items(3).PerformClick()   ' Vlož
-                        Dim d = Global.Dochádzkomer.My.MyProject.Forms.frmNewPec
-                        d.cmdPridat.PerformClick()
-                        d.dbgDoch.Row = 2 : d.dbgDoch.Col = 1
-                        Harness.CallPrivate(d, "dbgDoch_DblClick", d.dbgDoch, EventArgs.Empty)
-                        d.TextFix1.Text = "16:00  -  18:00"
-                        d.editkeycode(d.dbgDoch, d.TextFix1, 13, 0, 0)
+                        Dim d = NewPecWithAStampFrom16To18()
                         ' OK asks each row's departure day (an InputBox per row); both end today.
                         Dim answer As Action(Of Form) = Nothing
                         answer = Sub(b)
@@ -69,14 +75,7 @@ Public Class CorrectionTests
     <Fact>
     Public Sub NewPecAsksAgainAfterTwoMistypedDays()
         Harness.Run(Sub()
-                        Dim f = PersonView()
-                        f.Toolbar1.Items(3).PerformClick()   ' Vlož
-                        Dim d = Global.Dochádzkomer.My.MyProject.Forms.frmNewPec
-                        d.cmdPridat.PerformClick()
-                        d.dbgDoch.Row = 2 : d.dbgDoch.Col = 1
-                        Harness.CallPrivate(d, "dbgDoch_DblClick", d.dbgDoch, EventArgs.Empty)
-                        d.TextFix1.Text = "16:00  -  18:00"
-                        d.editkeycode(d.dbgDoch, d.TextFix1, 13, 0, 0)
+                        Dim d = NewPecWithAStampFrom16To18()
                         ' The first row's day is mistyped twice, then given; the second row's is given.
                         Dim typed As New Queue(Of String)({"x", "y", CStr(Today.Date), CStr(Today.Date)})
                         Dim answer As Action(Of Form) = Nothing
