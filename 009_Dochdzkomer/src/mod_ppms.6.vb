@@ -156,8 +156,8 @@ Partial Module mod_ppms
                         ' starts one minute after the record's arrival and ends at the next
                         ' arrival or at neskoro, whichever comes first.
                         If zaznamy(j).odchod < neskoro Then
-                            If zaznamy(j + 1).prichod < neskoro Then
-                                datumpri = zaznamy(j + 1).prichod
+                            If CDate(IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(DateDiff1(DateInterval.Minute, nastrs.Fields(8 + zaznamy(0).smena).Value, nastrs.Fields(11 + zaznamy(0).smena).Value) < 0, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod)) < neskoro Then
+                                datumpri = CDate(IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(DateDiff1(DateInterval.Minute, nastrs.Fields(8 + zaznamy(0).smena).Value, nastrs.Fields(11 + zaznamy(0).smena).Value) < 0, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod))
                                 odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(j).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(DateDiff1(DateInterval.Minute, nastrs.Fields(8 + zaznamy(0).smena).Value, nastrs.Fields(11 + zaznamy(0).smena).Value) < 0, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                             Else
                                 datumpri = neskoro
@@ -225,17 +225,17 @@ Partial Module mod_ppms
                             If odpocitaj > 0 Then
                                 If nastrs.Fields(24).Value = 0 Then
                                     VP16 = odpocitaj
-                                    zapis_do_databazy(datumpri, zaznamy(j + 1).prichod, 3, zaznamy(j).typ_odchodu, zaznamy(j).typ_odchodu1, 9, oindex)
+                                    zapis_do_databazy(datumpri, IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(DateDiff1(DateInterval.Minute, nastrs.Fields(8 + zaznamy(0).smena).Value, nastrs.Fields(11 + zaznamy(0).smena).Value) < 0, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), 3, zaznamy(j).typ_odchodu, zaznamy(j).typ_odchodu1, 9, oindex)
                                     VP16 = 0
                                 End If
                                 If nastrs.Fields(24).Value = 1 Then
                                     VP17 = odpocitaj
-                                    zapis_do_databazy(datumpri, zaznamy(j + 1).prichod, 3, zaznamy(j).typ_odchodu, zaznamy(j).typ_odchodu1, 10, oindex)
+                                    zapis_do_databazy(datumpri, IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(DateDiff1(DateInterval.Minute, nastrs.Fields(8 + zaznamy(0).smena).Value, nastrs.Fields(11 + zaznamy(0).smena).Value) < 0, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), 3, zaznamy(j).typ_odchodu, zaznamy(j).typ_odchodu1, 10, oindex)
                                     VP17 = 0
                                 End If
                                 If nastrs.Fields(24).Value = 2 Then
                                     VP15 = odpocitaj
-                                    zapis_do_databazy(datumpri, zaznamy(j + 1).prichod, 3, zaznamy(j).typ_odchodu, zaznamy(j).typ_odchodu1, 8, oindex)
+                                    zapis_do_databazy(datumpri, IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(DateDiff1(DateInterval.Minute, nastrs.Fields(8 + zaznamy(0).smena).Value, nastrs.Fields(11 + zaznamy(0).smena).Value) < 0, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), 3, zaznamy(j).typ_odchodu, zaznamy(j).typ_odchodu1, 8, oindex)
                                     VP15 = 0
                                 End If
                                 VP34 = 1
@@ -289,6 +289,7 @@ Partial Module mod_ppms
                         End If
                         VP12 = 0
                     Case 5 'Typ odchodu -> Pracovne volno
+                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= kolko_odcitat Then
                             odpocitaj = odpocitaj - kolko_odcitat
                             kolko_odcitat = 0
@@ -296,7 +297,6 @@ Partial Module mod_ppms
                             kolko_odcitat = kolko_odcitat - odpocitaj
                             odpocitaj = 0
                         End If
-                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= doplnit_dovolenku And odpocitaj > 0 Then
                             odpocitaj = odpocitaj - doplnit_dovolenku
                             doplnit_dovolenku = 0
@@ -310,6 +310,7 @@ Partial Module mod_ppms
                         End If
                         VP15 = 0
                     Case 3 'Typ odchodu -> Platene volno
+                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= kolko_odcitat Then
                             odpocitaj = odpocitaj - kolko_odcitat
                             kolko_odcitat = 0
@@ -317,7 +318,6 @@ Partial Module mod_ppms
                             kolko_odcitat = kolko_odcitat - odpocitaj
                             odpocitaj = 0
                         End If
-                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= doplnit_dovolenku And odpocitaj > 0 Then
                             odpocitaj = odpocitaj - doplnit_dovolenku
                             doplnit_dovolenku = 0
@@ -374,6 +374,7 @@ Partial Module mod_ppms
                         ' Both branches leave j_rekord open, and it is closed only here.
                         j_rekord.Close()
                     Case 13 'Typ odchodu -> Ocr. volno pracovne
+                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= kolko_odcitat Then
                             odpocitaj = odpocitaj - kolko_odcitat
                             kolko_odcitat = 0
@@ -381,7 +382,6 @@ Partial Module mod_ppms
                             kolko_odcitat = kolko_odcitat - odpocitaj
                             odpocitaj = 0
                         End If
-                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= doplnit_dovolenku And odpocitaj > 0 Then
                             odpocitaj = odpocitaj - doplnit_dovolenku
                             doplnit_dovolenku = 0
@@ -427,6 +427,7 @@ Partial Module mod_ppms
                         End If
                         j_rekord.Close()
                     Case 15 'Typ odchodu -> Zakladne prikazne dni letecky personal
+                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= kolko_odcitat Then
                             odpocitaj = odpocitaj - kolko_odcitat
                             kolko_odcitat = 0
@@ -434,7 +435,6 @@ Partial Module mod_ppms
                             kolko_odcitat = kolko_odcitat - odpocitaj
                             odpocitaj = 0
                         End If
-                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= doplnit_dovolenku And odpocitaj > 0 Then
                             odpocitaj = odpocitaj - doplnit_dovolenku
                             doplnit_dovolenku = 0
@@ -481,6 +481,7 @@ Partial Module mod_ppms
                         End If
                         j_rekord.Close()
                     Case 17 'Typ odchodu -> Svatok vo sviatok
+                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= kolko_odcitat Then
                             odpocitaj = odpocitaj - kolko_odcitat
                             kolko_odcitat = 0
@@ -488,7 +489,6 @@ Partial Module mod_ppms
                             kolko_odcitat = kolko_odcitat - odpocitaj
                             odpocitaj = 0
                         End If
-                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= doplnit_dovolenku And odpocitaj > 0 Then
                             odpocitaj = odpocitaj - doplnit_dovolenku
                             doplnit_dovolenku = 0
@@ -502,6 +502,7 @@ Partial Module mod_ppms
                         End If
                         vp50 = 0
                     Case 19 'Typ odchodu -> Dopravna nehoda
+                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= kolko_odcitat Then
                             odpocitaj = odpocitaj - kolko_odcitat
                             kolko_odcitat = 0
@@ -509,7 +510,6 @@ Partial Module mod_ppms
                             kolko_odcitat = kolko_odcitat - odpocitaj
                             odpocitaj = 0
                         End If
-                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= doplnit_dovolenku And odpocitaj > 0 Then
                             odpocitaj = odpocitaj - doplnit_dovolenku
                             doplnit_dovolenku = 0
@@ -523,6 +523,7 @@ Partial Module mod_ppms
                         End If
                         VP20 = 0
                     Case 21 'Typ odchodu -> Skolenie
+                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= kolko_odcitat Then
                             odpocitaj = odpocitaj - kolko_odcitat
                             kolko_odcitat = 0
@@ -530,7 +531,6 @@ Partial Module mod_ppms
                             kolko_odcitat = kolko_odcitat - odpocitaj
                             odpocitaj = 0
                         End If
-                        odpocitaj = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(j = pocet_zaznamov, DateValue(DateAdd(DateInterval.Day, IIf(nastrs.Fields(8 + zaznamy(0).smena).Value >= nastrs.Fields(11 + zaznamy(0).smena).Value, 1, 0), zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(j + 1).prichod), zaznamy(j).odchod, zaznamy(0).smena, nastrs)
                         If odpocitaj >= doplnit_dovolenku And odpocitaj > 0 Then
                             odpocitaj = odpocitaj - doplnit_dovolenku
                             doplnit_dovolenku = 0
