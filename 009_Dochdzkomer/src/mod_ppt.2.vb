@@ -267,6 +267,7 @@ Partial Module mod_ppt
                     End If
                     VP12 = 0
                 Case 5
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0
@@ -275,7 +276,6 @@ Partial Module mod_ppt
 
                         medzera = 0
                     End If
-                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= doplnit_dovolenku And medzera > 0 Then
                         medzera = medzera - doplnit_dovolenku
                         doplnit_dovolenku = 0
@@ -292,6 +292,7 @@ Partial Module mod_ppt
                     End If
                     VP15 = 0
                 Case 3
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0
@@ -299,7 +300,6 @@ Partial Module mod_ppt
                         kolko_odcitat = kolko_odcitat - medzera
                         medzera = 0
                     End If
-                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     ' With field 77 set, the whole gap is classed under 41 or 42 depending on
                     ' whether the year's total so far, from spoc, is below the limit in field 76.
                     If nastrs.Fields(77).Value Then
@@ -362,6 +362,7 @@ Partial Module mod_ppt
                     End If
                     rspp.Close()
                 Case 13
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0
@@ -369,7 +370,6 @@ Partial Module mod_ppt
                         kolko_odcitat = kolko_odcitat - medzera
                         medzera = 0
                     End If
-                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= doplnit_dovolenku And medzera > 0 Then
                         medzera = medzera - doplnit_dovolenku
                         doplnit_dovolenku = 0
@@ -433,6 +433,7 @@ Partial Module mod_ppt
                     rspp.Close()
 
                 Case 15
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0
@@ -440,7 +441,6 @@ Partial Module mod_ppt
                         kolko_odcitat = kolko_odcitat - medzera
                         medzera = 0
                     End If
-                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= doplnit_dovolenku And medzera > 0 Then
                         medzera = medzera - doplnit_dovolenku
                         doplnit_dovolenku = 0
@@ -504,6 +504,7 @@ Partial Module mod_ppt
                     rspp.Close()
 
                 Case 17
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0
@@ -511,7 +512,6 @@ Partial Module mod_ppt
                         kolko_odcitat = kolko_odcitat - medzera
                         medzera = 0
                     End If
-                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= doplnit_dovolenku And medzera > 0 Then
                         medzera = medzera - doplnit_dovolenku
                         doplnit_dovolenku = 0
@@ -528,6 +528,7 @@ Partial Module mod_ppt
                     End If
                     VP50 = 0
                 Case 19
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0
@@ -535,7 +536,6 @@ Partial Module mod_ppt
                         kolko_odcitat = kolko_odcitat - medzera
                         medzera = 0
                     End If
-                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= doplnit_dovolenku And medzera > 0 Then
                         medzera = medzera - doplnit_dovolenku
                         doplnit_dovolenku = 0
@@ -552,6 +552,7 @@ Partial Module mod_ppt
                     End If
                     VP20 = 0
                 Case 21
+                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= kolko_odcitat Then
                         medzera = medzera - kolko_odcitat
                         kolko_odcitat = 0
@@ -559,7 +560,6 @@ Partial Module mod_ppt
                         kolko_odcitat = kolko_odcitat - medzera
                         medzera = 0
                     End If
-                    medzera = vypocitaj_medzeru(DateValue(CStr(zaznamy(0).prichod)), IIf(x = pocet_zaznamov, DateValue(CStr(zaznamy(0).prichod)) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, zaznamy(x + 1).prichod), zaznamy(x).odchod, zaznamy(0).smena, nastrs)
                     If medzera >= doplnit_dovolenku And medzera > 0 Then
                         medzera = medzera - doplnit_dovolenku
                         doplnit_dovolenku = 0
