@@ -53,10 +53,9 @@ Partial Module mod_ppt
             End If
         Else
             If nastrs.Fields(5).Value Then
-                ' The day offset here is the reverse of the one in the Else branch.
-                If cas_odchod >= CDate(DateValue(CStr(DateAdd(DateInterval.Day, VB.IIf(TimeValue(majnxt_1) >= TimeValue(majnxt), 0, 1), cas_odchod))) & " " & majnxt) Then
-                    If (cas_odchod < DateAdd(DateInterval.Minute, nastrs.Fields(58).Value, CDate(DateValue(CStr(DateAdd(DateInterval.Day, VB.IIf(TimeValue(majnxt_1) >= TimeValue(majnxt), 0, 1), cas_odchod))) & " " & majnxt))) Then
-                        cas_odchod = CDate(DateValue(CStr(DateAdd(DateInterval.Day, VB.IIf(TimeValue(majnxt_1) >= TimeValue(majnxt), 0, 1), cas_odchod))) & " " & majnxt)
+                If cas_odchod >= CDate(DateValue(CStr(cas_odchod)) & " " & majnxt) Then
+                    If (cas_odchod < DateAdd(DateInterval.Minute, nastrs.Fields(58).Value, CDate(DateValue(CStr(cas_odchod)) & " " & majnxt))) Then
+                        cas_odchod = CDate(DateValue(CStr(cas_odchod)) & " " & majnxt)
                     End If
                 End If
             Else
