@@ -82,8 +82,8 @@ Partial Module mod_ppt
             noc_s = IIf(IsDBNull(peciatky.Fields(58).Value), 0, peciatky.Fields(58).Value)
 
             ' Vacation (code 5) is exempt. For every other code, the pending leave top-up is
-            ' consumed first, the same way as the deductions above. Unlike the shift branch, this
-            ' branch does not return when the offset leaves the gap at zero.
+            ' consumed first, the same way as the deductions above. As in the shift branch, a gap
+            ' that is used up completely returns without booking.
             If peciatky.Fields(4).Value <> 5 Then
                 If zostavajuca_pracovna_doba >= module_denny_prac_cas_nova.doplnit_dovolenku And zostavajuca_pracovna_doba > 0 Then
                     zostavajuca_pracovna_doba -= module_denny_prac_cas_nova.doplnit_dovolenku
@@ -93,6 +93,7 @@ Partial Module mod_ppt
                     zostavajuca_pracovna_doba = 0
                 End If
             End If
+            If zostavajuca_pracovna_doba = 0 Then peciatky.Close() : Exit Sub
             ' Each code n is held in the variable numbered n + 7, e.g. code 3 in VP10, 41 in vp48,
             ' 58 in vp_65.
             Select Case peciatky.Fields(4).Value
@@ -315,7 +316,7 @@ chod_do_prace_do:
 
                             End If
 
-                            vp52 = zostavajuca_pracovna_doba
+                            vp52 = Nothing
                         End If
                     Case 46
                         ' Same rule again, with dopl_sobota measured against the limit in field 80
@@ -352,7 +353,7 @@ chod_do_prace_do:
                                 zapis_do_databazy(naposledy_prichod, module_denny_prac_cas_nova.zaznamy(0).prichod, 3, module_denny_prac_cas_nova.zaznamy(e).typ_odchodu, noc_s, presun, module_denny_prac_cas_nova.oindex, nastrs, Nothing)
                             End If
 
-                            vp54 = zostavajuca_pracovna_doba
+                            vp54 = Nothing
                         End If
                     Case 5
 
@@ -705,8 +706,8 @@ chod_do_prace_do:
                     vp51 = Nothing
                     vp52 = Nothing
                 Case 15
-                    vp52 = Nothing
                     vp53 = Nothing
+                    vp54 = Nothing
                 Case 17
                     vp50 = Nothing
                 Case 19
