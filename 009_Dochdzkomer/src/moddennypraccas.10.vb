@@ -17,8 +17,11 @@ Sub PridajPecPred(ByRef PeciRS As Recordset, ByRef nastrs As Recordset, ByRef Da
 
         If TabR.RecordCount < 1 Then
             PrvyDenPred(PeciRS, nastrs, DajDen1, DajDen2, DajDen3)
+            TabR.Close()
             Exit Sub
         End If
+
+        TabR.Close()
 
         On Error GoTo zial1
 
@@ -132,11 +135,15 @@ Sub PridajPecPred(ByRef PeciRS As Recordset, ByRef nastrs As Recordset, ByRef Da
 
 zial1:
 
+        TabR.Close()
+
         TabR = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " ORDER BY Time2", RecordsetTypeEnum.dbOpenSnapshot)
 
         TabR.MoveLast()
 
 zial2:
+
+        If SetR IsNot Nothing Then SetR.Close()
 
         SetR = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
 
