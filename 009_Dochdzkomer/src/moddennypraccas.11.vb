@@ -15,9 +15,10 @@ Partial Module moddennypraccas
 		' The date of Time2 must equal DajDen3's date; when settings field 47 is set, the time of
 		' Time1 must also equal DajDen3's time.
 		RSPECIATKA.FindLast(("DateValue(Time2) = DateValue('" & DateValue(CStr(DajDen3)) & "')" & IIf(nastrs.Fields(47).Value, " and (timeValue(Time1) = timevalue('" & TimeValue(CStr(DajDen3)) & "'))", "")))
-		' When no match is found, this empty branch falls through to L0, which inserts a new Type
-		' 5 stamp.
+		' When no match is found, this branch closes the filtered recordset and falls through to
+		' L0, which inserts a new Type 5 stamp.
 		If RSPECIATKA.NoMatch Then ' pridaj peciatku
+			RSPECIATKA.Close()
 		Else
 			RSPECIATKA.Edit()
 			' Records with full-record index 11 are opened for edit but left unchanged, and are
@@ -161,6 +162,7 @@ L1:
 		' nothing changes.
 		PeciatkaRS2.FindFirst("DateValue(Time1) = DateValue('" & DateValue(CStr(PecDat)) & "')")
 		If PeciatkaRS2.NoMatch Then
+			PeciatkaRS2.Close()
 			Exit Sub
 		End If
 		PeciatkaRS2.Delete()
@@ -180,7 +182,10 @@ L0:
 		End If
 		' The credit is settings field 26 minus VP22. Example: 8 - 6 credits 2 hours; 8 - 9 is
 		' negative and nothing is added. A result of 0 still writes a zero-hour stamp.
-		If nastrs.Fields(26).Value - VP22 < 0 Then Exit Sub
+		If nastrs.Fields(26).Value - VP22 < 0 Then
+			VP22 = Typik
+			Exit Sub
+		End If
 		Dim DajDen1 As Date
 		Dim PeciatkaRS2, prac As DAO.Recordset
 		
@@ -191,6 +196,7 @@ L0:
 		' Match both the date of PecDat and the exact time from PeciRS field 2.
 		PeciatkaRS2.FindFirst("DateValue(Time1) = DateValue('" & DateValue(CStr(PecDat)) & "')" & " AND TimeValue(Time1) = TimeValue('" & PeciRS.Fields(2).Value & "')")
 		If PeciatkaRS2.NoMatch Then ' pridaj peciatku
+			PeciatkaRS2.Close()
 		Else
 			PeciatkaRS2.Edit()
 			PeciatkaRS2.Fields(2).Value = PecDat
