@@ -15,7 +15,7 @@ Partial Module moddennypraccas
                             "WHERE Persons.PIndex = Peciatky.PIndex" & _
                             IIf(Modulespol.SelDatabase > 1, " AND State = " & (3 - Modulespol.SelDatabase), "") & _
                             " AND DateValue(Time1) = DateValue('" & VB6.Format(time, "d.m.yyyy") & "') " & _
-                            "ORDER BY Name1"
+                            "ORDER BY Name"
         Return sql
     End Function
     Function CreateDovZostSQL() As String
@@ -239,7 +239,7 @@ Partial Module moddennypraccas
         'KONŠTANTY NUTNE PRE tohto PROJEKTU
         Modulespol.typy1(0) = "čerpaní dovolenky "
         Modulespol.typy1(1) = "práceneschopnosti "
-        Modulespol.typy1(3) = "ošetrovaní člena rodiny "
+        Modulespol.typy1(2) = "ošetrovaní člena rodiny "
         Modulespol.typy1(6) = "náhradnom voľne "
         Modulespol.typy1(7) = "neplatenom voľne ospr. "
         Modulespol.typy1(8) = "neplatenom voľne neospr. "
