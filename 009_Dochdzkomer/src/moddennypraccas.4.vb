@@ -45,6 +45,7 @@ Partial Module moddennypraccas
         Exit Sub
 
 ErrorHandler:
+        If Not newtoltrs Is Nothing Then newtoltrs.Close()
     End Sub
 
 End Module
