@@ -172,6 +172,7 @@ Partial Module moddennypraccas
                     rs2.Update()
                     Call posledna_zmena()
                 End If
+                rs2.Close()
             End If
             ' The span lies wholly before t8, so the same full deduction applies, matching the row
             ' that runs from the start to t8.
@@ -199,6 +200,7 @@ Partial Module moddennypraccas
                     rs2.Update()
                     Call posledna_zmena()
                 End If
+                rs2.Close()
             End If
             ' The sub-step remainders of t8 and bezzlomk are summed, floored to whole steps and
             ' given in hours. With a step of 15, 12:10 and 12:40 leave 10 + 10 = 20 minutes, which
@@ -357,6 +359,7 @@ Partial Module moddennypraccas
         Exit Sub
 ' Reached on any runtime error after the handler is set.
 pitie_hen:
+        If Not rs1 Is Nothing Then rs1.Close()
         VP28 = VP19
         rs.Fields(37).Value = odpocitane
         pitie = True
