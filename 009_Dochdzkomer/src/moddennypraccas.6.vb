@@ -13,6 +13,7 @@ Partial Module moddennypraccas
 
         ' sprav gets the last index, Rec - 1, not the count.
         sprav(Rec - 1, Pecs, True, "")
+        rs4 = datadb.OpenRecordset("SELECT * FROM Peciatky")
 
         For i = 0 To Rec - 1
             ' Bit 0 of Type marks a departure, so only arrivals start a pair.
