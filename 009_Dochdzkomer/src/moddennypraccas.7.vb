@@ -185,6 +185,7 @@ Partial Module moddennypraccas
                 Out3.ON_Hours = Out3.ON_Hours + hON
             End If
 
+            rst.Close()
         Next i
         Out3.Sum = Out3.smena1 + Out3.Smena2 + Out3.Smena3 + Sum_VDS
         ' The leftover hours are priced with today's settings, not those of each day, so a plan
@@ -329,7 +330,10 @@ Partial Module moddennypraccas
         rs_p = rs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
         rs.Filter = ""
 
-        If rs_p.EOF Then Return 0
+        If rs_p.EOF Then
+            rs_p.Close()
+            Return 0
+        End If
         ' MoveLast is needed so RecordCount holds the full count; count - 1 is then compared with
         ' AbsolutePosition to find the last record.
         rs_p.MoveLast(0)
@@ -381,6 +385,7 @@ Partial Module moddennypraccas
             Sum = Sum + DateDiff1(DateInterval.Minute, newtime1, newtime2) / 60 + Boli
             rs_p.MoveNext()
         End While
+        rs_p.Close()
         SumSmena2 = Sum
     End Function
 
@@ -444,11 +449,14 @@ Partial Module moddennypraccas
         settrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = " & rs.Fields(9).Value & " ORDER BY Time1,time2")
         Dim rsp1 As DAO.Recordset = datadb.OpenRecordset(CreateDovZostSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
         rsp1.Filter = "PIndex = " & rs.Fields(9).Value
+        Dim rspAll As DAO.Recordset = rsp1
         rsp1 = rsp1.OpenRecordset
 
         ' Remaining leave is the entitlement in field 11 minus leave of type 7 already summed.
         GetDovZost = rs.Fields(11).Value - SumarizeCerp(rsp1, LockOut, 7, 7)
         settrs.Close()
+        rsp1.Close()
+        rspAll.Close()
 
     End Function
 
