@@ -13,8 +13,9 @@ Partial Module modpruzpracden
         Dim SqlDat As String
 
         Dim PecSet As DAO.Recordset
-        ' First pass: each Peciatky row with Type = 2 is closed by the first odd-typed stamp of
-        ' the same person in Pecs. That stamp fills the end time in field 2 and sets field 3 to 1.
+        ' First pass: each Peciatky row with Type = 2 is closed by the first stamp of the same
+        ' person in Pecs when that is odd-typed; an arrival first leaves the row open. That stamp
+        ' fills the end time in field 2 and sets field 3 to 1.
         PecSet = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE Type = 2" & IIf(podmienka = "", "", " AND" & podmienka) & " ORDER BY Time1")
         If Not PecSet.EOF Then PecSet.MoveFirst()
         While uzavri And Not PecSet.EOF
@@ -178,6 +179,8 @@ Partial Module modpruzpracden
                     ' Setting i to Rec ends the For, so each row takes at most one stamp. The
                     ' stamp stays in Pecs and is not marked as used.
                     i = Rec
+                ElseIf Pecs(i).pindex = PecSet.Fields(0).Value Then
+                    i = Rec
                 End If
             Next
             PecSet.MoveNext()
@@ -280,9 +283,8 @@ Partial Module modpruzpracden
                                 If VP31 Then VP23 = VP23 - VP31
                                 If VP23 <= 0 Then VP23 = 0
                                 If s.Fields(5).Value = False And s.Fields(46).Value = False Then
-                                    ' Here VP22 becomes the capped time plus Spocitaj3 for that
-                                    ' day and person.
-                                    VP22 = VP23 + Spocitaj3(DateValue(PecSet.Fields(1).Value), PecSet.Fields(0).Value)
+                                    ' Here VP22 becomes the capped time plus the top-up in wa.
+                                    VP22 = VP23 + wa
                                     VP19 = 0
                                     VP31 = 0
                                 End If
