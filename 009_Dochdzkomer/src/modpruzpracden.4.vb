@@ -170,11 +170,14 @@ Partial Module modpruzpracden
         Dim mdovrs As DAO.Recordset = datadb.OpenRecordset(moddennypraccas.CreateDovZostSQL(), DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
         mdovrs.Filter = "PIndex = " & rs.Fields(9).Value
+        Dim mdovbase As DAO.Recordset = mdovrs
         ' A DAO Filter applies only to a recordset opened from the filtered one.
         mdovrs = mdovrs.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ' Remaining holiday is column 11 minus the type 7 hours (column 21).
         GetDovZost = rs.Fields(11).Value - SumarizeCerp(mdovrs, 7)
 
+        mdovrs.Close()
+        mdovbase.Close()
         settrs.Close()
     End Function
 
