@@ -20,7 +20,7 @@ Partial Module modpruzpracden
         ' so the routine adds a new entry instead of failing.
         On Error GoTo chyba1
         PecRS2 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND Type = 5 ORDER BY Time1")
-        PecRS2.FindLast("DateValue(Time2) = DateValue('" & DateValue(CStr(DajDen3)) & "')" & IIf(nastrs.Fields(47).Value, " and (timeValue(Time1) = timevalue('" & TimeValue(CStr(DajDen3)) & "')", ""))
+        PecRS2.FindLast("DateValue(Time2) = DateValue('" & DateValue(CStr(DajDen3)) & "')" & IIf(nastrs.Fields(47).Value, " and (timeValue(Time1) = timevalue('" & TimeValue(CStr(DajDen3)) & "'))", ""))
         If PecRS2.NoMatch Then GoTo chyba1
 
         PecRS2.Edit()
@@ -75,6 +75,7 @@ Partial Module modpruzpracden
         GoTo zrus
 
 chyba1:
+        If PecRS2 IsNot Nothing Then PecRS2.Close()
         PecRS2 = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         PecRS2.AddNew()
         PecRS2.Fields(0).Value = PeciRS.Fields(0).Value
@@ -167,7 +168,10 @@ zrus:
         On Error GoTo chyba2
         PecRS2 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND Type = 5 ORDER BY Time1")
         PecRS2.FindFirst("DateValue(Time1) = DateValue('" & DateValue(CStr(PecDat)) & "')")
-        If PecRS2.NoMatch Then GoTo chyba2
+        If PecRS2.NoMatch Then
+            PecRS2.Close()
+            GoTo chyba2
+        End If
         PecRS2.Delete()
         PecRS2.Close()
 chyba2:
@@ -191,14 +195,17 @@ chyba2:
         If nastrs.Fields(47).Value Then VP22 = VP22 + Spocitaj2(DateValue(CStr(PecDat)), PeciRS.Fields(0).Value)
         ' The stored value is field 26 minus VP22. For example, 8 - 6 = 2 hours. If VP22 is 9, the
         ' result is negative and nothing is written. A result of 0 is still written.
-        If (nastrs.Fields(26).Value - VP22) < 0 Then Exit Sub
+        If (nastrs.Fields(26).Value - VP22) < 0 Then
+            VP22 = DochType
+            Exit Sub
+        End If
 
         ' The new entry's Time1 is the stamp time plus one minute, so 07:00 becomes 07:01.
         pom2 = DateAdd(DateInterval.Minute, 1, PeciRS.Fields(1).Value)
         On Error GoTo chyba2
         PecRS2 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND Type = 5 ORDER BY Time1")
 
-        PecRS2.FindFirst("DateValue(Time1) = DateValue('" & DateValue(CStr(PecDat)) & "')" & "TimeValue(Time1) = TimeValue( " & PeciRS.Fields(2).Value & ")")
+        PecRS2.FindFirst("DateValue(Time1) = DateValue('" & DateValue(CStr(PecDat)) & "')" & " AND TimeValue(Time1) = TimeValue('" & PeciRS.Fields(2).Value & "')")
 
         If PecRS2.NoMatch Then GoTo chyba2
 
@@ -225,6 +232,7 @@ chyba2:
         GoTo zrus
 
 chyba2:
+        If PecRS2 IsNot Nothing Then PecRS2.Close()
         PecRS2 = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         PecRS2.AddNew()
         PecRS2.Fields(0).Value = PeciRS.Fields(0).Value
