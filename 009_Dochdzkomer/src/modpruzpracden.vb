@@ -132,8 +132,8 @@ error_:
         posledna_zmena()
         rs.Requery()
 
-        rs.Close()
 error_:
+        If Not rs Is Nothing Then rs.Close()
     End Sub
 
     Private Sub DelToltPec3(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean, ByRef Datum As Date, ByRef interval1 As String)
@@ -162,7 +162,7 @@ error_:
             Else : Exit Do
             End If
         Loop
-        If rs.BOF = True Then rs.MoveFirst()
+        If rs.BOF = True And rs.EOF = False Then rs.MoveFirst()
         Do Until rs.EOF
             If rs.Fields(4).Value = 11 Then
                 znizit = znizit + rs.Fields(18).Value
