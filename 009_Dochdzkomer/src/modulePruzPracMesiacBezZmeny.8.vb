@@ -82,6 +82,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
 ' column for its attendance type gets VP33.
 setpomoc:
 
+        If Not rs Is Nothing Then rs.Close()
         rs = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
 
         rs.AddNew()
@@ -148,7 +149,7 @@ setpomoc:
             ' Unlike the edit path, a new type 11 stamp sets only column 18 and also copies the
             ' hours into VP31.
             Case 11
-                If rs.Fields(2).Value Then
+                If Not IsDBNull(rs.Fields(2).Value) Then
                     rs.Fields(18).Value = VP33
                     VP31 = VP33
                 End If
@@ -184,7 +185,9 @@ chybapeciatka:
 
         Rs.Delete()
         Rs.Close()
+        Rs = Nothing
 setpomoc:
+        If Not Rs Is Nothing Then Rs.Close()
 
     End Sub
     ''' <summary>
@@ -246,6 +249,7 @@ setpomoc:
         GoTo chybapeciatka
 setpomoc:
 
+        If Not ppeci Is Nothing Then ppeci.Close()
         ppeci = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
 
         ppeci.AddNew()
