@@ -201,7 +201,7 @@ Partial Module module_denny_prac_cas_nova
                     ' spinde was set from cislo_posledn right after the same record was written at
                     ' its own pass. That pass always comes earlier because predposl_praca <
                     ' pocet_zaznamov.
-                    zapis_do_databazy(zaznamy(predposl_praca).zapis_prichod, zaznamy(predposl_praca).zapis_odchod, IIf(zaznamy(predposl_praca).co = 2, 2, 1), zaznamy(predposl_praca).typ_odchodu, zaznamy(predposl_praca).typ_odchodu1, zaznamy(predposl_praca).smena + 1, oindex, zaznamy(ii).vp100, spinde, zaznamy(ii).zakazka)
+                    zapis_do_databazy(zaznamy(predposl_praca).zapis_prichod, zaznamy(predposl_praca).zapis_odchod, IIf(zaznamy(predposl_praca).co = 2, 2, 1), zaznamy(predposl_praca).typ_odchodu, zaznamy(predposl_praca).typ_odchodu1, zaznamy(predposl_praca).smena + 1, oindex, zaznamy(predposl_praca).vp100, spinde, zaznamy(predposl_praca).zakazka)
                     vynuluj()
                 End If
             End If
@@ -304,8 +304,8 @@ Partial Module module_denny_prac_cas_nova
                             'ak je na pohotovosti a zacina po zaciatku vynutena prest a koniec po zaciatku prestavky posunutej prac doby musi 
                             'rozdielit prestavku v tajme prest posunutej prac doby 
                             If zaznamy(ii).odchod < zaciatok_prestavky_posunutej_prac_doby Then
-                                If zaznamy(ii + 1).prichod < zaciatok_prestavky_posunutej_prac_doby Then
-                                    zaciatok_vynuteny = zaznamy(ii + 1).prichod
+                                If IIf(ii = pocet_zaznamov, t2, zaznamy(ii + 1).prichod) < zaciatok_prestavky_posunutej_prac_doby Then
+                                    zaciatok_vynuteny = IIf(ii = pocet_zaznamov, t2, zaznamy(ii + 1).prichod)
                                     pred = vypocitaj_medzeru(DateValue(zaznamy(ii).prichod), IIf(ii = pocet_zaznamov, t2, zaznamy(ii + 1).prichod), zaznamy(ii).odchod, zaznamy(0).smena, nastrs)
                                 Else
                                     zaciatok_vynuteny = zaciatok_prestavky_posunutej_prac_doby
@@ -354,17 +354,17 @@ Partial Module module_denny_prac_cas_nova
                                 If pred > 0 Then 'VOL vypocet
                                     If nastrs.Fields(24).Value = 0 Then
                                         VP16 = pred
-                                        zapis_do_databazy(zaciatok_vynuteny, zaznamy(ii + 1).prichod, 3, zaznamy(ii).typ_odchodu, zaznamy(ii).typ_odchodu1, 9, oindex)
+                                        zapis_do_databazy(zaciatok_vynuteny, IIf(ii = pocet_zaznamov, t2, zaznamy(ii + 1).prichod), 3, zaznamy(ii).typ_odchodu, zaznamy(ii).typ_odchodu1, 9, oindex)
                                         VP16 = 0
                                     End If
                                     If nastrs.Fields(24).Value = 1 Then
                                         VP17 = pred
-                                        zapis_do_databazy(zaciatok_vynuteny, zaznamy(ii + 1).prichod, 3, zaznamy(ii).typ_odchodu, zaznamy(ii).typ_odchodu1, 10, oindex)
+                                        zapis_do_databazy(zaciatok_vynuteny, IIf(ii = pocet_zaznamov, t2, zaznamy(ii + 1).prichod), 3, zaznamy(ii).typ_odchodu, zaznamy(ii).typ_odchodu1, 10, oindex)
                                         VP17 = 0
                                     End If
                                     If nastrs.Fields(24).Value = 2 Then
                                         VP15 = pred
-                                        zapis_do_databazy(zaciatok_vynuteny, zaznamy(ii + 1).prichod, 3, zaznamy(ii).typ_odchodu, zaznamy(ii).typ_odchodu1, 8, oindex)
+                                        zapis_do_databazy(zaciatok_vynuteny, IIf(ii = pocet_zaznamov, t2, zaznamy(ii + 1).prichod), 3, zaznamy(ii).typ_odchodu, zaznamy(ii).typ_odchodu1, 8, oindex)
                                         VP15 = 0
                                     End If
                                     VP34 = 1
@@ -561,7 +561,7 @@ Partial Module module_denny_prac_cas_nova
                                 If pred >= doplnit_dovolenku And pred > 0 Then pred = pred - doplnit_dovolenku : doplnit_dovolenku = 0 Else doplnit_dovolenku = doplnit_dovolenku - pred : pred = 0
                             End If
                             vp56 = pred
-                            If pred > 0 Then zapis_do_databazy(zaznamy(ii).odchod, IIf(ii = pocet_zaznamov, t2, zaznamy(ii + 1).prichod), 3, zaznamy(ii).typ_odchodu, zaznamy(ii).typ_odchodu1, 52, oindex)
+                            If pred > 0 Then zapis_do_databazy(zaznamy(ii).odchod, IIf(ii = pocet_zaznamov, planovany_odchod_z_pohotovosti, zaznamy(ii + 1).prichod), 3, zaznamy(ii).typ_odchodu, zaznamy(ii).typ_odchodu1, 52, oindex)
                             vp56 = 0
                         Case 27 'vyrovnanie dochadzky vyrovnavka
                             ' vypocitaj_medzeru is called twice here. posledny_koniec is saved
