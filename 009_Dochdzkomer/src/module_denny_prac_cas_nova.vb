@@ -83,7 +83,7 @@ Partial Module module_denny_prac_cas_nova
 
         ' In this branch stamps dated the following day are loaded too, so a shift running past
         ' midnight can be attached to Datum.
-        If zmRS(47).value = False Or zmRS(47).value = False And zmRS(28).value = False And zmRS(66).value = False And zmRS(48).value = True Then
+        If zmRS(47).value = False Or zmRS(47).value = True And zmRS(28).value = False And zmRS(66).value = False And zmRS(48).value = True Then
             pomrs = datadb.OpenRecordset("SELECT time1,time2,odchod,smena,type,date,Dodvodprer,Zaknaz  from peciatky where smena>0 and type<3 and pindex=" & pindex & _
                                          " and (datevalue(date) =datevalue('" & DateValue(Datum) & "') or (datevalue(date) =datevalue('" & DateValue(DateAdd(DateInterval.Day, 1, Datum)) & "')))  order by time1")
             onehe = True
@@ -98,6 +98,8 @@ Partial Module module_denny_prac_cas_nova
             zaznamy(l).co = 0
             p = 0
             volny = p
+            pomrs.Close()
+            zmRS.Close()
             Exit Sub
         End If
 
