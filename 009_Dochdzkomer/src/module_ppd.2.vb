@@ -250,6 +250,7 @@ Partial Module module_ppd
                         ' hours count into odprac, hodiny_prac and hodiny_spolu alike.
                         If vyr_sviatok_sob_ned <= a Then
                             a = vyr_sviatok_sob_ned
+                            vyr_sviatok_sob_ned = 0
                         Else
                             vyr_sviatok_sob_ned = vyr_sviatok_sob_ned - a
                         End If
@@ -680,9 +681,8 @@ Partial Module module_ppd
                                 VP15 = a
                                 typ_pr = 8
                             End If
-                            ' This segment runs from the last departure to the first arrival of
-                            ' the day.
-                            If a <> 0 Then zapis_do_databazy(zaznamy(c).odchod, zaznamy(0).prichod, 3, zaznamy(c).typ_odchodu, zaznamy(c).typ_odchodu1, typ_pr, oindex, "")
+                            ' This segment runs from the last departure to the end of the shift.
+                            If a <> 0 Then zapis_do_databazy(zaznamy(c).odchod, DateValue(zaznamy(0).prichod) & " " & nastrs.Fields(11 + zaznamy(0).smena).Value, 3, zaznamy(c).typ_odchodu, zaznamy(c).typ_odchodu1, typ_pr, oindex, "")
                             If nastrs.Fields(24).Value = 0 Then
                                 VP16 = 0
                             End If
