@@ -275,7 +275,7 @@ preskok:
                 Next
                 i = i - 1
                 pocetzaznamyp = pocetzaznamyp - 1
-            ElseIf (DateDiff1(DateInterval.Hour, zaznamyP(i).prichod, zaznamy(i).odchod) > IIf(IsDBNull(nastrs.Fields(59).Value), 0, nastrs.Fields(59).Value)) Then
+            ElseIf (DateDiff1(DateInterval.Hour, zaznamyP(i).prichod, zaznamyP(i).odchod) > IIf(IsDBNull(nastrs.Fields(59).Value), 0, nastrs.Fields(59).Value)) Then
 
                 dat2 = zaznamyP(i).odchod
                 i45 = 60 * (IIf(IsDBNull(nastrs.Fields(59).Value), 0, nastrs.Fields(59).Value) - IIf(IsDBNull(nastrs.Fields(60).Value), 0, nastrs.Fields(60).Value))
@@ -381,7 +381,7 @@ preskok:
         vp47 = New Decimal
 
         dat1 = DateValue(zaznamy(0).prichod)
-        dat2 = DateValue(zaznamy(pocet_zaznamov).odchod)
+        dat2 = DateValue(zaznamy(x).odchod)
 
         ' With Fields(73) off, holiday, Saturday and Sunday premiums take the day's regular and
         ' overtime totals whole, by the date of the first arrival. With it on, each calendar day
@@ -416,7 +416,7 @@ preskok:
             ' still meets early-morning work. A window whose end time is earlier than its start
             ' ends next day, e.g. 22:00 to 6:00.
             dat1 = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            dat2 = DateValue(zaznamy(pocet_zaznamov).odchod)
+            dat2 = DateValue(zaznamy(x).odchod)
 
             While dat1 <= dat2
                 Dim tpr As Date
@@ -432,7 +432,7 @@ preskok:
             End While
 
             dat1 = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            dat2 = DateValue(zaznamy(pocet_zaznamov).odchod)
+            dat2 = DateValue(zaznamy(x).odchod)
 
             While dat1 <= dat2
                 Dim tpr As Date
@@ -454,7 +454,7 @@ preskok:
             If VP28 > 0 Then
                 VP28 = 0
                 dat1 = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-                dat2 = DateValue(zaznamy(pocet_zaznamov).odchod)
+                dat2 = DateValue(zaznamy(x).odchod)
 
                 While dat1 <= dat2
                     VP28 = VP28 + vypocet_prip2(DateValue(dat1) & " 00:00", DateValue(DateAdd(DateInterval.Day, 1, dat1)) & " 00:00", nastrs)
