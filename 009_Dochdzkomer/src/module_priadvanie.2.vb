@@ -189,6 +189,7 @@ kontrola1:
         kontrolujdochzaznamsys(zaloha_db1)
         zaloha2 = zaloha_db1.OpenRecordset("SELECT * FROM zaloha1")
 end_if2:
+        On Error GoTo 0
         poradie = 1
         ' The next sequence number is the poradie of the last row in recordset order plus one, or
         ' 1 for an empty table. Each of the three tables keeps its own counter.
@@ -375,8 +376,8 @@ skonci:
                         zaloha.Update()
                         zaloha.MoveNext()
                     Loop
-                    zaloha.Close()
                 End If
+                zaloha.Close()
             Else
                 zaloha.Close()
             End If
