@@ -12,7 +12,7 @@ Partial Module module_priadvanie
         'ak nema zaznam tak funkcia konci
         rsp.FindFirst("DateValue(Time1) <= DateValue('" & CDate(DateAdd(Microsoft.VisualBasic.DateInterval.Day, 2, do1)) & "')")
         ' Ends when no settings row starts before two days after the end of the range.
-        If rsp.NoMatch Then Exit Sub 'v rozsahu od_do sa nenašli žiaden zaznam tabulky nastavenia
+        If rsp.NoMatch Then rsp.Close() : Exit Sub 'v rozsahu od_do sa nenašli žiaden zaznam tabulky nastavenia
         rsp.MoveFirst()
         ' Uses the latest settings row effective on or before the start date. The ordering is by
         ' Time1, then time2.
@@ -30,7 +30,7 @@ Partial Module module_priadvanie
         If rsps.EOF Then
             novasm = 1
             ' With no stamps at all, nothing is generated.
-            novystav = 10 : Exit Sub
+            novystav = 10 : rsps.Close() : rsp.Close() : Exit Sub
         End If
         rsps.MoveLast(0)
         ' If the last stamp falls on or after the start date, filling starts the day after it.
@@ -316,6 +316,7 @@ kekra:
                         If rsp.Fields(81).Value Then
                             If sm3 > rsp.Fields(80).Value Then stav = 47 : vp53 = 0 : vp54 = an
                             zapis_do_databazy(DateValue(CStr(od)) & " " & rsp.Fields(8).Value, DateValue(CStr(od)) & " " & rsp.Fields(11).Value, 3, 1, smen_od, stav, oindex)
+                            If stav = 46 Then sm3 = sm3 + 1
                         Else
                             afterh = an
                             ' A null limit counts as 0, so every hour of the day goes to 47.
@@ -330,7 +331,7 @@ kekra:
                             If vp53 > 0 Then
                                 zapis_do_databazy(DateValue(CStr(od)) & " " & rsp.Fields(8).Value, DateValue(CStr(od)) & " " & rsp.Fields(11).Value, 3, 1, smen_od, stav, oindex)
                             End If
-                            vp53 = 0 : vp54 = afterh
+                            sm3 = sm3 + vp53 : vp53 = 0 : vp54 = afterh
                             If vp54 > 0 Then
                                 stav = 47 : zapis_do_databazy(DateValue(CStr(od)) & " " & rsp.Fields(8).Value, DateValue(CStr(od)) & " " & rsp.Fields(11).Value, 3, 1, smen_od, stav, oindex)
                             End If
