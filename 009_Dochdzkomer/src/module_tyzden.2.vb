@@ -42,7 +42,7 @@ Partial Module module_tyzden
 
 		'NEZACINAJUCI ZAZNAM ALEBO OBED,SKOLENIE -> vrati sa (bez vstavania)
 		If CBool(pridaj_k_priplatkom = 0) Or nrset.EOF Then
-			Exit Sub
+			GoTo vystup
 		End If
 
 		'BEZ VYSTAVANIA
@@ -309,7 +309,7 @@ vproce:
                                 oindex = 47
                                 Call zapis_do_databazy(odchadzka_porusena, zaznamy(0).prichod, 3, zaznamy(ii).typ_odchodu, stvrtok, oindex, module_denny_prac_cas_nova.oindex, Nothing)
                             End If
-                            vp54 = CDec(pridaj_k_priplatkom)
+                            vp54 = Decimal.Zero
                         End If
                     Case 5
 
@@ -473,6 +473,8 @@ vproce:
 				Case 21
 					VP16 = pridaj_k_priplatkom
 					oindex = 9
+				Case 23, 25
+					oindex = pom_typ
 				Case Else
 
                     ' Field 24 picks the default code for types not listed. A value outside 0 to 2
@@ -628,7 +630,7 @@ vproce:
 					vp51 = Decimal.Zero
 					vp52 = Decimal.Zero
 				Case 15
-					vp52 = Decimal.Zero
+					vp54 = Decimal.Zero
 					vp53 = Decimal.Zero
 				Case 17
 					vp50 = Decimal.Zero
