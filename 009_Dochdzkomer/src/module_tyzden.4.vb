@@ -51,7 +51,7 @@ Partial Module module_tyzden
                 zaznamy1(ii + 1).prichod = cpp
                 zaznamy1(ii + 1).odchod = pom_odchod
                 pocet_zaznamov = pocet_zaznamov + 1
-            ElseIf zaznamy1(ii).prichod >= cpp And cpp >= zaznamy1(ii).odchod Then
+            ElseIf zaznamy1(ii).prichod >= cpr And cpp >= zaznamy1(ii).odchod Then
                 ' Drops entry ii by shifting the rest down. ii steps back so the entry moved into
                 ' it is checked too.
                 For tt = ii To pocet_zaznamov - 1
@@ -193,7 +193,7 @@ Partial Module module_tyzden
             pom = 0
         End If
         cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-        cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+        cpr = DateValue(zaznamy(pocet_zal).odchod)
         ' Only the first type 10 entry is extended, by the break hours in minutes: 0.5 hours adds
         ' 30 minutes.
         For ii = 0 To pocetzaznamyp
@@ -270,7 +270,7 @@ Partial Module module_tyzden
         vp47 = 0
 
         cpp = DateValue(zaznamy(0).prichod)
-        cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+        cpr = DateValue(zaznamy(pocet_zal).odchod)
 
         If Not nastrs.Fields(73).Value Then
 
@@ -304,7 +304,7 @@ Partial Module module_tyzden
             ' and runs into the first day is counted. A window ending before it starts ends on the
             ' next day.
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
             Do Until cpp > cpr
                 pomh = vp43
                 pom2 = DateValue(cpp) & " " & nastrs.Fields(22).Value
@@ -318,7 +318,7 @@ Partial Module module_tyzden
             Loop
 
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
             Do Until cpp > cpr
                 pomh = vp42
                 pom2 = DateValue(cpp) & " " & nastrs.Fields(42).Value
@@ -339,7 +339,7 @@ Partial Module module_tyzden
             If Modulespol.VP28 > 0 Then
                 Modulespol.VP28 = 0
                 cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-                cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+                cpr = DateValue(zaznamy(pocet_zal).odchod)
                 Do Until cpp > cpr
                     pomh = Modulespol.VP28
                     pom2 = DateValue(cpp) & " 00:00"
@@ -355,7 +355,7 @@ Partial Module module_tyzden
         Else
             'dni z priplatkami
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
 
             Do Until cpp > cpr
                 iop = Modulespol.VP26
@@ -365,7 +365,7 @@ Partial Module module_tyzden
                 cpp = DateAdd(DateInterval.Day, 1, cpp)
             Loop
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
             Do Until cpp > cpr
                 iop = Modulespol.VP27
                 io28 = DateValue(cpp) & " " & nastrs.Fields(22).Value
@@ -374,7 +374,7 @@ Partial Module module_tyzden
                 cpp = DateAdd(DateInterval.Day, 1, cpp)
             Loop
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
 
             ' Each holiday in the range counts as a whole calendar day: into VP38 and vp47 on a
             ' ddpp day, and into VP31 and vp46 otherwise.
@@ -406,7 +406,7 @@ Partial Module module_tyzden
 
 
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
 
             Do Until cpp > cpr
                 If Weekday(Date.FromOADate(cpp.ToOADate - 1), Microsoft.VisualBasic.FirstDayOfWeek.Sunday) = 6 Then 'sobota
@@ -424,7 +424,7 @@ Partial Module module_tyzden
                 cpp = DateAdd(DateInterval.Day, 1, cpp)
             Loop
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
             Do Until cpp > cpr
                 If Weekday(Date.FromOADate(cpp.ToOADate - 1), Microsoft.VisualBasic.FirstDayOfWeek.Sunday) = 7 Then 'nedele
                     pomh = vp45
@@ -443,7 +443,7 @@ Partial Module module_tyzden
             Loop
 
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
             Do Until cpp > cpr
                 pomh = vp43
                 pom2 = DateValue(cpp) & " " & nastrs.Fields(22).Value
@@ -454,7 +454,7 @@ Partial Module module_tyzden
             Loop
 
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
             Do Until cpp > cpr
                 pomh = vp42
                 pom2 = DateValue(cpp) & " " & nastrs.Fields(42).Value
@@ -466,7 +466,7 @@ Partial Module module_tyzden
             Modulespol.VP28 = 0
 
             cpp = DateAdd(DateInterval.Day, -1, DateValue(zaznamy(0).prichod))
-            cpr = DateValue(zaznamy(pocet_zaznamov).odchod)
+            cpr = DateValue(zaznamy(pocet_zal).odchod)
             Do Until cpp > cpr
 
 
