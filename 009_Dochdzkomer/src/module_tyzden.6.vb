@@ -269,8 +269,8 @@ Partial Module module_tyzden
                         End If
 
                         If zaznamy(e).odchod < datum0 Then
-                            If zaznamy(e + 1).prichod < datum0 Then
-                                m2 = zaznamy(e + 1).prichod
+                            If IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod) < datum0 Then
+                                m2 = IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod)
                                 hod = vypocitaj_medzeru(DateValue(zaznamy(e).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
 
                             Else
@@ -359,21 +359,21 @@ Partial Module module_tyzden
 
                                 If nastrs.Fields(24).Value = 0 Then
                                     VP16 = hod
-                                    zapis_do_databazy(m2, zaznamy(e + 1).prichod, 3, zaznamy(e).typ_odchodu, zaznamy(e).typ_odchodu1, 9, oindex)
+                                    zapis_do_databazy(m2, IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), 3, zaznamy(e).typ_odchodu, zaznamy(e).typ_odchodu1, 9, oindex)
                                     VP16 = 0
 
                                 End If
 
                                 If nastrs.Fields(24).Value = 1 Then
                                     VP17 = hod
-                                    zapis_do_databazy(m2, zaznamy(e + 1).prichod, 3, zaznamy(e).typ_odchodu, zaznamy(e).typ_odchodu1, 10, oindex)
+                                    zapis_do_databazy(m2, IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), 3, zaznamy(e).typ_odchodu, zaznamy(e).typ_odchodu1, 10, oindex)
                                     VP17 = 0
 
                                 End If
 
                                 If nastrs.Fields(24).Value = 2 Then
                                     VP15 = hod
-                                    zapis_do_databazy(m2, zaznamy(e + 1).prichod, 3, zaznamy(e).typ_odchodu, zaznamy(e).typ_odchodu1, 8, oindex)
+                                    zapis_do_databazy(m2, IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), 3, zaznamy(e).typ_odchodu, zaznamy(e).typ_odchodu1, 8, oindex)
                                     VP15 = 0
 
                                 End If
@@ -445,6 +445,8 @@ Partial Module module_tyzden
 
                     Case 5
 
+                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
+
                         If hod >= kolko_odcitat Then
                             hod = hod - kolko_odcitat
                             kolko_odcitat = 0
@@ -452,8 +454,6 @@ Partial Module module_tyzden
                             kolko_odcitat = kolko_odcitat - hod
                             hod = 0
                         End If
-
-                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
 
                         If hod >= doplnit_dovolenku And hod > 0 Then
                             hod = hod - doplnit_dovolenku
@@ -475,6 +475,8 @@ Partial Module module_tyzden
 
                     Case 3
 
+                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
+
                         If hod >= kolko_odcitat Then
                             hod = hod - kolko_odcitat
                             kolko_odcitat = 0
@@ -482,8 +484,6 @@ Partial Module module_tyzden
                             kolko_odcitat = kolko_odcitat - hod
                             hod = 0
                         End If
-
-                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
 
                         If hod >= doplnit_dovolenku And hod > 0 Then
                             hod = hod - doplnit_dovolenku
@@ -557,6 +557,8 @@ Partial Module module_tyzden
 
                     Case 13
 
+                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
+
                         If hod >= kolko_odcitat Then
                             hod = hod - kolko_odcitat
                             kolko_odcitat = 0
@@ -564,8 +566,6 @@ Partial Module module_tyzden
                             kolko_odcitat = kolko_odcitat - hod
                             hod = 0
                         End If
-
-                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
 
                         If hod >= doplnit_dovolenku And hod > 0 Then
                             hod = hod - doplnit_dovolenku
@@ -628,6 +628,7 @@ Partial Module module_tyzden
 
                     'ZPD
                     Case 15
+                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
                         If hod >= kolko_odcitat Then
                             hod = hod - kolko_odcitat
                             kolko_odcitat = 0
@@ -635,7 +636,6 @@ Partial Module module_tyzden
                             kolko_odcitat = kolko_odcitat - hod
                             hod = 0
                         End If
-                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
                         If hod >= doplnit_dovolenku And hod > 0 Then
                             hod = hod - doplnit_dovolenku
                             doplnit_dovolenku = 0
@@ -677,6 +677,8 @@ Partial Module module_tyzden
 
                     Case 17
 
+                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
+
                         If hod >= kolko_odcitat Then
                             hod = hod - kolko_odcitat
                             kolko_odcitat = 0
@@ -684,8 +686,6 @@ Partial Module module_tyzden
                             kolko_odcitat = kolko_odcitat - hod
                             hod = 0
                         End If
-
-                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
 
                         If hod >= doplnit_dovolenku And hod > 0 Then
                             hod = hod - doplnit_dovolenku
@@ -705,6 +705,8 @@ Partial Module module_tyzden
 
                     Case 19
 
+                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
+
                         If hod >= kolko_odcitat Then
                             hod = hod - kolko_odcitat
                             kolko_odcitat = 0
@@ -712,8 +714,6 @@ Partial Module module_tyzden
                             kolko_odcitat = kolko_odcitat - hod
                             hod = 0
                         End If
-
-                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
 
                         If hod >= doplnit_dovolenku And hod > 0 Then
                             hod = hod - doplnit_dovolenku
@@ -734,6 +734,8 @@ Partial Module module_tyzden
 
                     Case 21
 
+                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
+
                         If hod >= kolko_odcitat Then
                             hod = hod - kolko_odcitat
                             kolko_odcitat = 0
@@ -741,8 +743,6 @@ Partial Module module_tyzden
                             kolko_odcitat = kolko_odcitat - hod
                             hod = 0
                         End If
-
-                        hod = vypocitaj_medzeru(DateValue(zaznamy(0).prichod), IIf(e = pocet_zaznamov, hpk, zaznamy(e + 1).prichod), zaznamy(e).odchod, zaznamy(0).smena, nastrs)
 
                         If hod >= doplnit_dovolenku And hod > 0 Then
                             hod = hod - doplnit_dovolenku
@@ -949,6 +949,8 @@ Partial Module module_tyzden
                 VP11 = nastrs.Fields(2).Value - hod
 
                 zapis_do_databazy(zaznamy(e).odchod, IIf(e = pocet_zaznamov, DateValue(zaznamy(0).prichod) & " " & nastrs.Fields(97 + Weekday(Date.FromOADate(zaznamy(0).prichod.ToOADate - 1), FirstDayOfWeek.Sunday)).Value, zaznamy(e + 1).prichod), 4, 4, 0, 4, oindex)
+
+                VP11 = 0
 
             End If
 
