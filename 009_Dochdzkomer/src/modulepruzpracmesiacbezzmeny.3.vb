@@ -355,21 +355,24 @@ Partial Module Modulepruzpracmesiacbezzmeny
                         If rs3.Fields(47).Value = True AndAlso rs3.Fields(28).Value = False Then
                             GoTo A
                         End If
-                        ' From here any runtime error jumps to A, after the new record is already
-                        ' saved. The handler stays in effect for the rest of the procedure, so a
-                        ' later error inside either loop also lands at A.
-                        On Error GoTo A
+                        ' The new record is already saved here. Both recordsets below are closed
+                        ' even when the refresh raises an error, and the error is passed on.
                         ' dátumy peciatok musia byt rovnaké(zamestnanec, dátum)
                         rsvstup = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & Pecs(j).pindex & " AND DateValue(Date) > DateValue('" & DateValue(Pecs(j).time) & "') AND HodinyvRSmene = 0 ORDER BY Date")
-                        rsv = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & Pecs(j).pindex & " AND DateValue(Date) = DateValue('" & DateValue(Pecs(j).time) & "') ORDER BY Date")
-
-                        If (rsvstup.EOF <> True) Then rsvstup.MoveFirst()
-                        While rsvstup.EOF <> True
-                            Call EditToltPec(CDate(rsvstup.Fields(6).Value), rsvstup.Fields(0).Value, rsv, rs3) 'v rsv vystupny zaznam
-                            rsvstup.MoveNext()
-                        End While
-                        rsv.Close()
-                        rsvstup.Close()
+                        Try
+                            rsv = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & Pecs(j).pindex & " AND DateValue(Date) = DateValue('" & DateValue(Pecs(j).time) & "') ORDER BY Date")
+                            Try
+                                If (rsvstup.EOF <> True) Then rsvstup.MoveFirst()
+                                While rsvstup.EOF <> True
+                                    Call EditToltPec(CDate(rsvstup.Fields(6).Value), rsvstup.Fields(0).Value, rsv, rs3) 'v rsv vystupny zaznam
+                                    rsvstup.MoveNext()
+                                End While
+                            Finally
+                                rsv.Close()
+                            End Try
+                        Finally
+                            rsvstup.Close()
+                        End Try
 A:
                         ' Requery reloads Peciatky after the writes made here and through the
                         ' other routines, and puts rs on its first row.
