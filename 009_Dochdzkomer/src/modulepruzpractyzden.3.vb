@@ -334,22 +334,26 @@ Partial Module Modulepruzpractyzden
                         ' field 28 off.
                         If DatasetNast.Fields(47).Value = True AndAlso DatasetNast.Fields(28).Value = False Then
                         Else
-                            ' An error while recalculating the later days jumps to L0, skipping
-                            ' the remaining days and both Close calls. The handler stays armed for
-                            ' the rest of the procedure.
-                            On Error GoTo L0
+                            ' An error while recalculating the later days is passed on to the
+                            ' caller, and both recordsets are closed either way.
                             ' Only later days of this person with HodinyvRSmene = 0 are
                             ' recalculated, in date order, against the rows of the current day.
                             DatasetPec = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & Pecs(i).pindex & " AND DateValue(Date) > DateValue('" & DateValue(Pecs(i).time) & "') AND HodinyvRSmene = 0 ORDER BY Date")
-                            DatasetDen = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & Pecs(i).pindex & " AND DateValue(Date) = DateValue('" & DateValue(Pecs(i).time) & "') ORDER BY Date")
-                            ' MoveFirst on an empty recordset raises an error, hence the EOF test.
-                            If DatasetPec.EOF = False Then DatasetPec.MoveFirst()
-                            Do While DatasetPec.EOF = False
-                                EditToltPec(DatasetPec.Fields(6).Value, DatasetPec.Fields(0).Value, DatasetDen, DatasetNast)
-                                DatasetPec.MoveNext()
-                            Loop
-                            DatasetDen.Close()
-                            DatasetPec.Close()
+                            Try
+                                DatasetDen = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & Pecs(i).pindex & " AND DateValue(Date) = DateValue('" & DateValue(Pecs(i).time) & "') ORDER BY Date")
+                                Try
+                                    ' MoveFirst on an empty recordset raises an error, hence the EOF test.
+                                    If DatasetPec.EOF = False Then DatasetPec.MoveFirst()
+                                    Do While DatasetPec.EOF = False
+                                        EditToltPec(DatasetPec.Fields(6).Value, DatasetPec.Fields(0).Value, DatasetDen, DatasetNast)
+                                        DatasetPec.MoveNext()
+                                    Loop
+                                Finally
+                                    DatasetDen.Close()
+                                End Try
+                            Finally
+                                DatasetPec.Close()
+                            End Try
                         End If
 L0:
                         ' Requery brings in the row just added and anything the called routines
