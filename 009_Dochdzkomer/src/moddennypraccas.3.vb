@@ -259,9 +259,9 @@ Partial Module moddennypraccas
             r2 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 and type=4 AND timevalue(time1)<>'0:00:00' and timevalue(date)='0:00:00' ORDER BY Date")
 
         End If
-        ' Only the first matching record (earliest Date) is deleted. With no match, Delete raises
-        ' an error that goes to DelToltPec_Err.
-        r2.Delete()
+        ' Only the first matching record (earliest Date) is deleted. With no match, nothing is
+        ' deleted.
+        If Not r2.EOF Then r2.Delete()
         r2.Close()
 ' Normal completion falls through here with Err.Number 0. Errors jump to DelToltPec_Err instead,
 ' because the later On Error replaced the first.
@@ -476,8 +476,8 @@ DelToltPec_Err:
             If Datum < koniecCas Then r2.Delete()
             r2.MoveNext()
         End While
-        r2.Close()
 koniec:
+        If Not r2 Is Nothing Then r2.Close()
     End Sub
 
 End Module

@@ -108,6 +108,7 @@ Partial Module moddennypraccas
 
         GoTo update_surov
 chyba:
+        If zaznam1 IsNot Nothing Then zaznam1.Close()
         zaznam1 = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         zaznam1.AddNew()
         zaznam1.Fields(0).Value = PeciRS.Fields(0).Value

@@ -173,6 +173,7 @@ Partial Module modpruzpracden
                     rs3.Update()
                     posledna_zmena()
                 End If
+                rs3.Close()
             End If
 
             ' Both ends lie before prest; the same whole-allowance deduction and gap write apply
@@ -202,6 +203,7 @@ Partial Module modpruzpracden
                     rs3.Update()
                     posledna_zmena()
                 End If
+                rs3.Close()
             End If
 
             ' Adds the remainders of prest and dnes_PecOd below a whole step and keeps only whole
@@ -414,6 +416,7 @@ Partial Module modpruzpracden
 ' and recorded only on rs.
 prpracden_Err1:
 
+        If Not rs4 Is Nothing Then rs4.Close()
         VP28 = VP19
         rs.Fields(37).Value = odpocitane
         ' KontrolujDoch goes back to False only inside the threshold branch; below the threshold

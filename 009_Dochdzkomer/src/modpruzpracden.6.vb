@@ -58,6 +58,8 @@ Partial Module modpruzpracden
                     prerus.Fields(11).Value = CalcHours13(prerus.Fields(1).Value, prerus.Fields(2).Value, DajDen1, DajDen3, prerus.Fields(4).Value, nastrs)
                 Case 5
                     prerus.Fields(12).Value = CalcHours13(prerus.Fields(1).Value, prerus.Fields(2).Value, DajDen1, DajDen3, prerus.Fields(4).Value, nastrs)
+                Case 6
+                    prerus.Fields(13).Value = CalcHours13(prerus.Fields(1).Value, prerus.Fields(2).Value, DajDen1, DajDen3, prerus.Fields(4).Value, nastrs)
                 Case 8
                     prerus.Fields(15).Value = CalcHours13(prerus.Fields(1).Value, prerus.Fields(2).Value, DajDen1, DajDen3, prerus.Fields(4).Value, nastrs)
                 Case 9
@@ -79,6 +81,8 @@ Partial Module modpruzpracden
                     prerus.Fields(11).Value = 0
                 Case 5
                     prerus.Fields(12).Value = 0
+                Case 6
+                    prerus.Fields(13).Value = 0
                 Case 8
                     prerus.Fields(15).Value = 0
                 Case 9
@@ -98,6 +102,7 @@ Partial Module modpruzpracden
 CHYBA:
 
         'tu vytvori ak chybaju zaznamy o predosli a predo pred
+        If prerus IsNot Nothing Then prerus.Close()
         prerus = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
         prerus.AddNew()
         prerus.Fields(0).Value = PeciRS.Fields(0).Value

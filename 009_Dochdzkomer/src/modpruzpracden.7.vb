@@ -11,11 +11,13 @@ Partial Module modpruzpracden
 		RS1 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) < DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Date", 4)
 		If RS1.RecordCount < 1 Then
 			' With no earlier stamp of type below 3, PrvyDenPred handles the day instead.
+			RS1.Close()
 			PrvyDenPred(PeciRS, nastrs, DajDen1, DajDen2, DajDen3)
 			Exit Sub
 		End If
 		' A failure while positioning or reading RS1 goes to LabChyba.
 		On Error GoTo LabChyba
+		RS1.Close()
 		RS1 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND DateValue(Date) <= DateValue('" & DajDen1 & "')" & "AND Type < 3 ORDER BY Time2", 4)
 		Call RS1.MoveLast()
 		' If the latest row's field 1 equals DajDen2 exactly, the row before it is used as the
@@ -63,6 +65,8 @@ Partial Module modpruzpracden
 					'UPGRADE_WARNING: Couldn't resolve default property of object DajDen1. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 					'UPGRADE_WARNING: Couldn't resolve default property of object DajDen3. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 					RS2.Fields(12).Value = CalcHours13(RS2.Fields(1).Value, RS2.Fields(2).Value, DajDen1, DajDen3, RS2.Fields(4).Value, nastrs)
+				Case 6
+					RS2.Fields(13).Value = CalcHours13(RS2.Fields(1).Value, RS2.Fields(2).Value, DajDen1, DajDen3, RS2.Fields(4).Value, nastrs)
 				Case 8
 					'UPGRADE_WARNING: Couldn't resolve default property of object DajDen1. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 					'UPGRADE_WARNING: Couldn't resolve default property of object DajDen3. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -98,6 +102,8 @@ Partial Module modpruzpracden
 					RS2.Fields(11).Value = 0
 				Case 5
 					RS2.Fields(12).Value = 0
+				Case 6
+					RS2.Fields(13).Value = 0
 				Case 8
 					RS2.Fields(15).Value = 0
 				Case 9
@@ -116,10 +122,12 @@ Partial Module modpruzpracden
 ' rows and set to the latest by Time2, so GetDochType below has a current record. Control then
 ' falls through into the insert.
 LabChyba: 
+		RS1.Close()
 		RS1 = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " ORDER BY Time2", 4)
 		Call RS1.MoveLast()
 		'* pridaj
 LabPridaj: 
+		If Not RS2 Is Nothing Then RS2.Close()
 		RS2 = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
 		RS2.AddNew()
 		RS2.Fields(0).Value = PeciRS.Fields(0).Value
