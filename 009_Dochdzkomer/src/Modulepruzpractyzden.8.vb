@@ -126,7 +126,9 @@ hotovo:
         If aaa.NoMatch Then aaa.Close() : Exit Sub
         aaa.Delete()
         aaa.Close()
+        Exit Sub
 ovetko:
+        If aaa IsNot Nothing Then aaa.Close()
     End Sub
 
     ''' <summary>

@@ -470,6 +470,7 @@ neprenes_dov:
                 Case 17 : vp50 = rozdiel : druh_nl = 43
                 Case 19 : VP20 = rozdiel : druh_nl = 13
                 Case 21 : VP16 = rozdiel : druh_nl = 9
+                Case 23, 25 : druh_nl = druh_p
                 Case Else
                     If nastrs.Fields(24).Value = 0 Then
                         VP16 = rozdiel : druh_nl = 9

@@ -116,7 +116,7 @@ Partial Module moddennypraccas
     ''' person's several stamps into a single row.
     ''' </summary>
     Public Function CreateNamesSQL3(ByRef time As Date) As String
-        CreateNamesSQL3 = "SELECT DISTINCT Name, Peciatky.PIndex FROM Persons, Peciatky WHERE Persons.PIndex = Peciatky.PIndex" & IIf(SelDatabase > 1, " AND State = " & 3 - SelDatabase, "") & " AND Type = 2" & " AND DateValue(Time1) = DateValue('" & VB6.Format(time, "d.m.yyyy") & "') ORDER BY Name1"
+        CreateNamesSQL3 = "SELECT DISTINCT Name, Peciatky.PIndex FROM Persons, Peciatky WHERE Persons.PIndex = Peciatky.PIndex" & IIf(SelDatabase > 1, " AND State = " & 3 - SelDatabase, "") & " AND Type = 2" & " AND DateValue(Time1) = DateValue('" & VB6.Format(time, "d.m.yyyy") & "') ORDER BY Name"
     End Function
     Public vymazcombo1 As Boolean
     Public chyba As Boolean
