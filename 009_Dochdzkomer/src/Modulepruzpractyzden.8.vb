@@ -10,7 +10,7 @@ Partial Module Modulepruzpractyzden
     ''' Adds or updates the Type 5 record for DajDen3's date. Any error from here on drops to ovetko
     ''' and a new record is created instead.
     ''' </summary>
-    Private Sub PridajPecPo(ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByRef DajDen1 As Date, ByRef DajDen2 As Date, ByRef DajDen3 As Date)
+    Private Sub PridajPecPo(ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByVal DajDen1 As Date, ByRef DajDen2 As Date, ByVal DajDen3 As Date)
         If VP23 = 0 Then VP33 = VP33
         On Error GoTo ovetko
         Dim aaa As DAO.Recordset = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & PeciRS.Fields(0).Value & " AND Type = 5 ORDER BY Time1")

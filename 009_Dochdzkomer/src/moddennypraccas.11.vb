@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Partial Module moddennypraccas
 	
-	Sub PridajPecPo(ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByRef DajDen1 As Date, ByRef DajDen2 As Date, ByRef DajDen3 As Date)
+	Sub PridajPecPo(ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByVal DajDen1 As Date, ByRef DajDen2 As Date, ByVal DajDen3 As Date)
 		
 		If VP23 = 0 Then VP33 = VP33
 		' From here any runtime error jumps to L0, so a failed lookup or edit ends in adding a new

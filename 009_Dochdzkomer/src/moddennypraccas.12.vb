@@ -257,7 +257,7 @@ KoniecCisloSmeny:
 KoniecCisloSmeny:
     End Function
 
-    Public Function GetDochType(ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByRef DajDen As Date) As Short
+    Public Function GetDochType(ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByVal DajDen As Date) As Short
         ' A value not listed here, or a Fields(24) outside 0 to 3, leaves the result at 0 unless
         ' the day is a holiday.
         Select Case PeciRS.Fields(5).Value

@@ -8,7 +8,7 @@ Partial Module modpruzpracden
     ''' time when settings field 47 is set. Without a match, it adds a new entry running from
     ''' DajDen1 to DajDen2.
     ''' </summary>
-    Private Sub PridajPecPo(ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByRef DajDen1 As Date, ByRef DajDen2 As Date, ByRef DajDen3 As Date)
+    Private Sub PridajPecPo(ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByVal DajDen1 As Date, ByRef DajDen2 As Date, ByVal DajDen3 As Date)
         Dim PecRS2, SetRecRS As DAO.Recordset
 
 

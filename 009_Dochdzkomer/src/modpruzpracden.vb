@@ -83,7 +83,7 @@ error_:
         rs.Close()
     End Function
 
-    Private Sub DelToltPec2(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean)
+    Private Sub DelToltPec2(ByRef PecDat As Date, ByVal ToltPIndex As Short, ByRef pom As Boolean)
         On Error GoTo error_
         Dim rs As Recordset
         rs = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 AND smena>=4 and timevalue(time2)='0:00:00'  ORDER BY Date")
@@ -136,7 +136,7 @@ error_:
         If Not rs Is Nothing Then rs.Close()
     End Sub
 
-    Private Sub DelToltPec3(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean, ByRef Datum As Date, ByRef interval1 As String)
+    Private Sub DelToltPec3(ByRef PecDat As Date, ByVal ToltPIndex As Short, ByRef pom As Boolean, ByVal Datum As Date, ByVal interval1 As String)
         'vymaze cas za obed - vymaze vsetko, co je 
         Dim rs As Recordset
         Dim datum1 As Date

@@ -5,7 +5,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
     ''' hour column that matches its attendance type to VP33, or to zero when no hours fall in the
     ''' break.
     ''' </summary>
-    Private Sub PridajPecPo(ByRef PeciRS As dao.Recordset, ByRef nastrs As dao.Recordset, ByRef DajDen1 As Date, ByRef DajDen2 As Date, ByRef DajDen3 As Date)
+    Private Sub PridajPecPo(ByRef PeciRS As dao.Recordset, ByRef nastrs As dao.Recordset, ByVal DajDen1 As Date, ByRef DajDen2 As Date, ByVal DajDen3 As Date)
         Dim rs As dao.Recordset
         Dim TMZDateu2 As Single
 

@@ -196,7 +196,7 @@ namespace DAO
                 if (i < 0 || i >= l.Count) throw new DAOException("Item not found in this collection.");
                 return l[i];
             }
-            set { this[Item].Value = value is Field ? ((Field)value).Value : value; }
+            set { var f = this[Item]; if (!ReferenceEquals(f, value)) f.Value = value is Field ? ((Field)value).Value : value; }
         }
 
         public int Count { get { return List.Count; } }
