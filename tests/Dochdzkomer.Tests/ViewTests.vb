@@ -171,4 +171,88 @@ Public Class ViewTests
                         Assert.Equal({"0", "0", "0", "1"}, Harness.Rows("SELECT OnesPrichodZPrest FROM Peciatky WHERE PIndex = 1 ORDER BY Time1"))
                     End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Flexible time (Settings 47): the top-up to the day's fund (PridajPecPoIny, called by the download
+    ''' for a day whose hours are under the fund) counts the absences already booked that day; when they
+    ''' fill the day, nothing is added and the worked hours (VP22) it goes on with stay as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub TopUpOfAFullDayLeavesTheWorkedHours()
+        Harness.Run(Sub()
+                        NewDatabaseWithEmployee()
+                        Stamps(#3/5/2024 7:00#, #3/5/2024 13:00#)   ' 7:00-13:00 = 6 - 0.5 = 5.5 h
+                        ' 4 h of an absence (code 4, its hours in PS) booked on the same day.
+                        Dim rs = datadb.OpenRecordset("SELECT * FROM Peciatky")
+                        rs.AddNew()
+                        rs.Fields(0).Value = 1 : rs.Fields(1).Value = #3/5/2024# : rs.Fields(2).Value = #3/5/2024# : rs.Fields(3).Value = 4
+                        rs.Fields(4).Value = 4 : rs.Fields(5).Value = 0 : rs.Fields(6).Value = #3/5/2024# : rs.Fields(7).Value = 1
+                        For i = 8 To 35 : rs.Fields(i).Value = 0 : Next
+                        rs.Fields(11).Value = 4D : rs.Fields(24).Value = 1 : rs.Fields(36).Value = " "
+                        rs.Update()
+                        rs.Close()
+                        datadb.Execute("UPDATE Settings SET PripSviatky = True")   ' Settings 47
+                        Dim pec = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = 1 AND Type = 1")
+                        Dim nast = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1 ORDER BY Time1,time2")
+                        nast.MoveLast()
+                        ' The download hands over the row it is storing, open for edit.
+                        pec.Edit()
+                        VP22 = CSng(pec.Fields(22).Value)
+                        PridajPecPoIny(pec, nast, #3/5/2024 0:00:01#)
+                        ' 5.5 h worked and 4 h booked pass the 8 h day: no top-up, and 5.5 h stay worked.
+                        Assert.Equal(5.5!, VP22)
+                        Assert.Empty(Harness.Rows("SELECT * FROM Peciatky WHERE Type = 5"))
+                        pec.CancelUpdate() : pec.Close() : nast.Close()
+                    End Sub)
+    End Sub
+
+    ''' <summary>Daily mode: a departure downloaded later closes the arrival that an earlier download left open.</summary>
+    <Fact>
+    Public Sub LaterDownloadedDepartureClosesTheOpenArrival()
+        Harness.Run(Sub()
+                        NewDatabaseWithEmployee()
+                        Stamps(#3/5/2024 7:00#)
+                        Dim p(0) As Modulespol.TPecs
+                        p(0).pindex = 1 : p(0).time = #3/5/2024 15:30# : p(0).Type = 1
+                        sprav(0, p, True, "")
+                        Assert.Equal({"05.03.2024 7:00:00;05.03.2024 15:30:00;1;8"},
+                                     Harness.Rows("SELECT Time1, Time2, Type, HodinySpolu FROM Peciatky WHERE PIndex = 1 ORDER BY Time1"))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Daily mode: an arrival left open by an earlier download (a forgotten departure) stays open
+    ''' when the next download brings a new arrival and its departure; that departure closes only
+    ''' its own arrival.
+    ''' </summary>
+    <Fact>
+    Public Sub OpenArrivalIsNotClosedByTheDepartureOfANewArrival()
+        Harness.Run(Sub()
+                        NewDatabaseWithEmployee()
+                        Stamps(#3/4/2024 7:00#)
+                        Stamps(#3/5/2024 7:00#, #3/5/2024 15:30#)
+                        Assert.Equal({"04.03.2024 7:00:00;04.03.2024 7:00:00;2;0", "05.03.2024 7:00:00;05.03.2024 15:30:00;1;8"},
+                                     Harness.Rows("SELECT Time1, Time2, Type, HodinySpolu FROM Peciatky WHERE PIndex = 1 ORDER BY Time1"))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Flexible time by month without shifts (Settings 47 on, 28, 66 and 48 off): the download books
+    ''' the gap after a call-centre departure (type 9) as a type 5 row holding the gap hours in SC.
+    ''' </summary>
+    <Fact>
+    Public Sub FlexibleMonthAddsTheGapAfterACallCentreDepartureWithItsHours()
+        Harness.Run(Sub()
+                        NewDatabaseWithEmployee()
+                        Dim s = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
+                        s.Edit() : s.Fields(47).Value = True : s.Fields(28).Value = False : s.Fields(66).Value = False : s.Fields(48).Value = False : s.Update() : s.Close()
+                        Dim p(3) As Modulespol.TPecs
+                        p(0).pindex = 1 : p(0).time = #3/5/2024 7:00# : p(0).Type = 0
+                        p(1).pindex = 1 : p(1).time = #3/5/2024 11:00# : p(1).Type = 9
+                        p(2).pindex = 1 : p(2).time = #3/5/2024 12:00# : p(2).Type = 0
+                        p(3).pindex = 1 : p(3).time = #3/5/2024 15:00# : p(3).Type = 1
+                        sprav(3, p, True, "")
+                        Assert.Equal({"05.03.2024 11:00:00;05.03.2024;5;11;9;1"}, Harness.Rows("SELECT Time1, Time2, Type, Smena, Odchod, SC FROM Peciatky WHERE Type = 5"))
+                    End Sub)
+    End Sub
 End Class
