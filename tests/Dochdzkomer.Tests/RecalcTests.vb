@@ -46,17 +46,6 @@ Public Class RecalcTests
                     End Sub)
     End Sub
 
-    ''' <summary>Employee 1's rules: the Settings columns given as (index, value) pairs.</summary>
-    Private Shared Sub SetRules(ParamArray pairs As Object())
-        Dim rs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
-        rs.Edit()
-        For i = 0 To pairs.Length - 1 Step 2
-            rs.Fields(CInt(pairs(i))).Value = pairs(i + 1)
-        Next
-        rs.Update()
-        rs.Close()
-    End Sub
-
     ''' <summary>
     ''' Shift mode (Settings 47 + 48), night shift 22:00-6:00 with the break 2:00-2:30: the part after
     ''' midnight, stored on the next day, is taken back into the shift's day (7.5 h), not booked as a
@@ -66,8 +55,8 @@ Public Class RecalcTests
     Public Sub ShiftModeKeepsTheNightShiftOnItsDay()
         Harness.Run(Sub()
                         Dim f = ViewTests.NewDatabaseWithEmployee()
-                        TypedStamps(#3/5/2024 22:00#, 0, #3/6/2024 2:00#, 11, #3/6/2024 2:30#, 0, #3/6/2024 6:00#, 1)
-                        SetRules(47, True, 48, True, 8, TimeValue("22:00"), 11, TimeValue("06:00"), 15, TimeValue("02:00"), 18, TimeValue("02:30"))
+                        ViewTests.TypedStamps(#3/5/2024 22:00#, 0, #3/6/2024 2:00#, 11, #3/6/2024 2:30#, 0, #3/6/2024 6:00#, 1)
+                        ViewTests.SetRules(47, True, 48, True, 8, TimeValue("22:00"), 11, TimeValue("06:00"), 15, TimeValue("02:00"), 18, TimeValue("02:30"))
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/5/2024#, #3/6/2024#)
                         Assert.Equal({"05.03.2024 22:00:00;06.03.2024 2:00:00;05.03.2024;1;0;0", "06.03.2024 2:30:00;06.03.2024 6:00:00;05.03.2024;1;7,5;7,5"},
@@ -84,7 +73,7 @@ Public Class RecalcTests
     Public Sub LastDepartureForTheBreakIsBookedToTheShiftEnd()
         Harness.Run(Sub()
                         Dim f = ViewTests.NewDatabaseWithEmployee()
-                        TypedStamps(#3/5/2024 7:00#, 0, #3/5/2024 10:00#, 11)
+                        ViewTests.TypedStamps(#3/5/2024 7:00#, 0, #3/5/2024 10:00#, 11)
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/5/2024#, #3/5/2024#)
                         Assert.Equal({"05.03.2024 11:30:00;1", "05.03.2024 15:00:00;3"},
@@ -101,7 +90,7 @@ Public Class RecalcTests
         Harness.Run(Sub()
                         Dim f = ViewTests.NewDatabaseWithEmployee()
                         ViewTests.Stamps(#3/5/2024 7:00#, #3/5/2024 12:00#)
-                        SetRules(47, True, 28, 1D)
+                        ViewTests.SetRules(47, True, 28, 1D)
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/5/2024#, #3/5/2024#)
                         Assert.Equal({"05.03.2024 12:00:00;05.03.2024 15:00:00;3,5"},
@@ -118,8 +107,8 @@ Public Class RecalcTests
     Public Sub FlexibleDayTakesTheBreakOffLongOvertime()
         Harness.Run(Sub()
                         Dim f = ViewTests.NewDatabaseWithEmployee()
-                        TypedStamps(#3/5/2024 7:00#, 0, #3/5/2024 11:30#, 11, #3/5/2024 12:00#, 0, #3/5/2024 22:00#, 1)
-                        SetRules(47, True, 28, 1D, 5, True)
+                        ViewTests.TypedStamps(#3/5/2024 7:00#, 0, #3/5/2024 11:30#, 11, #3/5/2024 12:00#, 0, #3/5/2024 22:00#, 1)
+                        ViewTests.SetRules(47, True, 28, 1D, 5, True)
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/5/2024#, #3/5/2024#)
                         Assert.Equal({"0", "6"}, Harness.Rows("SELECT NC FROM Peciatky WHERE PIndex = 1 ORDER BY Time1"))
@@ -137,7 +126,7 @@ Public Class RecalcTests
                         Dim f = ViewTests.NewDatabaseWithEmployee()
                         ViewTests.Stamps(#3/2/2024 14:00#, #3/2/2024 23:00#)
                         ViewTests.Stamps(#5/1/2024 14:00#, #5/1/2024 23:00#)
-                        SetRules(47, True, 28, 1D, 5, True, 73, False, 108, True)
+                        ViewTests.SetRules(47, True, 28, 1D, 5, True, 73, False, 108, True)
                         datadb.Execute("INSERT INTO Sviatky (Datum, Popis) VALUES (#5/1/2000#, 'Sviatok práce')")
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/2/2024#, #3/2/2024#)
@@ -152,20 +141,11 @@ Public Class RecalcTests
     Private Shared Function PptFlexible(mode As Integer, ParamArray sets As Object()) As frmMain
         Dim f = ViewTests.NewDatabaseWithEmployee()
         datadb.Execute("UPDATE Persons SET rok = 2024, NLPVdni = 0, NLPVhodin = 0, RPPVdni = 0, RPPVhodin = 0, ZPDPVdni = 0, ZPDPVhodin = 0")
-        SetRules(47, True, mode, True)
-        SetRules(sets)
+        ViewTests.SetRules(47, True, mode, True)
+        ViewTests.SetRules(sets)
         f.dbgPersons.Row = 0
         Return f
     End Function
-
-    ''' <summary>Stamps of employee 1 as the download stores them: pairs time, type.</summary>
-    Private Shared Sub TypedStamps(ParamArray st As Object())
-        Dim p(st.Length \ 2 - 1) As Modulespol.TPecs
-        For i = 0 To p.Length - 1
-            p(i).pindex = 1 : p(i).time = CDate(st(2 * i)) : p(i).Type = CInt(st(2 * i + 1))
-        Next
-        sprav(p.Length - 1, p, True, "")
-    End Sub
 
     ''' <summary>A whole-day row of employee 1 on 4.3.2024 (type, code, departure type), the stamp before the late day.</summary>
     Private Shared Sub PptDayBefore(typ As Integer, code As Integer, odchod As Integer)
@@ -188,7 +168,7 @@ Public Class RecalcTests
     Public Sub FlexibleShiftsLastBreakDepartureEndsItsEntriesThatDay()
         Harness.Run(Sub()
                         Dim f = PptFlexible(48)
-                        TypedStamps(#3/5/2024 7:00#, 0, #3/5/2024 10:00#, 11)
+                        ViewTests.TypedStamps(#3/5/2024 7:00#, 0, #3/5/2024 10:00#, 11)
                         Recalculate(f, #3/5/2024#, #3/5/2024#)
                         Assert.Equal({"05.03.2024 11:30:00;1", "05.03.2024 15:00:00;3"}, Harness.Rows("SELECT Time2, NVN FROM Peciatky WHERE PIndex = 1 AND Type = 3 ORDER BY Time1"))
                     End Sub)
@@ -205,7 +185,7 @@ Public Class RecalcTests
                         Dim hours As New List(Of String)
                         For Each c In {New Date() {#6:00#, #22:00#, #3/5/2024 10:00#, #3/5/2024 22:20#}, New Date() {#22:00#, #6:00#, #3/5/2024 22:00#, #3/6/2024 6:20#}}
                             Dim f = PptFlexible(48, 5, True, 14, 15, 61, c(0), 62, c(1))
-                            TypedStamps(c(2), 0, c(3), 1)
+                            ViewTests.TypedStamps(c(2), 0, c(3), 1)
                             Recalculate(f, #3/5/2024#, #3/5/2024#)
                             hours.AddRange(Harness.Rows("SELECT HodinySpolu, NC FROM Peciatky WHERE PIndex = 1"))
                         Next
@@ -225,7 +205,7 @@ Public Class RecalcTests
                         Dim rows As New List(Of String)
                         For Each d In {New Integer() {4, 44, 0}, New Integer() {4, 46, 0}, New Integer() {1, 1, 15}}
                             Dim f = PptFlexible(66, 79, False, 81, False)
-                            TypedStamps(#3/5/2024 10:30#, 0, #3/5/2024 15:00#, 1)
+                            ViewTests.TypedStamps(#3/5/2024 10:30#, 0, #3/5/2024 15:00#, 1)
                             PptDayBefore(d(0), d(1), d(2))
                             Recalculate(f, #3/5/2024#, #3/5/2024#)
                             rows.AddRange(Harness.Rows("SELECT Smena, RPPV + ZPDPV, RPNPV, ZPDNPV FROM Peciatky WHERE PIndex = 1 AND Type = 3"))
@@ -243,7 +223,7 @@ Public Class RecalcTests
     Public Sub FlexibleTimeLateArrivalTakenByTheVacationTopUpBooksNoRow()
         Harness.Run(Sub()
                         Dim f = PptFlexible(66, 110, 4D)
-                        TypedStamps(#3/5/2024 10:30#, 0, #3/5/2024 12:00#, 7)
+                        ViewTests.TypedStamps(#3/5/2024 10:30#, 0, #3/5/2024 12:00#, 7)
                         PptDayBefore(4, 8, 0)
                         Recalculate(f, #3/5/2024#, #3/5/2024#)
                         ' The work 10:30-12:00 and the vacation 12:00-15:00, 3 h rounded up to 4 h.
@@ -289,7 +269,7 @@ Public Class RecalcTests
                         Dim f = ViewTests.NewDatabaseWithEmployee()
                         TyzdenWeekRules()
                         datadb.Execute("UPDATE Settings SET Pracdobaint = 5")
-                        TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 10:50#, 1, #3/4/2024 11:05#, 0, #3/4/2024 11:25#, 1, #3/4/2024 11:40#, 0, #3/4/2024 15:00#, 1)
+                        ViewTests.TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 10:50#, 1, #3/4/2024 11:05#, 0, #3/4/2024 11:25#, 1, #3/4/2024 11:40#, 0, #3/4/2024 15:00#, 1)
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/4/2024#, #3/4/2024#)
                         Assert.Equal({"7,1667"}, Harness.Rows("SELECT HodinySpolu FROM Peciatky WHERE PIndex = 1 AND Type = 1"))
@@ -307,9 +287,9 @@ Public Class RecalcTests
                         Dim f = ViewTests.NewDatabaseWithEmployee()
                         TyzdenWeekRules()
                         datadb.Execute("UPDATE Settings SET ZPDPVPOdnoch = False")
-                        TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 15:00#, 15)
-                        TypedStamps(#3/5/2024 7:40#, 0, #3/5/2024 14:00#, 15)
-                        TypedStamps(#3/6/2024 7:40#, 0, #3/6/2024 15:00#, 1)
+                        ViewTests.TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 15:00#, 15)
+                        ViewTests.TypedStamps(#3/5/2024 7:40#, 0, #3/5/2024 14:00#, 15)
+                        ViewTests.TypedStamps(#3/6/2024 7:40#, 0, #3/6/2024 15:00#, 1)
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/4/2024#, #3/6/2024#)
                         Assert.Equal({"0", "0", "0"}, Harness.Rows("SELECT ZPDNPV FROM Peciatky WHERE PIndex = 1 AND Type = 1 ORDER BY Time1"))
@@ -325,8 +305,8 @@ Public Class RecalcTests
         Harness.Run(Sub()
                         Dim f = ViewTests.NewDatabaseWithEmployee()
                         TyzdenWeekRules()
-                        TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 15:00#, 23)
-                        TypedStamps(#3/5/2024 7:40#, 0, #3/5/2024 15:00#, 1)
+                        ViewTests.TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 15:00#, 23)
+                        ViewTests.TypedStamps(#3/5/2024 7:40#, 0, #3/5/2024 15:00#, 1)
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/4/2024#, #3/5/2024#)
                         Assert.Equal({"05.03.2024 7:40:00;1"}, Harness.Rows("SELECT Time1, Smena FROM Peciatky WHERE PIndex = 1 AND DateValue(Date) = #3/5/2024# ORDER BY Time1"))
@@ -343,7 +323,7 @@ Public Class RecalcTests
         Harness.Run(Sub()
                         Dim f = ViewTests.NewDatabaseWithEmployee()
                         TyzdenWeekRules()
-                        TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 10:00#, 11)
+                        ViewTests.TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 10:00#, 11)
                         f.dbgPersons.Row = 0
                         Recalculate(f, #3/4/2024#, #3/4/2024#)
                         Assert.Equal({"04.03.2024 11:30:00;1", "04.03.2024 15:00:00;3"}, Harness.Rows("SELECT Time2, NVN FROM Peciatky WHERE PIndex = 1 AND Type = 3 ORDER BY Time1"))

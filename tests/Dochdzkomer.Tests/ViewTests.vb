@@ -22,6 +22,26 @@ Public Class ViewTests
         sprav(times.Length - 1, p, True, "")
     End Sub
 
+    ''' <summary>Stamps of employee 1 as the download stores them: pairs time, type.</summary>
+    Friend Shared Sub TypedStamps(ParamArray st As Object())
+        Dim p(st.Length \ 2 - 1) As Modulespol.TPecs
+        For i = 0 To p.Length - 1
+            p(i).pindex = 1 : p(i).time = CDate(st(2 * i)) : p(i).Type = CInt(st(2 * i + 1))
+        Next
+        sprav(p.Length - 1, p, True, "")
+    End Sub
+
+    ''' <summary>Employee 1's rules: the Settings columns given as (index, value) pairs.</summary>
+    Friend Shared Sub SetRules(ParamArray pairs As Object())
+        Dim rs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
+        rs.Edit()
+        For i = 0 To pairs.Length - 1 Step 2
+            rs.Fields(CInt(pairs(i))).Value = pairs(i + 1)
+        Next
+        rs.Update()
+        rs.Close()
+    End Sub
+
     ''' <summary>The cells of one grid row joined with "|".</summary>
     Friend Shared Function RowText(g As AxMSFlexGridLib.AxMSFlexGrid, r As Integer) As String
         Return String.Join("|", Enumerable.Range(0, g.Cols).Select(Function(c) g.get_TextArray(r * g.Cols + c)))
@@ -122,10 +142,9 @@ Public Class ViewTests
                         For Each mode In {48, 47, 66}
                             NewDatabaseWithEmployee()
                             datadb.Execute("UPDATE Settings SET Nadcas = True")
-                            Dim rs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
-                            rs.Edit() : rs.Fields(47).Value = True : rs.Fields(mode).Value = True : rs.Update() : rs.Close()
+                            SetRules(47, True, mode, True)
                             Stamps(#3/5/2024 7:00#, #3/5/2024 20:00#)
-                            rs = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = 1")
+                            Dim rs = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = 1")
                             hours.Add(CStr(rs.Fields(22).Value))
                             rs.Close()
                         Next
@@ -158,15 +177,7 @@ Public Class ViewTests
                         NewDatabaseWithEmployee()
                         For Each back In {#3/5/2024 11:55#, #3/6/2024 12:10#}
                             Dim day = back.Date
-                            Dim p(3) As Modulespol.TPecs
-                            p(0).time = day.AddHours(7) : p(0).Type = 0
-                            p(1).time = day.AddHours(11.5) : p(1).Type = 11
-                            p(2).time = back : p(2).Type = 0
-                            p(3).time = day.AddHours(15.5) : p(3).Type = 1
-                            For i = 0 To 3
-                                p(i).pindex = 1
-                            Next
-                            sprav(3, p, True, "")
+                            TypedStamps(day.AddHours(7), 0, day.AddHours(11.5), 11, back, 0, day.AddHours(15.5), 1)
                         Next
                         Assert.Equal({"0", "0", "0", "1"}, Harness.Rows("SELECT OnesPrichodZPrest FROM Peciatky WHERE PIndex = 1 ORDER BY Time1"))
                     End Sub)
@@ -212,9 +223,7 @@ Public Class ViewTests
         Harness.Run(Sub()
                         NewDatabaseWithEmployee()
                         Stamps(#3/5/2024 7:00#)
-                        Dim p(0) As Modulespol.TPecs
-                        p(0).pindex = 1 : p(0).time = #3/5/2024 15:30# : p(0).Type = 1
-                        sprav(0, p, True, "")
+                        TypedStamps(#3/5/2024 15:30#, 1)
                         Assert.Equal({"05.03.2024 7:00:00;05.03.2024 15:30:00;1;8"},
                                      Harness.Rows("SELECT Time1, Time2, Type, HodinySpolu FROM Peciatky WHERE PIndex = 1 ORDER BY Time1"))
                     End Sub)
@@ -244,14 +253,8 @@ Public Class ViewTests
     Public Sub FlexibleMonthAddsTheGapAfterACallCentreDepartureWithItsHours()
         Harness.Run(Sub()
                         NewDatabaseWithEmployee()
-                        Dim s = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
-                        s.Edit() : s.Fields(47).Value = True : s.Fields(28).Value = False : s.Fields(66).Value = False : s.Fields(48).Value = False : s.Update() : s.Close()
-                        Dim p(3) As Modulespol.TPecs
-                        p(0).pindex = 1 : p(0).time = #3/5/2024 7:00# : p(0).Type = 0
-                        p(1).pindex = 1 : p(1).time = #3/5/2024 11:00# : p(1).Type = 9
-                        p(2).pindex = 1 : p(2).time = #3/5/2024 12:00# : p(2).Type = 0
-                        p(3).pindex = 1 : p(3).time = #3/5/2024 15:00# : p(3).Type = 1
-                        sprav(3, p, True, "")
+                        SetRules(47, True, 28, False, 66, False, 48, False)
+                        TypedStamps(#3/5/2024 7:00#, 0, #3/5/2024 11:00#, 9, #3/5/2024 12:00#, 0, #3/5/2024 15:00#, 1)
                         Assert.Equal({"05.03.2024 11:00:00;05.03.2024;5;11;9;1"}, Harness.Rows("SELECT Time1, Time2, Type, Smena, Odchod, SC FROM Peciatky WHERE Type = 5"))
                     End Sub)
     End Sub
