@@ -1,5 +1,5 @@
 // Stand-in for System.Windows.Forms.AxHost (the ActiveX control host), which cannot create its window under Mono.
-// Only the members and nested types the wrappers 001–004 use. The "ActiveX control" is the managed
+// Only the members and nested types the ActiveX wrappers (Ax* projects) use. The "ActiveX control" is the managed
 // stand-in in this assembly whose Guid equals the CLSID the wrapper passes; as a real host does, it
 // is created when the control is initialised or its window is made, then the wrapper's
 // AttachInterfaces and CreateSink run, so every call goes through the wrapper's own code.

@@ -1,5 +1,5 @@
 // Stand-in for the COM connection-point machinery (IConnectionPointContainer/IConnectionPoint) of the
-// ActiveX objects that the wrappers 001–004 host; events are raised by calling each advised sink.
+// ActiveX objects that the Ax* wrappers host; events are raised by calling each advised sink.
 using System;
 using System.Collections.Generic;
 using System.Runtime.InteropServices;
