@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Job 22: a person's stamps corrected through frmNewPec and the grid editors.</summary>
+''' <summary>A person's stamps corrected through frmNewPec and the grid editors.</summary>
 Public Class CorrectionTests
     ''' <summary>The person view of employee 1 with one stamp today, its row selected.</summary>
     Friend Shared Function PersonView() As frmMain
@@ -71,7 +71,7 @@ Public Class CorrectionTests
                     End Sub)
     End Sub
 
-    ''' <summary>Job 22: a departure day mistyped twice is asked again each time, and the day is then saved.</summary>
+    ''' <summary>A departure day mistyped twice is asked again each time, and the day is then saved.</summary>
     <Fact>
     Public Sub NewPecAsksAgainAfterTwoMistypedDays()
         Harness.Run(Sub()

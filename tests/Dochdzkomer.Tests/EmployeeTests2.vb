@@ -220,7 +220,7 @@ Public Class EmployeeTests2
                     End Sub)
     End Sub
 
-    ''' <summary>Job 52: a new user with one of two departments unchecked keeps the other; Vymaž with no user marked leaves the main user.</summary>
+    ''' <summary>A new user with one of two departments unchecked keeps the other; Vymaž with no user marked leaves the main user.</summary>
     <Fact>
     Public Sub UserDepartmentsAndDeleteWithNoUserMarked()
         Harness.Run(Sub()

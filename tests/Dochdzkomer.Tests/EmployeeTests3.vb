@@ -12,7 +12,7 @@ Public Class EmployeeTests3
                                               End Sub
     End Sub
 
-    ''' <summary>Job 31: Os. ú. → Editovať opens the employee card; the change is saved and listed, and OK closes the list.</summary>
+    ''' <summary>Os. ú. → Editovať opens the employee card; the change is saved and listed, and OK closes the list.</summary>
     <Fact>
     Public Sub PersonalDataEditedThroughOsobneUdaje()
         Harness.Run(Sub()
@@ -34,7 +34,7 @@ Public Class EmployeeTests3
                     End Sub)
     End Sub
 
-    ''' <summary>Job 32 on a Touch-only file: Meno renames without a terminal; a name another employee has is refused.</summary>
+    ''' <summary>On a Touch-only file, Meno renames without a terminal; a name another employee has is refused.</summary>
     <Fact>
     Public Sub RenameWithoutTerminalRefusesTakenName()
         Harness.Run(Sub()
@@ -51,7 +51,7 @@ Public Class EmployeeTests3
                     End Sub)
     End Sub
 
-    ''' <summary>Job 33: the main user, logged in, deletes a former employee for good from the former view: the person, stamps and settings go.</summary>
+    ''' <summary>The main user, logged in, deletes a former employee for good from the former view: the person, stamps and settings go.</summary>
     <Fact>
     Public Sub FormerEmployeeDeletedForGoodWithStamps()
         Harness.Run(Sub()
@@ -91,7 +91,7 @@ Public Class EmployeeTests3
                     End Sub)
     End Sub
 
-    ''' <summary>Job 36: the card / BIO mode is the logged-in main user's choice, kept in the file; card mode checks codes against the card list.</summary>
+    ''' <summary>The card / BIO mode is the logged-in main user's choice, kept in the file; card mode checks codes against the card list.</summary>
     <Fact>
     Public Sub CardOrBioModeKeptInFileAndGatesTheCardList()
         Harness.Run(Sub()
@@ -117,7 +117,7 @@ Public Class EmployeeTests3
                     End Sub)
     End Sub
 
-    ''' <summary>Job 38: Oddelenia → Presun moves a marked employee to a sub-department; the others stay.</summary>
+    ''' <summary>Oddelenia → Presun moves a marked employee to a sub-department; the others stay.</summary>
     <Fact>
     Public Sub MoveEmployeeToAnotherDepartment()
         Harness.Run(Sub()
@@ -158,7 +158,7 @@ Public Class EmployeeTests3
                                               End Sub
     End Sub
 
-    ''' <summary>Job 39: other paid days (Nastavenie prac. úv. → DDPP): a new day is stored, then edited from the list.</summary>
+    ''' <summary>Other paid days (Nastavenie prac. úv. → DDPP): a new day is stored, then edited from the list.</summary>
     <Fact>
     Public Sub OtherPaidDayAddedAndEdited()
         Harness.Run(Sub()
@@ -184,7 +184,7 @@ Public Class EmployeeTests3
                     End Sub)
     End Sub
 
-    ''' <summary>Job 33's rule: a dismissed employee's stamps go with him to the archive, not to the next one given his slot, and come back on reinstating.</summary>
+    ''' <summary>A dismissed employee's stamps go with him to the archive, not to the next one given his slot, and come back on reinstating.</summary>
     <Fact>
     Public Sub DismissedEmployeesStampsStayWithHim()
         Harness.Run(Sub()
@@ -211,7 +211,7 @@ Public Class EmployeeTests3
                     End Sub)
     End Sub
 
-    ''' <summary>Job 39: a rule changed for a range with no start (up to 1.6.2024) gives one period up to that date, then the old ones.</summary>
+    ''' <summary>A rule changed for a range with no start (up to 1.6.2024) gives one period up to that date, then the old ones.</summary>
     <Fact>
     Public Sub RuleChangedUpToADateGivesOnePeriodBeforeIt()
         Harness.Run(Sub()
@@ -235,7 +235,7 @@ Public Class EmployeeTests3
                     End Sub)
     End Sub
 
-    ''' <summary>Job 31: Os. ú. in the former view opens once the only former employee is back: only the header row.</summary>
+    ''' <summary>Os. ú. in the former view opens once the only former employee is back: only the header row.</summary>
     <Fact>
     Public Sub FormerPersonalDataOpenWithNoFormerEmployee()
         Harness.Run(Sub()

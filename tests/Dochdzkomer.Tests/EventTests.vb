@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-' Issue 18: the events the owner lists reach their handlers in the running forms.
+' Events of the running forms reach their handlers.
 Public Class EventTests
 
     ''' <summary>Raises a control's event as a user's action would (the protected On… method).</summary>

@@ -1,7 +1,7 @@
 Imports Dochádzkomer
 Imports System.Windows.Forms
 
-''' <summary>Jobs 3 to 9: open, new, close, save, save as, save from a date, export to 2003/2001.</summary>
+''' <summary>Open, new, close, save, save as, save from a date, export to 2003/2001.</summary>
 Public Class FileTests
     <Fact>
     Public Sub NewDatabaseOpensWithEmptyEmployeeList()
@@ -214,7 +214,7 @@ Public Class FileTests
                         File.WriteAllText(other, "nie je to databaza")
                         AddStamps(Today)
                         ' The user's "replace it?" answer: Mono's own prompt inside the file dialog is not answered here.
-                        CType(f.dlgCommonDialog1, SaveFileDialog).OverwritePrompt = False
+                        f.dlgCommonDialog1.OverwritePrompt = False
                         Harness.AnswerFileDialog(f.dlgCommonDialog1, other)
                         f.mnuSaveas_Click(f.mnuSaveas, EventArgs.Empty)
                         Assert.Equal(other, FileName)

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-' Issues 17, 14, 15: the program's forms open, the small dialogs hand their values back and the
+' The program's forms open, the small dialogs hand their values back and the
 ' job forms do their jobs from their menu items.
 Public Class FormTests
 

@@ -34,7 +34,7 @@ Friend Module Harness
         If uiThread Is Nothing Then
             ' Mono's file dialog stops on a message box of its own when the desktop folder is missing.
             Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
-            uiThread = New Thread(AddressOf Loop1)
+            uiThread = New Thread(AddressOf RunUiThread)
             uiThread.IsBackground = True
             uiThread.SetApartmentState(ApartmentState.STA)
             uiThread.Start()
@@ -62,7 +62,7 @@ Friend Module Harness
         If failure IsNot Nothing Then Throw New Exception(failure.ToString() & vbLf & "messages: " & String.Join(" | ", Messages), failure)
     End Sub
 
-    Private Sub Loop1()
+    Private Sub RunUiThread()
         Dim sk As New CultureInfo("sk-SK")
         Thread.CurrentThread.CurrentCulture = sk
         Thread.CurrentThread.CurrentUICulture = sk

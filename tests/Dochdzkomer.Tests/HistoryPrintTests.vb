@@ -2,7 +2,7 @@ Imports System.Diagnostics
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Jobs 23 and 14: history / another period and Hore; print preview and printing to a CUPS PDF queue.</summary>
+''' <summary>History / another period and Hore; print preview and printing to a CUPS PDF queue.</summary>
 Public Class HistoryPrintTests
     ''' <summary>Runs a command and returns what it writes; a missing command or a failure fails the test.</summary>
     Private Shared Function Run(file As String, args As String) As String

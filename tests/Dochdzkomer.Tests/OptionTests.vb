@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Jobs 54-57, 48, 59: program and view options, language, correction log, reader names, help.</summary>
+''' <summary>Program and view options, language, correction log, reader names, help.</summary>
 Public Class OptionTests
     ''' <summary>Koniec (doch.ini written), then a new start that reads it and stops at the licence.</summary>
     Private Shared Function QuitAndStart(f As frmMain) As String
@@ -171,7 +171,7 @@ Public Class OptionTests
                     End Sub)
     End Sub
 
-    ''' <summary>Job 48: a reader name typed when the dialog is opened a second time is saved.</summary>
+    ''' <summary>A reader name typed when the dialog is opened a second time is saved.</summary>
     <Fact>
     Public Sub ReaderNameTypedOnSecondOpeningIsSaved()
         Harness.Run(Sub()
@@ -190,7 +190,7 @@ Public Class OptionTests
                     End Sub)
     End Sub
 
-    ''' <summary>Job 19: with the seconds box emptied, the online window's other options are still saved.</summary>
+    ''' <summary>With the seconds box emptied, the online window's other options are still saved.</summary>
     <Fact>
     Public Sub OnlineOptionsAreSavedWithAnEmptySecondsBox()
         Harness.Run(Sub()

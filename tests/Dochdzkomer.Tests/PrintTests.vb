@@ -3,7 +3,7 @@ Imports System.Drawing.Printing
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Jobs 24 and 14: a Prehľady report (overtime) and the printed pages of a view (across and down).</summary>
+''' <summary>A Prehľady report (overtime) and the printed pages of a view (across and down).</summary>
 Public Class PrintTests
     <Fact>
     Public Sub OvertimeReportShowsOvertime()

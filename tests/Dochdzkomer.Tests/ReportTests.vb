@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Jobs 25 and 51: common and departmental summary, company headcount.</summary>
+''' <summary>Common and departmental summary, company headcount.</summary>
 Public Class ReportTests
     <Fact>
     Public Sub CommonAndDepartmentalSummary()

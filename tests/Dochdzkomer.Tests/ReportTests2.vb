@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Job 24: absence, lateness and work-fund reports (toolbar report buttons and drop-downs, ShowDataCerp).</summary>
+''' <summary>Absence, lateness and work-fund reports (toolbar report buttons and drop-downs, ShowDataCerp).</summary>
 Public Class ReportTests2
     ''' <summary>Monday of this week: the reports run without a dialog over the current week.</summary>
     Private Shared Function Monday() As Date
@@ -100,7 +100,7 @@ Public Class ReportTests2
     Public Sub MainGridLeavingTypeEditIsStored()
         Harness.Run(Sub()
                         Dim f = CorrectionTests.PersonView()
-                        ' Job 22's grid edit of the leaving type of today's stamp (column 3): what editkeycode does
+                        ' The grid edit of the leaving type of today's stamp (column 3): what editkeycode does
                         ' with the combo's choice on Enter (the hidden main window keeps its editors hidden).
                         f.dbgDoch.Col = 3
                         f.dbgDoch.Text = tabodchod(0)   ' Návšteva lekára

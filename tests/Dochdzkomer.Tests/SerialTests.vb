@@ -56,7 +56,7 @@ Public Class SerialTests
     End Sub
 
     ''' <summary>
-    ''' Job 41 "Bez vymazania" (Command3, hidden in the designer): the employees are written to their
+    ''' Upload "Bez vymazania" (Command3, hidden in the designer): the employees are written to their
     ''' slots while the terminal's other persons and its stamps stay.
     ''' </summary>
     <Fact>

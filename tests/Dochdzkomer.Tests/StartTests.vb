@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Jobs 1 (start), 2 (log in) and 60 (exit, doch.ini written back).</summary>
+''' <summary>Start, log in and exit (doch.ini written back).</summary>
 Public Class StartTests
     Friend Shared ReadOnly Property Ini As String
         Get

@@ -3,7 +3,7 @@ Imports System.Globalization
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Jobs 26, 37, 22, 27, 24, 14: statistics and charts, names and card codes, a person's corrections, find stamps, reports, preview.</summary>
+''' <summary>Statistics and charts, names and card codes, a person's corrections, find stamps, reports, preview.</summary>
 Public Class StatTests
     ''' <summary>Each series of the chart as "v1|v2|...".</summary>
     Private Shared Function Series(c As AxChartfxLib.AxChartfx) As String()

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-''' <summary>Jobs 21-23: day view, a person's attendance and corrections, another period; the hours the calculation gives.</summary>
+''' <summary>Day view, a person's attendance and corrections, another period; the hours the calculation gives.</summary>
 Public Class ViewTests
     ''' <summary>A new database with department "Výroba" and employee 1 "Novák Ján" with the default rules (7:00-15:00, break 11:30-12:00, rounding 30 min); the tree shown.</summary>
     Friend Shared Function NewDatabaseWithEmployee() As frmMain
