@@ -215,7 +215,7 @@ namespace DAO
                 {
                     short t; int size; bool counter;
                     Jet.ParseDecl(r.IsDBNull(2) ? "" : r.GetString(2), out t, out size, out counter);
-                    list.Add(new Field(r.GetString(1), t, size) { attributes = counter ? 17 : (t == 10 || t == 12 ? 2 : 1) });
+                    list.Add(new Field(r.GetString(1), t, size) { attributes = counter ? 17 : (t == (int)DataTypeEnum.dbText || t == (int)DataTypeEnum.dbMemo ? 2 : 1) });
                 }
             if (list.Count > 0 && HasTable("MSysDaoFields"))
                 using (var c = Cmd("SELECT fld, azl, dflt FROM MSysDaoFields WHERE tbl=@a0", table))
@@ -267,7 +267,7 @@ namespace DAO
 
         public Property CreateProperty(object Name = null, object Type = null, object Value = null, object DDL = null)
         {
-            int t = Type == null ? 10 : Convert.ToInt32(Type);
+            int t = Type == null ? (int)DataTypeEnum.dbText : Convert.ToInt32(Type);
             return new Property(null, Convert.ToString(Name), t, Jet.Coerce(Value, t));
         }
 
@@ -278,10 +278,10 @@ namespace DAO
             string s = Name.Trim();
             if (!Regex.IsMatch(s, @"^(select|parameters)\b", RegexOptions.IgnoreCase))
             {
-                if (type == 0) type = 1;   // a bare table name opens a table-type recordset
+                if (type == 0) type = (int)RecordsetTypeEnum.dbOpenTable;   // a bare table name opens a table-type recordset
                 s = "SELECT * FROM [" + s.Trim('[', ']') + "]";
             }
-            else if (type == 0) type = 2;
+            else if (type == 0) type = (int)RecordsetTypeEnum.dbOpenDynaset;
             return new Recordset(this, s, type, null);
         }
 
@@ -364,15 +364,15 @@ namespace DAO
         static int TypeOf(string t)
         {
             t = t.ToLowerInvariant();
-            if (t.StartsWith("short") || t.StartsWith("integer") || t.StartsWith("smallint")) return 3;
-            if (t.StartsWith("long") || t.StartsWith("int")) return 4;
-            if (t.StartsWith("date") || t.StartsWith("time")) return 8;
-            if (t.StartsWith("text") || t.StartsWith("char") || t.StartsWith("varchar") || t.StartsWith("string")) return 10;
-            if (t.StartsWith("currency") || t.StartsWith("money")) return 5;
-            if (t.StartsWith("double") || t.StartsWith("float") || t.StartsWith("ieeedouble")) return 7;
-            if (t.StartsWith("single") || t.StartsWith("real") || t.StartsWith("ieeesingle")) return 6;
-            if (t.StartsWith("bit") || t.StartsWith("yesno") || t.StartsWith("logical") || t.StartsWith("bool")) return 1;
-            if (t.StartsWith("byte")) return 2;
+            if (t.StartsWith("short") || t.StartsWith("integer") || t.StartsWith("smallint")) return (int)DataTypeEnum.dbInteger;
+            if (t.StartsWith("long") || t.StartsWith("int")) return (int)DataTypeEnum.dbLong;
+            if (t.StartsWith("date") || t.StartsWith("time")) return (int)DataTypeEnum.dbDate;
+            if (t.StartsWith("text") || t.StartsWith("char") || t.StartsWith("varchar") || t.StartsWith("string")) return (int)DataTypeEnum.dbText;
+            if (t.StartsWith("currency") || t.StartsWith("money")) return (int)DataTypeEnum.dbCurrency;
+            if (t.StartsWith("double") || t.StartsWith("float") || t.StartsWith("ieeedouble")) return (int)DataTypeEnum.dbDouble;
+            if (t.StartsWith("single") || t.StartsWith("real") || t.StartsWith("ieeesingle")) return (int)DataTypeEnum.dbSingle;
+            if (t.StartsWith("bit") || t.StartsWith("yesno") || t.StartsWith("logical") || t.StartsWith("bool")) return (int)DataTypeEnum.dbBoolean;
+            if (t.StartsWith("byte")) return (int)DataTypeEnum.dbByte;
             return 0;
         }
 
@@ -383,7 +383,7 @@ namespace DAO
         public Recordset OpenRecordset(object Type = null, object Options = null, object LockEdit = null)
         {
             db.Check();
-            int type = Type == null ? 2 : Convert.ToInt32(Type);
+            int type = Type == null ? (int)RecordsetTypeEnum.dbOpenDynaset : Convert.ToInt32(Type);
             var values = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
             foreach (Parameter p in parameters) values[p.Name] = p.Value;
             return new Recordset(db, body, type, values);

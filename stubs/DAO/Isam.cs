@@ -66,7 +66,7 @@ namespace DAO
                 string name = Enc.GetString(b, o, len);
                 char kind = (char)b[o + 11];
                 int size = b[o + 16], dec = b[o + 17];
-                short type = kind == 'C' ? (short)10 : kind == 'N' || kind == 'F' ? (short)7 : kind == 'D' ? (short)8 : kind == 'L' ? (short)1 : (short)12;
+                short type = kind == 'C' ? (short)DataTypeEnum.dbText : kind == 'N' || kind == 'F' ? (short)DataTypeEnum.dbDouble : kind == 'D' ? (short)DataTypeEnum.dbDate : kind == 'L' ? (short)DataTypeEnum.dbBoolean : (short)DataTypeEnum.dbMemo;
                 h.Fields.Add(new Field(name, type, size));
                 h.Kinds.Add(kind); h.Decimals.Add(dec);
             }
@@ -115,13 +115,13 @@ namespace DAO
             foreach (var f in fields)
             {
                 char kind; int len, dec = 0;
-                switch (f.type)
+                switch ((DataTypeEnum)f.type)
                 {
-                    case 10: kind = 'C'; len = f.size > 0 ? Math.Min(f.size, 254) : 254; break;
-                    case 8: kind = 'D'; len = 8; break;
-                    case 1: kind = 'L'; len = 1; break;
-                    case 2: case 3: case 4: kind = 'N'; len = 11; break;
-                    case 5: case 6: case 7: kind = 'N'; len = 20; dec = 4; break;
+                    case DataTypeEnum.dbText: kind = 'C'; len = f.size > 0 ? Math.Min(f.size, 254) : 254; break;
+                    case DataTypeEnum.dbDate: kind = 'D'; len = 8; break;
+                    case DataTypeEnum.dbBoolean: kind = 'L'; len = 1; break;
+                    case DataTypeEnum.dbByte: case DataTypeEnum.dbInteger: case DataTypeEnum.dbLong: kind = 'N'; len = 11; break;
+                    case DataTypeEnum.dbCurrency: case DataTypeEnum.dbSingle: case DataTypeEnum.dbDouble: kind = 'N'; len = 20; dec = 4; break;
                     default: kind = 'C'; len = 254; break;
                 }
                 var d = new byte[32];
@@ -227,7 +227,7 @@ namespace DAO
                     if (!(v is DateTime)) dates = false;
                     if (!(v is double || v is int || v is long || v is decimal)) numbers = false;
                 }
-                types[i] = !some ? 10 : dates ? 8 : numbers ? 7 : 10;
+                types[i] = !some ? (int)DataTypeEnum.dbText : dates ? (int)DataTypeEnum.dbDate : numbers ? (int)DataTypeEnum.dbDouble : (int)DataTypeEnum.dbText;
             }
             var sb = new StringBuilder("CREATE TABLE " + Jet.Quote(name) + " (");
             for (int i = 0; i < n; i++) sb.Append(i > 0 ? ", " : "").Append(Jet.Quote(names[i])).Append(' ').Append(Jet.Decl(types[i], 255, 0));

@@ -66,17 +66,17 @@ namespace DAO
         // ---------- types ----------
         internal static string Decl(int type, int size, int attributes)
         {
-            switch (type)
+            switch ((DataTypeEnum)type)
             {
-                case 1: return "JET_BOOL";
-                case 2: return "JET_BYTE";
-                case 3: return "JET_SHORT";
-                case 4: return (attributes & 16) != 0 ? "JET_COUNTER" : "JET_LONG";
-                case 5: return "JET_CURRENCY";
-                case 6: return "JET_SINGLE";
-                case 7: return "JET_DOUBLE";
-                case 8: return "JET_DATE";
-                case 10: return "JET_TEXT(" + (size > 0 ? size : 255) + ") COLLATE JETTEXT";
+                case DataTypeEnum.dbBoolean: return "JET_BOOL";
+                case DataTypeEnum.dbByte: return "JET_BYTE";
+                case DataTypeEnum.dbInteger: return "JET_SHORT";
+                case DataTypeEnum.dbLong: return (attributes & (int)FieldAttributeEnum.dbAutoIncrField) != 0 ? "JET_COUNTER" : "JET_LONG";
+                case DataTypeEnum.dbCurrency: return "JET_CURRENCY";
+                case DataTypeEnum.dbSingle: return "JET_SINGLE";
+                case DataTypeEnum.dbDouble: return "JET_DOUBLE";
+                case DataTypeEnum.dbDate: return "JET_DATE";
+                case DataTypeEnum.dbText: return "JET_TEXT(" + (size > 0 ? size : 255) + ") COLLATE JETTEXT";
                 default: return "JET_MEMOTEXT COLLATE JETTEXT";
             }
         }
@@ -89,30 +89,30 @@ namespace DAO
             string d = decl.ToUpperInvariant();
             if (d.StartsWith("JET_TEXT"))
             {
-                type = 10; size = 255;
+                type = (short)DataTypeEnum.dbText; size = 255;
                 var m = Regex.Match(d, @"\((\d+)\)");
                 if (m.Success) size = int.Parse(m.Groups[1].Value, CultureInfo.InvariantCulture);
                 return;
             }
             switch (d.Split(' ')[0])
             {
-                case "JET_BOOL": type = 1; size = 1; return;
-                case "JET_BYTE": type = 2; size = 1; return;
-                case "JET_SHORT": type = 3; size = 2; return;
-                case "JET_LONG": type = 4; size = 4; return;
-                case "JET_COUNTER": type = 4; size = 4; counter = true; return;
-                case "JET_CURRENCY": type = 5; size = 8; return;
-                case "JET_SINGLE": type = 6; size = 4; return;
-                case "JET_DOUBLE": type = 7; size = 8; return;
-                case "JET_DATE": type = 8; size = 8; return;
-                case "JET_MEMOTEXT": type = 12; return;
+                case "JET_BOOL": type = (short)DataTypeEnum.dbBoolean; size = 1; return;
+                case "JET_BYTE": type = (short)DataTypeEnum.dbByte; size = 1; return;
+                case "JET_SHORT": type = (short)DataTypeEnum.dbInteger; size = 2; return;
+                case "JET_LONG": type = (short)DataTypeEnum.dbLong; size = 4; return;
+                case "JET_COUNTER": type = (short)DataTypeEnum.dbLong; size = 4; counter = true; return;
+                case "JET_CURRENCY": type = (short)DataTypeEnum.dbCurrency; size = 8; return;
+                case "JET_SINGLE": type = (short)DataTypeEnum.dbSingle; size = 4; return;
+                case "JET_DOUBLE": type = (short)DataTypeEnum.dbDouble; size = 8; return;
+                case "JET_DATE": type = (short)DataTypeEnum.dbDate; size = 8; return;
+                case "JET_MEMOTEXT": type = (short)DataTypeEnum.dbMemo; return;
             }
-            if (d.Contains("CHAR") || d.Contains("TEXT") || d.Contains("CLOB")) { type = 10; size = 255; }
-            else if (d.Contains("BOOL") || d == "BIT") { type = 1; size = 1; }
-            else if (d.Contains("INT")) { type = 4; size = 4; }
-            else if (d.Contains("REAL") || d.Contains("DOUB") || d.Contains("FLOA")) { type = 7; size = 8; }
-            else if (d.Contains("DATE") || d.Contains("TIME")) { type = 8; size = 8; }
-            else if (d.Contains("MONEY") || d.Contains("CURR") || d.Contains("DEC") || d.Contains("NUM")) { type = 5; size = 8; }
+            if (d.Contains("CHAR") || d.Contains("TEXT") || d.Contains("CLOB")) { type = (short)DataTypeEnum.dbText; size = 255; }
+            else if (d.Contains("BOOL") || d == "BIT") { type = (short)DataTypeEnum.dbBoolean; size = 1; }
+            else if (d.Contains("INT")) { type = (short)DataTypeEnum.dbLong; size = 4; }
+            else if (d.Contains("REAL") || d.Contains("DOUB") || d.Contains("FLOA")) { type = (short)DataTypeEnum.dbDouble; size = 8; }
+            else if (d.Contains("DATE") || d.Contains("TIME")) { type = (short)DataTypeEnum.dbDate; size = 8; }
+            else if (d.Contains("MONEY") || d.Contains("CURR") || d.Contains("DEC") || d.Contains("NUM")) { type = (short)DataTypeEnum.dbCurrency; size = 8; }
         }
 
         // ---------- values ----------
@@ -150,17 +150,17 @@ namespace DAO
         {
             if (v is Field) v = ((Field)v).Value;
             if (IsNull(v)) return DBNull.Value;
-            switch (type)
+            switch ((DataTypeEnum)type)
             {
-                case 1: return Conversions.ToBoolean(v);
-                case 2: return Conversions.ToByte(v);
-                case 3: return Conversions.ToShort(v);
-                case 4: return Conversions.ToInteger(v);
-                case 5: return Math.Round(Conversions.ToDecimal(v), 4);
-                case 6: return Conversions.ToSingle(v);
-                case 7: return Conversions.ToDouble(v);
-                case 8: return ToDate(v);
-                case 10: case 12: return Conversions.ToString(v);
+                case DataTypeEnum.dbBoolean: return Conversions.ToBoolean(v);
+                case DataTypeEnum.dbByte: return Conversions.ToByte(v);
+                case DataTypeEnum.dbInteger: return Conversions.ToShort(v);
+                case DataTypeEnum.dbLong: return Conversions.ToInteger(v);
+                case DataTypeEnum.dbCurrency: return Math.Round(Conversions.ToDecimal(v), 4);
+                case DataTypeEnum.dbSingle: return Conversions.ToSingle(v);
+                case DataTypeEnum.dbDouble: return Conversions.ToDouble(v);
+                case DataTypeEnum.dbDate: return ToDate(v);
+                case DataTypeEnum.dbText: case DataTypeEnum.dbMemo: return Conversions.ToString(v);
                 default: return v;
             }
         }
@@ -183,18 +183,18 @@ namespace DAO
         internal static object FromStore(object raw, int type)
         {
             // A Jet Yes/No field holds no Null: one never set reads as No.
-            if (IsNull(raw)) return type == 1 ? (object)false : DBNull.Value;
-            switch (type)
+            if (IsNull(raw)) return type == (int)DataTypeEnum.dbBoolean ? (object)false : DBNull.Value;
+            switch ((DataTypeEnum)type)
             {
-                case 1: return raw is string ? Conversions.ToBoolean(raw) : Convert.ToDouble(raw) != 0;
-                case 2: return Convert.ToByte(raw, CultureInfo.InvariantCulture);
-                case 3: return Convert.ToInt16(raw, CultureInfo.InvariantCulture);
-                case 4: return Convert.ToInt32(raw, CultureInfo.InvariantCulture);
-                case 5: return Math.Round(Convert.ToDecimal(raw, CultureInfo.InvariantCulture), 4);
-                case 6: return Convert.ToSingle(raw, CultureInfo.InvariantCulture);
-                case 7: return Convert.ToDouble(raw, CultureInfo.InvariantCulture);
-                case 8: return raw is string ? ToDate(raw) : DateTime.FromOADate(Convert.ToDouble(raw, CultureInfo.InvariantCulture));
-                case 10: case 12: return Convert.ToString(raw, CultureInfo.InvariantCulture);
+                case DataTypeEnum.dbBoolean: return raw is string ? Conversions.ToBoolean(raw) : Convert.ToDouble(raw) != 0;
+                case DataTypeEnum.dbByte: return Convert.ToByte(raw, CultureInfo.InvariantCulture);
+                case DataTypeEnum.dbInteger: return Convert.ToInt16(raw, CultureInfo.InvariantCulture);
+                case DataTypeEnum.dbLong: return Convert.ToInt32(raw, CultureInfo.InvariantCulture);
+                case DataTypeEnum.dbCurrency: return Math.Round(Convert.ToDecimal(raw, CultureInfo.InvariantCulture), 4);
+                case DataTypeEnum.dbSingle: return Convert.ToSingle(raw, CultureInfo.InvariantCulture);
+                case DataTypeEnum.dbDouble: return Convert.ToDouble(raw, CultureInfo.InvariantCulture);
+                case DataTypeEnum.dbDate: return raw is string ? ToDate(raw) : DateTime.FromOADate(Convert.ToDouble(raw, CultureInfo.InvariantCulture));
+                case DataTypeEnum.dbText: case DataTypeEnum.dbMemo: return Convert.ToString(raw, CultureInfo.InvariantCulture);
             }
             // an expression column: Jet gives Long for whole numbers and Date for dates
             if (raw is long) { long l = (long)raw; return (l >= int.MinValue && l <= int.MaxValue) ? (object)(int)l : l; }

@@ -177,7 +177,7 @@ namespace DAO
             {
                 Check();
                 int total = rows.Count - deletedCount;
-                if (type == 1) return total;
+                if (type == (int)RecordsetTypeEnum.dbOpenTable) return total;
                 return Math.Max(0, Math.Min(total, maxVisited + 1 - deletedCount + added));
             }
         }
@@ -287,7 +287,7 @@ namespace DAO
                 if (idx < 0) return null;
                 if (!used.Contains(idx)) used.Add(idx);
                 var t = FieldObjects[idx].type;
-                return t == 10 || t == 12 ? "(@c" + idx + " COLLATE JETTEXT)" : "@c" + idx;
+                return t == (int)DataTypeEnum.dbText || t == (int)DataTypeEnum.dbMemo ? "(@c" + idx + " COLLATE JETTEXT)" : "@c" + idx;
             });
             SqliteConnection cn = db.Cn;
             if (cn == null)

@@ -133,9 +133,9 @@ namespace DAO
 
         public Field CreateField(object Name = null, object Type = null, object Size = null)
         {
-            int t = Type == null ? 10 : Convert.ToInt32(Type);
-            int size = Size != null ? Convert.ToInt32(Size) : (t == 10 ? 255 : 0);
-            return new Field(Name == null ? "" : Convert.ToString(Name), (short)t, size) { attributes = t == 10 || t == 12 ? 2 : 1 };
+            int t = Type == null ? (int)DataTypeEnum.dbText : Convert.ToInt32(Type);
+            int size = Size != null ? Convert.ToInt32(Size) : (t == (int)DataTypeEnum.dbText ? 255 : 0);
+            return new Field(Name == null ? "" : Convert.ToString(Name), (short)t, size) { attributes = t == (int)DataTypeEnum.dbText || t == (int)DataTypeEnum.dbMemo ? 2 : 1 };
         }
 
         public Index CreateIndex(object Name = null) { return new Index(Name == null ? "" : Convert.ToString(Name)); }
@@ -149,7 +149,7 @@ namespace DAO
                 if (db.IsDbf) throw new DAOException("Operation is not supported for this type of object.");
                 db.EnsureMeta();
                 db.Exec("ALTER TABLE " + Jet.Quote(name) + " ADD COLUMN " + Jet.Quote(f.name) + " " + Jet.Decl(f.type, f.size, f.attributes));
-                if ((f.attributes & 16) != 0)   // a new counter numbers the rows already there
+                if ((f.attributes & (int)FieldAttributeEnum.dbAutoIncrField) != 0)   // a new counter numbers the rows already there
                     db.Exec("UPDATE " + Jet.Quote(name) + " SET " + Jet.Quote(f.name) + "=rowid");
                 db.SetMeta(name, f.name, f.allowZeroLength, f.defaultValue);
                 db.Changed(true);
@@ -257,7 +257,7 @@ namespace DAO
         public int Attributes
         {
             get { return attributes; }
-            set { attributes = value; if ((value & 16) != 0) counter = true; }
+            set { attributes = value; if ((value & (int)FieldAttributeEnum.dbAutoIncrField) != 0) counter = true; }
         }
 
         public bool AllowZeroLength
