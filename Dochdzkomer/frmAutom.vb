@@ -7,8 +7,8 @@ Partial Friend Class frmAutom
 	''' The automatic start list that frmMain keeps in doch.ini (frmautom_pocet, the lines
 	''' frmautom_jednotlive(1..pocet) and frmautom_subor): which file the unattended run
 	''' (/nacitaj=) fills, and when. Each line is the time, a space and the eight Check1 marks
-	''' (Monday to Sunday, then "fill in the data") as 0/1. Nothing in the sources starts the run
-	''' by these lines; they are kept for the scheduler outside the program.
+	''' (Monday to Sunday, then "fill in the data") as 0/1. The program itself starts no run by
+	''' these lines; they are kept for the scheduler outside it.
 	''' </summary>
 	Private Function Check1(ByVal Index As Short) As System.Windows.Forms.CheckBox
 		Check1 = Choose(Index + 1, _Check1_0, _Check1_1, _Check1_2, _Check1_3, _Check1_4, _Check1_5, _Check1_6, _Check1_7)

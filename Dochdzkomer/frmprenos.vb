@@ -6,8 +6,8 @@ Partial Friend Class frmprenos
 	''' <summary>
 	''' The settings of the worked-time transfer, kept in the database properties that nacitprenos
 	''' makes: prenostreba (Check1), prenosako (which of Option1 0..3) and prenospoko (Text1).
-	''' The sources hold no code that builds or sends worked time to the terminal, so OK only
-	''' stores these settings.
+	''' The program builds and sends no worked time to the terminal, so OK only stores these
+	''' settings.
 	''' </summary>
 	Private Function Option1(ByVal Index As Short) As System.Windows.Forms.RadioButton
 		Option1 = Choose(Index + 1, _Option1_0, _Option1_1, _Option1_2, _Option1_3)
