@@ -4,7 +4,7 @@ Partial Friend Class Frmzobrazprip
 	Inherits System.Windows.Forms.Form
 
 	''' <summary>
-	''' Which rows and columns the summary under the attendance shows (Modulespol.3.vb ShowSumar):
+	''' Which rows and columns the summary under the attendance shows (Modulespol.SummaryGrid.vb ShowSumar):
 	''' frmzobrazsumar(0..20), the weights frmzobrazsumar2(13..17, 24, 25) and zobrazpamkod.
 	''' frmMain keeps them in doch.ini's Zobrazvsummar block. Flags that are tested as Boolean
 	''' hold -1 when set; flags that count rows or columns hold 1, as doch.ini reads them.

@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Net.Sockets
 ''' <summary>
 ''' The terminal link, used by frmMain.ComReceiv. Two transports, chosen by the Serialport setting
-''' (frmMain.28.vb): CommPort 1..10 opens a serial port at 9600 baud, no parity, 8 data bits, 1 stop
+''' (frmMain.TimersAndSwitches.vb): CommPort 1..10 opens a serial port at 9600 baud, no parity, 8 data bits, 1 stop
 ''' bit; nastavserver = True (SerialPort above 10 in doch.ini) connects over TCP to nazovserveru:port1.
 ''' Both carry the raw request and reply bytes.
 ''' Linux has no COMn names: the device of COMn is read from the environment variable

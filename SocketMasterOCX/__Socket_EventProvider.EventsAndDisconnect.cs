@@ -6,7 +6,7 @@ namespace SocketMasterOCX
 	internal sealed partial class __Socket_EventProvider
 	{
 		/// <summary>
-		/// The __Socket_Event events map onto the add_/remove_ methods above.
+		/// The __Socket_Event events map onto the add_/remove_ methods in the other part of this class.
 		/// </summary>
 		event __Socket_CloseSckEventHandler __Socket_Event.CloseSckEvent { add { this.add_CloseSck(value); } remove { this.remove_CloseSck(value); } }
 		event __Socket_ConnectEventHandler __Socket_Event.ConnectEvent { add { this.add_Connect(value); } remove { this.remove_Connect(value); } }

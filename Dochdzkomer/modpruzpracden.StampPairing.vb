@@ -1,6 +1,6 @@
 Partial Module modpruzpracden
     ''' <summary>
-    ''' The download's ProcessData (frmMain.25.vb): closes open arrivals and stores the new pairs of
+    ''' The download's ProcessData (frmMain.StampDownload.vb): closes open arrivals and stores the new pairs of
     ''' stamps as Peciatky records. Without uzavri the open arrivals stay open; podmienka limits
     ''' them (sprav).
     ''' </summary>

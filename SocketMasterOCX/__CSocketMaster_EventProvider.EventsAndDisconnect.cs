@@ -6,7 +6,7 @@ namespace SocketMasterOCX
 	internal sealed partial class __CSocketMaster_EventProvider
 	{
 		/// <summary>
-		/// The __CSocketMaster_Event events map onto the add_/remove_ methods above.
+		/// The __CSocketMaster_Event events map onto the add_/remove_ methods in the other part of this class.
 		/// </summary>
 		event __CSocketMaster_CloseSckEventHandler __CSocketMaster_Event.CloseSckEvent { add { this.add_CloseSck(value); } remove { this.remove_CloseSck(value); } }
 		event __CSocketMaster_ConnectEventHandler __CSocketMaster_Event.ConnectEvent { add { this.add_Connect(value); } remove { this.remove_Connect(value); } }
