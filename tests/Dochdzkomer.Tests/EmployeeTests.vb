@@ -2,14 +2,6 @@ Imports System.Windows.Forms
 Imports Dochádzkomer
 
 Public Class EmployeeTests
-    ''' <summary>Answers the next InputBox (a plain Form) with this text.</summary>
-    Private Shared Sub AnswerInputBox(text As String)
-        Harness.DialogHandlers("Form") = Sub(f)
-                                             f.Controls.OfType(Of TextBox)().First().Text = text
-                                             f.DialogResult = DialogResult.OK
-                                         End Sub
-    End Sub
-
     ''' <summary>Fills frmPerson with a name (and a card code) and clicks OK; frmNastav then gets OK.</summary>
     Friend Shared Sub AnswerPerson(name As String, Optional code As String = "")
         Harness.DialogHandlers("frmPerson") = Sub(f)
@@ -127,14 +119,14 @@ Public Class EmployeeTests
     Public Sub NewEmployeeRefusedAtLicensedCount()
         Harness.Run(Sub()
                         Dim f = BioTouchFile()
-                        ExportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Adam", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
+                        ImportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Adam", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
                         pocet_pindex = 2
                         Harness.Messages.Clear()
                         AnswerPerson("Cyril")
                         f._tbPersons_Button2.PerformClick()
                         Assert.Contains(Harness.Messages, Function(m) m.Contains(error_1 & " 2 " & error_2))
                         Harness.Messages.Clear()
-                        ExportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Dusan", "0000000000000D04", "1"})})
+                        ImportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Dusan", "0000000000000D04", "1"})})
                         Assert.Contains(Harness.Messages, Function(m) m.Contains(error_1 & " 2 " & error_2))
                         pocet_pindex = 100
                         Assert.Equal(2, Count("SELECT count(*) FROM Persons"))

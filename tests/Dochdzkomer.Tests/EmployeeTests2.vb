@@ -2,14 +2,6 @@ Imports System.Windows.Forms
 Imports Dochádzkomer
 
 Public Class EmployeeTests2
-    ''' <summary>Answers the next InputBox (a plain Form) with this text.</summary>
-    Friend Shared Sub AnswerInputBox(text As String)
-        Harness.DialogHandlers("Form") = Sub(f)
-                                             f.Controls.OfType(Of TextBox)().First().Text = text
-                                             f.DialogResult = DialogResult.OK
-                                         End Sub
-    End Sub
-
     ''' <summary>Fills frmPerson with a name (when given) and clicks OK; frmNastav then gets OK.</summary>
     Friend Shared Sub AnswerPerson(Optional name As String = Nothing)
         Harness.DialogHandlers("frmPerson") = Sub(f)

@@ -1,84 +1,107 @@
-Imports System.IO.Compression
+Imports System.Text
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-Public Class ExportTests
-    ''' <summary>
-    ''' Writes a one-sheet .xlsx workbook (sheet "zosit", first row the column names, inline
-    ''' strings) with System.IO.Compression: the smallest file the import's Excel reader takes.
-    ''' </summary>
-    Friend Shared Function Workbook(rows As String()()) As String
-        Dim file = Path.Combine(Harness.NewFolder(), "ludia.xlsx")
-        Dim cells As New Text.StringBuilder()
-        For r = 0 To rows.Length - 1
-            cells.Append("<row r=""" & (r + 1) & """>")
-            For c = 0 To rows(r).Length - 1
-                cells.Append("<c r=""" & ChrW(65 + c) & (r + 1) & """ t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(rows(r)(c)) & "</t></is></c>")
-            Next
-            cells.Append("</row>")
-        Next
-        Dim parts As New Dictionary(Of String, String) From {
-            {"[Content_Types].xml", "<?xml version=""1.0"" encoding=""UTF-8""?><Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>"},
-            {"_rels/.rels", "<?xml version=""1.0"" encoding=""UTF-8""?><Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/officeDocument"" Target=""xl/workbook.xml""/></Relationships>"},
-            {"xl/workbook.xml", "<?xml version=""1.0"" encoding=""UTF-8""?><workbook xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main"" xmlns:r=""http://schemas.openxmlformats.org/officeDocument/2006/relationships""><sheets><sheet name=""zosit"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>"},
-            {"xl/_rels/workbook.xml.rels", "<?xml version=""1.0"" encoding=""UTF-8""?><Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""http://schemas.openxmlformats.org/officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"},
-            {"xl/worksheets/sheet1.xml", "<?xml version=""1.0"" encoding=""UTF-8""?><worksheet xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""><sheetData>" & cells.ToString() & "</sheetData></worksheet>"}}
-        Using z = ZipFile.Open(file, ZipArchiveMode.Create)
-            For Each p In parts
-                Using w As New StreamWriter(z.CreateEntry(p.Key).Open())
-                    w.Write(p.Value)
-                End Using
-            Next
-        End Using
-        Return file
-    End Function
-
-    ''' <summary>Imports employees through Súbor → Import pracovníkov (the touch-only mode keeps the terminal out).</summary>
-    Friend Shared Sub Import(f As frmMain, rows As String()())
-        If datadb.OpenRecordset("SELECT * FROM Oddelenia").EOF Then
-            Dim rs = datadb.OpenRecordset("SELECT * FROM Oddelenia")
-            rs.AddNew() : rs.Fields(0).Value = 1 : rs.Fields(1).Value = "Výroba" : rs.Fields(4).Value = -1 : rs.Update()
-            f.ShowGroups()
-        End If
-        lentouch = True
-        Harness.AnswerFileDialog(f.CommonDialog2Open, Workbook(rows).Replace("/", "\"))
-        f.mnuhromadne_Click(f.mnuhromadne, EventArgs.Empty)
+Public Class ExportTests2
+    ''' <summary>Runs Súbor → Export…, answers the save dialog with the file and clicks the button (all people checked, or nobody).</summary>
+    Friend Shared Sub Export(f As frmMain, button As String, file As String, Optional nobody As Boolean = False)
+        Harness.DialogHandlers("Frmexport") = Sub(x)
+                                                   Dim v = DirectCast(x, Frmexport)
+                                                   v.BeginInvoke(Sub()
+                                                                     Try
+                                                                         If nobody Then For i = 0 To v.List2.Items.Count - 1 : v.List2.SetItemChecked(i, False) : Next
+                                                                         Harness.AnswerFileDialog(v.CommonDialog1Save, file.Replace("/", "\"))
+                                                                         Dim b = DirectCast(CallByName(v, button, CallType.Get), Button)
+                                                                         ' Command1 and Command2 are hidden in the designer: their handler runs as their click would.
+                                                                         If b.Visible Then b.PerformClick() Else Harness.CallPrivate(v, button & "_Click", b, EventArgs.Empty)
+                                                                     Finally
+                                                                         v.Close()
+                                                                     End Try
+                                                                 End Sub)
+                                               End Sub
+        f.mnuexport_Click(f.mnuexport, EventArgs.Empty)
     End Sub
 
-    ''' <summary>A fresh database with two employees, Adam and Beata, imported from a workbook.</summary>
-    Friend Shared Function TwoPeople() As frmMain
-        Dim f = Harness.NewDatabaseFile()
-        f.SDatabase = 2 ' current employees, as doch.ini sets it at start
-        Import(f, {({"meno", "kod", "oddelenie"}), ({"Adam", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
-        Return f
+    ''' <summary>Reads a .dbf file: the field names, then each record's trimmed values, joined by "|".</summary>
+    Friend Shared Function ReadDbf(file As String) As List(Of String)
+        Dim b = IO.File.ReadAllBytes(file)
+        Dim count = BitConverter.ToInt32(b, 4), hlen = BitConverter.ToUInt16(b, 8), rlen = BitConverter.ToUInt16(b, 10)
+        Dim enc = Encoding.GetEncoding(1250)
+        Dim names As New List(Of String), sizes As New List(Of Integer)
+        Dim o = 32
+        Do While b(o) <> &HD
+            names.Add(enc.GetString(b, o, 11).TrimEnd(ChrW(0)))
+            sizes.Add(b(o + 16))
+            o += 32
+        Loop
+        Dim l As New List(Of String) From {String.Join("|", names)}
+        For r = 0 To count - 1
+            Dim p = hlen + r * rlen + 1
+            Dim vals As New List(Of String)
+            For Each s In sizes
+                vals.Add(enc.GetString(b, p, s).Trim())
+                p += s
+            Next
+            l.Add(String.Join("|", vals))
+        Next
+        Return l
     End Function
 
     <Fact>
-    Public Sub ImportEmployeesFromWorkbook()
+    Public Sub ExportDbfWritesATableOfEachPersonsStamps()
         Harness.Run(Sub()
                         Dim f = Harness.NewDatabaseFile()
-                        Import(f, {({"meno", "kod", "oscis", "birth"}), ({"Adam", "0000000000000a01", "77", "1.2.1995"}), ({"Beata", "0000000000000B02", "", ""})})
-                        Dim rs = datadb.OpenRecordset("SELECT Name, Kode, kodj, Birth, State FROM Persons ORDER BY Name")
-                        Assert.False(rs.EOF, String.Join(" | ", Harness.Messages))
-                        Assert.Equal("Adam", Trim(rs.Fields(0).Value))
-                        Assert.Equal("0000000000000A01", CStr(rs.Fields(1).Value))
-                        Assert.Equal("77", CStr(rs.Fields(2).Value))
-                        Assert.Equal(#2/1/1995#, CDate(rs.Fields(3).Value))
-                        rs.MoveNext()
-                        Assert.Equal("Beata", Trim(rs.Fields(0).Value))
-                        rs.MoveNext()
-                        Assert.True(rs.EOF)
+                        f.SDatabase = 2
+                        ' A space within the first 8 letters of a name: its tables are [dJana Ko] and [sJana Ko].
+                        ExportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Jana Kováčová", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
+                        BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
+                        Dim dir = Harness.NewFolder()
+                        Export(f, "Command1", Path.Combine(dir, "vystup.dbf"))
+                        Dim files = IO.Directory.GetFiles(dir).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x).ToList()
+                        Assert.Equal({"dBeata.dbf", "dJana Ko.dbf", "sBeata.dbf", "sJana Ko.dbf", "summar.dbf"}, files)
+                        Dim rows = {"06.05.  Po|07:00  -  15:00||1. smena|7,5|7,5|||", "07.05.  Ut|07:00  -  15:00||1. smena|7,5|7,5|||"}
+                        For Each t In {"dJana Ko.dbf", "dBeata.dbf"}
+                            Dim d = ReadDbf(Path.Combine(dir, t))
+                            Assert.Equal("Dátum|Príchod-Od|Dôvod odch|Typ doch.|Riad. sm.|Odpr. sp.|Iné|Poč. h.|- NV|Poznámky", d(0))
+                            ' The last column (Poznámky) carries the bulk insert's correction note.
+                            Assert.Equal(rows, d.Skip(1).Select(Function(r) r.Substring(0, r.LastIndexOf("|"c))))
+                        Next
+                        Assert.Contains("Odpracovaných spolu:|15,0 h|", ReadDbf(Path.Combine(dir, "sJana Ko.dbf")))
+                        Assert.Contains("Odpracovaných spolu:|15,0 h|", ReadDbf(Path.Combine(dir, "sBeata.dbf")))
+                        Assert.Contains("Odpracovaných spolu:|30,0 h|", ReadDbf(Path.Combine(dir, "summar.dbf")))
                     End Sub)
     End Sub
 
-    ''' <summary>A code given twice in the sheet, once with a trailing space, stops the import: nobody is added.</summary>
     <Fact>
-    Public Sub ImportStopsAtACodeGivenTwice()
+    Public Sub ExportTxtWritesEachPersonsStampsAndSums()
         Harness.Run(Sub()
-                        Dim f = Harness.NewDatabaseFile()
-                        Import(f, {({"meno", "kod"}), ({"Adam", "0000000000000A01"}), ({"Beata", "0000000000000A01 "})})
-                        Assert.Contains(Harness.Messages, Function(m) m.Contains("0000000000000A01 je spomenutý 2 krát"))
-                        Assert.Empty(Rows("SELECT Name FROM Persons"))
+                        Dim f = ExportTests.TwoPeople()
+                        BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
+                        Dim file = Path.Combine(Harness.NewFolder(), "vystup.txt")
+                        Export(f, "Command2", file)
+                        Dim lines = IO.File.ReadAllLines(file, Encoding.GetEncoding(1250)).Select(Function(x) x.TrimEnd()).ToList()
+                        Assert.Equal("Výpis pečiatok pre oddelenie Všetky", lines(0))
+                        Assert.Equal("Dochádzka pre zamestnanec:Adam", lines(2))
+                        Assert.StartsWith("06.05.  Po    07:00  -  15:00                   1. smena   7,5      7,5", lines(6))
+                        Assert.Contains("Dochádzka pre zamestnanec:Beata", lines)
+                        Dim whole = lines.IndexOf("Summár celého oddelenia")
+                        Assert.True(whole > 0, String.Join(" | ", Harness.Messages))
+                        Assert.Equal("Odpracovaných spolu:          30,0 h", lines(whole + 6))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExportWithNobodyCheckedWritesNothing()
+        Harness.Run(Sub()
+                        Dim f = ExportTests.TwoPeople()
+                        BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
+                        Dim dir = Harness.NewFolder()
+                        For Each b In {"Command1", "Command2", "Command6", "Command8"}
+                            Export(f, b, Path.Combine(dir, "vystup.txt"), True)
+                            ' The save dialog never came up, so its answer is still waiting.
+                            Assert.True(Harness.DialogHandlers.Remove("DialogForm"), b)
+                        Next
+                        Assert.Empty(IO.Directory.GetFiles(dir))
                     End Sub)
     End Sub
 End Class

@@ -176,6 +176,14 @@ Friend Module Harness
         Return r
     End Function
 
+    ''' <summary>Answers the next InputBox (a plain Form) with this text.</summary>
+    Public Sub AnswerInputBox(text As String)
+        DialogHandlers("Form") = Sub(f)
+                                     f.Controls.OfType(Of TextBox)().First().Text = text
+                                     f.DialogResult = DialogResult.OK
+                                 End Sub
+    End Sub
+
     ''' <summary>Answers the next file dialog of the program with this path.</summary>
     Public Sub AnswerFileDialog(dialog As FileDialog, path As String)
         DialogHandlers("DialogForm") = Sub(f)
