@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports Dochádzkomer
 
 ''' <summary>Absence, lateness and work-fund reports (toolbar report buttons and drop-downs, ShowDataCerp).</summary>
-Public Class ReportTests2
+Public Class AbsenceReportTests
     ''' <summary>Monday of this week: the reports run without a dialog over the current week.</summary>
     Private Shared Function Monday() As Date
         Return Today.AddDays(-((Today.DayOfWeek + 6) Mod 7))

@@ -37,7 +37,7 @@ Public Class BackupTests
     <Fact>
     Public Sub RebuildPairsBackupStampsOfCheckedPeopleInThePeriod()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
                         Dim adam = CInt(datadb.OpenRecordset("SELECT PIndex FROM Persons WHERE TRIM(Name) = 'Adam'").Fields(0).Value)
                         Backup(adam, 0, "6.5.2024 06:55", adam, 1, "6.5.2024 14:10", adam, 0, "8.5.2024 08:00", adam, 1, "8.5.2024 16:00")
@@ -76,7 +76,7 @@ Public Class BackupTests
     <Fact>
     Public Sub PamCodesAreSavedAndShownAgain()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         PamCodes(f, Sub(v) EnterCodes(v, "HODINY"))
                         Dim seen = ""
                         PamCodes(f, Sub(v) seen = v.Check2(0).Checked & ";" & v.Text1(0).Text & ";" & v.Check1(2).Checked & ";" & v.Combo1(2).SelectedIndex & ";" &
@@ -88,12 +88,12 @@ Public Class BackupTests
     <Fact>
     Public Sub PamExportWritesTheEnteredColumns()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
                         PamCodes(f, Sub(v) EnterCodes(v, "HODINY"))
                         Dim dir = Harness.NewFolder()
-                        ExportTests2.Export(f, "Command6", Path.Combine(dir, "pam.dbf"))
-                        Dim rows = ExportTests2.ReadDbf(Path.Combine(dir, "pam.dbf"))
+                        ExportTests.Export(f, "Command6", Path.Combine(dir, "pam.dbf"))
+                        Dim rows = ExportTests.ReadDbf(Path.Combine(dir, "pam.dbf"))
                         Assert.Empty(Harness.Messages.Skip(1))
                         Assert.Equal("OSCIS|KOD|HODINY", rows(0))
                         Assert.Equal(3, rows.Count)
@@ -104,7 +104,7 @@ Public Class BackupTests
     <Fact>
     Public Sub PamColumnWithNoItemIsShownWithNoItem()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         ' The third column is saved with no item chosen; opening the dialog again shows none.
                         PamCodes(f, Sub(v)
                                         EnterCodes(v, "HODINY")

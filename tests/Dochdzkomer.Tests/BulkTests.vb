@@ -58,7 +58,7 @@ Public Class BulkTests
     <Fact>
     Public Sub BulkDeleteRemovesThePeriodOfCheckedPeopleOnly()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         Insert(f, "6.5.2024", "8.5.2024", "22:00", "06:00", "1111111", {0, 1})
                         ' An arrival after the departure is a night shift: it ends the next day.
                         Assert.Equal({"1 06.05.2024 22:00-06:00 1", "1 07.05.2024 22:00-06:00 1", "1 08.05.2024 22:00-06:00 1"}, Stamps("Adam"))
@@ -72,7 +72,7 @@ Public Class BulkTests
     <Fact>
     Public Sub BulkEditsRefuseAPeriodThatEndsBeforeItStarts()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         Insert(f, "9.5.2024", "6.5.2024", "07:00", "15:00", "1111111", {0})
                         Assert.Empty(Stamps("Adam"))
                         Insert(f, "6.5.2024", "6.5.2024", "07:00", "15:00", "1111111", {0})
@@ -86,7 +86,7 @@ Public Class BulkTests
     <Fact>
     Public Sub BulkInsertWritesShiftStampsOnChosenWeekdays()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         ' 6.5.2024 is a Monday: Monday, Wednesday and Friday for Beata only.
                         Insert(f, "6.5.2024", "12.5.2024", "07:00", "15:30", "1010100", {1})
                         Assert.Contains("Údaje vložené", String.Join(" | ", Harness.Messages))
@@ -98,7 +98,7 @@ Public Class BulkTests
     <Fact>
     Public Sub BulkInsertOfTheFirstShiftCountsItByTheFirstShiftsSettings()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         Insert(f, "6.5.2024", "8.5.2024", "07:00", "15:30", "1110000", {0, 1})
                         ' Smena, hours of the 1st shift, hours in all, late arrival: Monday to Wednesday for both.
                         Assert.Equal(Enumerable.Repeat("1;8;8;0", 6), Harness.Rows("SELECT Smena, [1smena], HodinySpolu, OnesPrichod FROM Peciatky"))
@@ -108,7 +108,7 @@ Public Class BulkTests
     <Fact>
     Public Sub BulkInsertOfAnAbsenceOnDaysWithoutStampsStoresItsHours()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         Insert(f, "6.5.2024", "7.5.2024", "00:00", "00:00", "1111111", {0, 1}, tabodchod(6), "8")
                         Assert.Contains("Údaje vložené", String.Join(" | ", Harness.Messages))
                         ' One row a day and person, the 8 hours in the holiday's field (PS).

@@ -2,7 +2,7 @@ Imports System.Text
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-Public Class ExportTests2
+Public Class ExportTests
     ''' <summary>Runs Súbor → Export…, answers the save dialog with the file and clicks the button (all people checked, or nobody).</summary>
     Friend Shared Sub Export(f As frmMain, button As String, file As String, Optional nobody As Boolean = False)
         Harness.DialogHandlers("Frmexport") = Sub(x)
@@ -53,7 +53,7 @@ Public Class ExportTests2
                         Dim f = Harness.NewDatabaseFile()
                         f.SDatabase = 2
                         ' A space within the first 8 letters of a name: its tables are [dJana Ko] and [sJana Ko].
-                        ExportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Jana Kováčová", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
+                        ImportTests.Import(f, {({"meno", "kod", "oddelenie"}), ({"Jana Kováčová", "0000000000000A01", "1"}), ({"Beata", "0000000000000B02", "1"})})
                         BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
                         Dim dir = Harness.NewFolder()
                         Export(f, "Command1", Path.Combine(dir, "vystup.dbf"))
@@ -75,7 +75,7 @@ Public Class ExportTests2
     <Fact>
     Public Sub ExportTxtWritesEachPersonsStampsAndSums()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
                         Dim file = Path.Combine(Harness.NewFolder(), "vystup.txt")
                         Export(f, "Command2", file)
@@ -93,7 +93,7 @@ Public Class ExportTests2
     <Fact>
     Public Sub ExportWithNobodyCheckedWritesNothing()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         BulkTests.Insert(f, "6.5.2024", "7.5.2024", "07:00", "15:00", "1111111", {0, 1})
                         Dim dir = Harness.NewFolder()
                         For Each b In {"Command1", "Command2", "Command6", "Command8"}

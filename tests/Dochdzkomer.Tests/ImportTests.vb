@@ -2,7 +2,7 @@ Imports System.IO.Compression
 Imports System.Windows.Forms
 Imports Dochádzkomer
 
-Public Class ExportTests
+Public Class ImportTests
     ''' <summary>
     ''' Writes a one-sheet .xlsx workbook (sheet "zosit", first row the column names, inline
     ''' strings) with System.IO.Compression: the smallest file the import's Excel reader takes.

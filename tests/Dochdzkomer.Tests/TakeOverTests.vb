@@ -36,7 +36,7 @@ Public Class TakeOverTests
     <Fact>
     Public Sub TouchSyncWritesPersonsAndDownloadDrainsTheTerminal()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         Dim terminal = TerminalFile()
                         SetUpTouch(f, terminal)
                         Dim db = DAODBEngine_definst.OpenDatabase(terminal, False, False)
@@ -75,7 +75,7 @@ Public Class TakeOverTests
     <Fact>
     Public Sub TouchSyncFollowsRenamesAndDismissalsAndReportsAMissingTerminal()
         Harness.Run(Sub()
-                        Dim f = ExportTests.TwoPeople()
+                        Dim f = ImportTests.TwoPeople()
                         Dim terminal = TerminalFile()
                         SetUpTouch(f, terminal)
                         ' Adam is renamed, Beata leaves; a second terminal is added whose file is missing.
