@@ -41,7 +41,7 @@ Module Module3
 
     ' The controls of frmMain that the attendance views fill: measuring label, close button,
     ' summary grid and its scroll box. True means there is nothing to show.
-    Public Function showpeciatky_1095(ByRef popis As System.Windows.Forms.Label, ByRef tlacidlo As System.Windows.Forms.Button, ByRef dbgDoch1 As AxMSFlexGridLib.AxMSFlexGrid, ByRef posuvnik As AxScrollBoxXControl1.AxScrollBoxX, ByRef sql As String, ByVal hlavny As Boolean) As Boolean
+    Public Function GetViewControls(ByRef popis As System.Windows.Forms.Label, ByRef tlacidlo As System.Windows.Forms.Button, ByRef dbgDoch1 As AxMSFlexGridLib.AxMSFlexGrid, ByRef posuvnik As AxScrollBoxXControl1.AxScrollBoxX, ByRef sql As String, ByVal hlavny As Boolean) As Boolean
         popis = frmMain.Label4
         tlacidlo = frmMain.cmdCloseDoch
         dbgDoch1 = frmMain.dbgSumar
@@ -49,19 +49,19 @@ Module Module3
         Return datadb Is Nothing
     End Function
 
-    Public Sub showpeciatky_1080(ByRef dbgDoch As AxMSFlexGridLib.AxMSFlexGrid)
+    Public Sub GetMainGrid(ByRef dbgDoch As AxMSFlexGridLib.AxMSFlexGrid)
         dbgDoch = frmMain.dbgDoch
     End Sub
 
-    Public Sub showpeciaky_2029()
+    Public Sub ShowSumarIgnoringSettings()
         ShowSumar(True)
     End Sub
 
-    Public Sub showpeciaky_Form_Resize_2031()
+    Public Sub ResizeMainForm()
         frmMain.frmMain_Resize(frmMain, New System.EventArgs())
     End Sub
 
-    Public Sub ShowDataCerp_6274(ByRef popis As System.Windows.Forms.Label, ByRef grid As AxMSFlexGridLib.AxMSFlexGrid, ByRef meraj As System.Windows.Forms.Label, ByRef tlacidlo As System.Windows.Forms.Button, ByRef sumar As Boolean)
+    Public Sub GetAbsenceViewControls(ByRef popis As System.Windows.Forms.Label, ByRef grid As AxMSFlexGridLib.AxMSFlexGrid, ByRef meraj As System.Windows.Forms.Label, ByRef tlacidlo As System.Windows.Forms.Button, ByRef sumar As Boolean)
         popis = frmMain.lblDoch
         grid = frmMain.dbgDoch
         meraj = frmMain.Label4
@@ -70,7 +70,7 @@ Module Module3
     End Sub
 
     ' The saved reasons are shown again in the grid's reason pickers.
-    Public Sub uloz_dovod_2841()
+    Public Sub RefreshReasonPickers()
         uprav_combo1_combo2_combo4(frmMain.combo1, frmMain.UserControl11, frmMain.combo4)
     End Sub
 End Module

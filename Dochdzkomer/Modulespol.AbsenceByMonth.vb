@@ -5,7 +5,7 @@ Partial Module Modulespol
 
 	Function SumarizeCerppom(ByRef rs As DAO.Recordset, ByRef nastrs As DAO.Recordset, ByRef TypSmeny As Short, ByRef sum1 As Decimal, ByRef riadok As Short, ByRef Value As Decimal, Optional ByRef vypis As Boolean = False, Optional ByRef mojrs As DAO.Recordset = Nothing, Optional ByRef podmienka_plus As String = "") As Decimal
 		Dim table1 As AxMSFlexGridLib.AxMSFlexGrid = Nothing
-		Call SumarizeCerppom_6065(table1)
+		Call GetMainGrid(table1)
 		Dim j As Short
 		Dim r As Decimal
 		Dim lastStzdravia As Decimal

@@ -37,7 +37,7 @@ Partial Module Modulespol
 
 		' Must assign all five arguments, because the label, grid, measure label and button are
 		' used below without a check.
-		Module3.ShowDataCerp_6274(captionLabel, grid, measureLabel, btn, showSummary)
+		Module3.GetAbsenceViewControls(captionLabel, grid, measureLabel, btn, showSummary)
 		If IsNothing(podmienka_plus) Then
 			podmienka_plus = " true and "
 		End If

@@ -177,7 +177,7 @@ chybafile:
             Exit Sub
         End If
 neexportuj:
-        If prav_kopiu_doch_zazanam_sys_3560() Then Exit Sub
+        If PeerServerHasNoPort() Then Exit Sub
         datadb3 = DAODBEngine_definst.OpenDatabase(IIf(FileNew, TempPath, "") & Fname & doch_zaznam_sys)
         Dim rst1 As Recordset
         Dim tdf1 As TableDef
@@ -194,7 +194,7 @@ subchybaodrop:
 f1:
         ' A new localIP row is added on every call, so rows accumulate.
         rst1.AddNew()
-        prav_kopiu_doch_zazanam_sys_3580(rst1)
+        WritePeerAddress(rst1)
         rst1.Update()
         posledna_zmena()
         rst1.Close()

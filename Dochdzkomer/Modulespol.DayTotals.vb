@@ -525,7 +525,6 @@ pk18:   If rs.Fields(42).Value <> 0 Then
                 fbt = fbt - nr
             End If
             If fbt <> 0 Then o = DateAdd(DateInterval.Hour, fbt, o)
-            tsxx_1734(o, t, rs, nastrs1)
         End If
 
 

@@ -594,7 +594,7 @@ chyba:
     End Sub
     Public Sub dbgSumarView()
         Dim frmMSFlexGridLoc As AxMSFlexGridLib.AxMSFlexGrid = Nothing
-        ShowSumar_3(frmMSFlexGridLoc)
+        GetSummaryGrid(frmMSFlexGridLoc)
 
         With frmMSFlexGridLoc
             .Cols = 6

@@ -96,7 +96,7 @@ Partial Module Modulespol
         Return tabodchod(36)
     End Function
 
-    Public Sub ShowSumar_3(ByRef MSFGrid As AxMSFlexGridLib.AxMSFlexGrid)
+    Public Sub GetSummaryGrid(ByRef MSFGrid As AxMSFlexGridLib.AxMSFlexGrid)
         MSFGrid = frmMain.dbgSumar
     End Sub
 
@@ -127,100 +127,81 @@ Partial Module Modulespol
     End Sub
 
     ' The menu ticks that mirror the pristup rows and database properties read by OpenFile.
-    Private Sub openfile_2254()
+    Private Sub UncheckOpenWithPassword()
         frmMain.mnusheslom.Checked = False
     End Sub
-    Private Sub openfile_2272()
+    Private Sub CheckShowNamesAndCodes()
         frmMain.mnuzobrazovat.Checked = True
     End Sub
-    Private Sub openfile_2312()
-        frmMain.mnusheslom.Checked = False
-    End Sub
-    Private Sub openfile_2319()
+    Private Sub CheckOpenWithPassword()
         frmMain.mnusheslom.Checked = True
     End Sub
-    Private Sub openfile_2326(ByVal zobrazovat As Boolean)
+    Private Sub SetShowNamesAndCodes(ByVal zobrazovat As Boolean)
         frmMain.mnuzobrazovat.Checked = zobrazovat
     End Sub
-    Private Sub openfile_2364(ByVal nacitavat As Boolean)
+    Private Sub SetFillAfterStart(ByVal nacitavat As Boolean)
         frmMain.mnudoplnpootvoreni.Checked = nacitavat
     End Sub
-    Private Sub OpenFile_2408(ByVal viacerych As Boolean)
+    Private Sub SetFillFromSeveral(ByVal viacerych As Boolean)
         frmMain.mnuZviacerych.Checked = viacerych
     End Sub
-    Private Sub oppenfile_3015()
-        frmMain.mnusheslom.Checked = False
-    End Sub
-    Private Sub oppenfile_3048()
+    Private Sub UncheckShowNamesAndCodes()
         frmMain.mnuzobrazovat.Checked = False
     End Sub
 
     ' Log-in for a password-protected file; frmheslo sets stav11 = 1 when it fails.
-    Private Sub OpenFile_2415()
+    Private Sub ShowLogIn()
         frmheslo.ShowDialog()
     End Sub
     ' err_ only drops the reference, so a refused log-in closes the database first.
-    Private Sub oppenfile_2450()
+    Private Sub CloseDataDb()
         datadb.Close()
     End Sub
-    Private Sub OpenFile_2428(ByVal hlavny As Boolean)
+    Private Sub EnableChangePassword(ByVal hlavny As Boolean)
         frmMain.mnuzmenitheslo.Enabled = hlavny Or pouzzmena
     End Sub
-    Private Function OpenFile_2432() As Boolean
+    Private Function OpenWithPasswordChecked() As Boolean
         Return frmMain.mnusheslom.Checked
     End Function
-    ' Around the reopen after the compact nothing is read from these two.
-    Private Sub openfile_2226()
-    End Sub
-    Private Sub openfile_2237()
-    End Sub
     ' Rows 5 to 7 of pristup feed the Prevedenie opravy dialog; mnuView_Click only ever turns
     ' its menu off, so each open turns it on again, and a log-in leaves it to the main user.
-    Private Sub openfile_2339()
+    Private Sub EnableCorrections()
         frmMain.mnuPrevedenieOpravy.Enabled = True
     End Sub
-    Private Sub openfile_2410()
+    Private Sub EnableCorrectionsForMainUser()
         frmMain.mnuPrevedenieOpravy.Enabled = frmhesloktory = 0
     End Sub
     ' The rule frmMain_Load applies after the start-up log-in.
-    Private Sub openfile_2437()
+    Private Sub ApplyLogInToMenus()
         frmMain.mnusheslom.Enabled = frmhesloktory <= 0
         frmMain.mnuBIO(0).Enabled = stav11 = 67 And frmhesloktory = 0
         frmMain.mnuBIO(1).Enabled = frmMain.mnuBIO(0).Enabled
     End Sub
     ' The close stops this timer; the open starts it again.
-    Private Sub openfile_2981()
+    Private Sub StartOpenCheck()
         frmMain.kontr_otvorenia.Enabled = True
     End Sub
     ' nacitdatabazaBio only makes sure the property exists; the mode and its menu ticks are
     ' taken from it here, before the callers put " BIO " in the title.
-    Private Sub openfile_2988()
+    Private Sub ReadBioMode()
         databazaBIO = datadb.Properties("databazaBIO").Value
         frmMain.mnuBio_ = databazaBIO
     End Sub
 
     ' An instance whose socket is bound to no port cannot be reached by the others, so it is
     ' not listed in localIP.
-    Private Function prav_kopiu_doch_zazanam_sys_3560() As Boolean
+    Private Function PeerServerHasNoPort() As Boolean
         Return frmMain.Vzajomny_Server.LocalPort = 0
     End Function
     ' The localIP row other instances use to reach this one (see posli_vsetkym, zrus_porty).
-    Private Sub prav_kopiu_doch_zazanam_sys_3580(ByRef rst1 As DAO.Recordset)
+    Private Sub WritePeerAddress(ByRef rst1 As DAO.Recordset)
         rst1.Fields("uzivatel").Value = frmMain.Vzajomny_Server.LocalIP
         rst1.Fields("port").Value = frmMain.Vzajomny_Server.LocalPort
     End Sub
 
     ' View - Hodiny: decimal hours instead of hours and minutes.
-    Private Function preved_hod_checked_9() As Boolean
+    Private Function DecimalHoursChecked() As Boolean
         Return frmMain.frmhodiny(0).Checked
     End Function
 
-    ' The sums of ShowDataCerp go into its grid.
-    Private Sub SumarizeCerppom_6065(ByRef table1 As AxMSFlexGridLib.AxMSFlexGrid)
-        table1 = frmMain.dbgDoch
-    End Sub
-
-    ' The carried hours' span o to t is read by nothing after this call.
-    Private Sub tsxx_1734(ByRef o As Date, ByRef t As Date, ByRef rs As DAO.Recordset, ByRef nastrs1 As DAO.Recordset)
-    End Sub
 End Module

@@ -141,12 +141,10 @@ End_Compress:
         Kill(Fname & "_x")
 
 Not_prve_otvorenie:
-        openfile_2226()
         KKompact = False
 
         DBEngineOpenDatabase(Fname, False, False, ";PWD =<DB_PASSWORD_1>")
         db_otvorena = True
-        openfile_2237()
 
 
         ' Until another On Error line, any runtime error here jumps to L4. L4 builds a fresh
@@ -165,7 +163,7 @@ L3:
         If DAOTabuka.RecordCount = 1 Then
             DAOTabuka.AddNew()
             DAOTabuka.Fields(0).Value = "nie"
-            openfile_2254()
+            UncheckOpenWithPassword()
             DAOTabuka.Update()
             posledna_zmena()
             FileDirty = True
@@ -184,7 +182,7 @@ L3:
             DAOTabuka.Fields(0).Value = "ano"
             DAOTabuka.Update()
             posledna_zmena()
-            openfile_2272()
+            CheckShowNamesAndCodes()
             FileDirty = True
         End If
 
@@ -220,25 +218,25 @@ L3:
             Zakoduje_hesiel()
         End If
         ' From here on the pristup rows are read by position. Row 2 is the password flag, row 4
-        ' goes to openfile_2326, rows 5 to 7 go to propravy(0..2), and row 3 is the marker checked
+        ' goes to SetShowNamesAndCodes, rows 5 to 7 go to propravy(0..2), and row 3 is the marker checked
         ' after loading.
         DAOTabuka.MoveFirst()
         DAOTabuka.MoveNext()
         stav11 = 4
         frmhesloktory = 0
-        openfile_2312()
+        UncheckOpenWithPassword()
         If DAOTabuka.Fields(0).Value = "ano" Then
             ' With bez_hesla set, stav11 stays 4, so the password block further down is skipped.
             If Not bez_hesla Then
                 stav11 = 67
             End If
-            openfile_2319()
+            CheckOpenWithPassword()
         End If
 
 
         DAOTabuka.MoveNext() : DAOTabuka.MoveNext()
 
-        openfile_2326(DAOTabuka.Fields(0).Value = "ano")
+        SetShowNamesAndCodes(DAOTabuka.Fields(0).Value = "ano")
         DAOTabuka.MoveNext()
         ' Only the exact value "proano" grants the right. Any other value in the row clears it.
         If DAOTabuka.Fields(0).Value = "proano" Then
@@ -264,11 +262,11 @@ L3:
         DAOTabuka = Nothing
 
         ' Rights 3 and 4 start granted and are narrowed only inside the password block, when
-        ' OpenFile_2432 returns True.
+        ' OpenWithPasswordChecked returns True.
         propravy(3) = True
         propravy(4) = True
 
-        openfile_2339()
+        EnableCorrections()
 
         pridajdatabazuhesiel()
         nacitajheslo()
@@ -287,7 +285,7 @@ L3:
         ' prevedoprav1 is always True here, whatever the stored property holds.
         prevedoprav1 = True
         prevedoprav2 = CBool(datadb.Properties("prevedoprav2").Value)
-        openfile_2364(nacitavanie)
+        SetFillAfterStart(nacitavanie)
         For rp = 0 To datadb.Properties.Count - 1
             If datadb.Properties(rp).Name = "zViacerych" Then Exit For
         Next
@@ -295,7 +293,7 @@ L3:
             datadb.Properties.Append(datadb.CreateProperty("zViacerych", DAO.DataTypeEnum.dbBoolean, False))
         End If
         zViacerych = datadb.Properties("zViacerych").Value
-        OpenFile_2408(zViacerych)
+        SetFillFromSeveral(zViacerych)
 
 
         If stav11 = 67 Then
@@ -305,25 +303,25 @@ L3:
 
 
         If frmheslopocet >= 0 And stav11 = 67 Then
-            OpenFile_2415()
+            ShowLogIn()
 
             On Error GoTo err_
 
-            ' A stav11 of 1 after OpenFile_2415 ends the open as failed.
+            ' A stav11 of 1 after ShowLogIn ends the open as failed.
             If stav11 = 1 Then
-                oppenfile_2450()
+                CloseDataDb()
                 db_otvorena = False
                 OpenFile = False
                 GoTo err_
             End If
             ' With frmhesloktory 0, rights 3 and 4 copy propravy(1) and propravy(2). Otherwise
             ' right 4 copies propravy(0) and right 3 stays True.
-            OpenFile_2428(frmhesloktory = 0)
-            If frmhesloktory = 0 And OpenFile_2432() Then
+            EnableChangePassword(frmhesloktory = 0)
+            If frmhesloktory = 0 And OpenWithPasswordChecked() Then
                 propravy(4) = propravy(2)
                 propravy(3) = propravy(1)
             End If
-            If frmhesloktory <> 0 And OpenFile_2432() Then
+            If frmhesloktory <> 0 And OpenWithPasswordChecked() Then
                 propravy(4) = propravy(0)
                 propravy(3) = True
             End If
@@ -331,7 +329,7 @@ L3:
 
             If otvorene And pr_pc And (frmhesloktory = 0 Or frmheslospatny(frmhesloktory) Or frmheslozmeny(frmhesloktory) Or frmheslodopln(frmhesloktory)) Then
             End If
-            openfile_2410()
+            EnableCorrectionsForMainUser()
 
             If Not frmheslozmeny(frmhesloktory) And frmhesloktory <> 0 And Not prve Then   'vymazeme property
                 If iba_na_citanie Then
@@ -346,7 +344,7 @@ L3:
 
         End If
 
-        openfile_2437()
+        ApplyLogInToMenus()
         rc = 0
         Do Until datadb.TableDefs(rc).Name = TABLE1_NAME Or rc > datadb.TableDefs.Count
             rc = rc + 1
@@ -960,7 +958,7 @@ nemazvna:
             posledna_zmena()
         End If
         DAOTabuka.Close()
-        openfile_2981()
+        StartOpenCheck()
 
         befkopiDochdoSYS = True
         ' The parentheses pass Fname by value, so the callee cannot change the caller's string.
@@ -968,7 +966,7 @@ nemazvna:
 
         posledna_zmena()
         nacitdatabazaBio()
-        openfile_2988()
+        ReadBioMode()
         zalohuj_vsetko(False)  ' na starost
         Exit Function
 
@@ -991,7 +989,7 @@ L4:
         DAOTabuka.Fields(0).Value = "nie"
         DAOTabuka.Update()
         posledna_zmena()
-        oppenfile_3015()
+        UncheckOpenWithPassword()
         DAOTabuka.AddNew()
         DAOTabuka.Fields(0).Value = "nie2"
         DAOTabuka.Update()
@@ -1028,7 +1026,7 @@ L4:
         propravy(4) = True
 
         DAOTabuka.Close()
-        oppenfile_3048()
+        UncheckShowNamesAndCodes()
         FileNew = False
         FileDirty = True
         FileName = Fname

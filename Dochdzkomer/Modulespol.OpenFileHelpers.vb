@@ -84,7 +84,7 @@ Partial Module Modulespol
         Dim s2 As String
         s2 = s1
         s1 = Math.Round(CDbl(s1), 2)
-        If (preved_hod_checked_9()) Then
+        If (DecimalHoursChecked()) Then
             Return s1
         End If
         x1 = 0

@@ -186,7 +186,7 @@ Partial Module Modulespol
         End Try
 
         ' Runs after the table rewrite and after the flag is set.
-        Call Module3.uloz_dovod_2841()
+        Call Module3.RefreshReasonPickers()
     End Sub
 
 End Module

@@ -39,9 +39,9 @@ Partial Module Modulespol
         Dim preskakovanie As Boolean
         ' Label1, Command1, dbgDochT2 and V11 start as Nothing and are used later without a check,
         ' so this call has to assign them through its ByRef parameters.
-        showpeciatky_1095(Label1, Command1, dbgDochT2, V11, sql, False)
+        GetViewControls(Label1, Command1, dbgDochT2, V11, sql, False)
         If IsNothing(dbgDoch) Then
-            showpeciatky_1080(dbgDoch)
+            GetMainGrid(dbgDoch)
         End If
 
         preddatum = 0
@@ -776,7 +776,7 @@ Partial Module Modulespol
         V11.Visible = False
         dbgDochT2.Visible = False
 
-        showpeciaky_Form_Resize_2031()
+        ResizeMainForm()
     End Sub
 
 End Module

@@ -45,10 +45,10 @@ Partial Module Modulespol
 		' When this returns True, all grid filling is skipped, but the visibility and resize steps
 		' at the end still run. The popis label and the tlacidlo button must be assigned here,
 		' because both are used later without a Nothing check.
-		If CBool(Module3.showpeciatky_1095(popis, tlacidlo, dbgDoch1, posuvnik, sql, IsNothing(dbgDoch))) Then
+		If CBool(Module3.GetViewControls(popis, tlacidlo, dbgDoch1, posuvnik, sql, IsNothing(dbgDoch))) Then
 		Else
 			If IsNothing(dbgDoch) Then
-				Module3.showpeciatky_1080(dbgDoch)
+				Module3.GetMainGrid(dbgDoch)
 			End If
 			rsden = Nothing
 			den_txt = ""
@@ -477,7 +477,7 @@ Partial Module Modulespol
 			dochpecrs.Filter = ""
 			tlacidlo.Enabled = True
 			PrintingType = 1
-			Module3.showpeciaky_2029()
+			Module3.ShowSumarIgnoringSettings()
 		End If
 		Module1.SetWorkState("")
 		If Not IsNothing(posuvnik) Then
@@ -486,6 +486,6 @@ Partial Module Modulespol
 		If Not IsNothing(dbgDoch1) Then
 			dbgDoch1.Visible = True
 		End If
-		Module3.showpeciaky_Form_Resize_2031()
+		Module3.ResizeMainForm()
 	End Sub
 End Module

@@ -6,14 +6,14 @@ Partial Module Modulespol
     ''' is only read here.
     ''' </summary>
     Public Sub ShowSumar(Optional ByRef ignori_settrs As Boolean = False)
-        ' Starts as Nothing. ShowSumar_3 is called with it before the With block, and every grid
+        ' Starts as Nothing. GetSummaryGrid is called with it before the With block, and every grid
         ' access below dereferences it.
         Dim MSFGrid As AxMSFlexGridLib.AxMSFlexGrid = Nothing
         Dim i As Short
         Dim vsl As Decimal
 
         '------------------------------------------------------------------------------------------- SUMAR
-        ShowSumar_3(MSFGrid)
+        GetSummaryGrid(MSFGrid)
 
         ' Status text shown while the grid is built; it is cleared at the end.
         SetWorkState(TEXT45 & " pre " & SelectedName)
