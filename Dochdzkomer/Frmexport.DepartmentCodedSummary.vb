@@ -49,7 +49,7 @@ Partial Friend Class Frmexport
         End If
         If TSxSum1.PN <> 0 Then
 
-            sprav(pamkody(6), tabsum(7), CStr(tsxdni1.PN), Format(TSxSum1.PN, "0.0 h"), IIf(tsxpre1.PN = 0, "", Format(tsxpre1.PN, "0.0 h")))
+            sprav(pamkody(9), tabsum(7), CStr(tsxdni1.PN), Format(TSxSum1.PN, "0.0 h"), IIf(tsxpre1.PN = 0, "", Format(tsxpre1.PN, "0.0 h")))
             zapis1()
         End If
 

@@ -66,7 +66,7 @@ Partial Friend Class Frmexport
             zapis1()
         End If
         If tsxsum.PN <> 0 Then
-            sprav(pamkody(6), tabsum(7), tsxdni.PN, VB6.Format(tsxsum.PN, "0.0 h"), IIf(tsxpre.PN = 0, "", VB6.Format(tsxpre.PN, "0.0 h")))
+            sprav(pamkody(9), tabsum(7), tsxdni.PN, VB6.Format(tsxsum.PN, "0.0 h"), IIf(tsxpre.PN = 0, "", VB6.Format(tsxpre.PN, "0.0 h")))
             zapis1()
         End If
 

@@ -1263,32 +1263,6 @@ Partial Friend Class Frmexport
                 Call posledna_zmena()
             End If
         Next pomcounter
-        For pomcounter = 1 To typodchodovPracovne(0).pocet + 1
-            If tsxsum.jednotlive_Pracovne(pomcounter) - tsxsum2.jednotlive_Pracovne(pomcounter) <> 0 And typodchodovPracovne(pomcounter).export_check1 Then
-                rsw.AddNew()
-                For pomstlpec = 0 To PocetStlpcov
-                    Select Case x1(pomstlpec)
-                        Case 0
-                            rsw.Fields(pomstlpec).Value = strCislo
-                        Case 1
-                            rsw.Fields(pomstlpec).Value = typodchodovPracovne(pomcounter).export_Text1
-                        Case 5
-                            If typodchodovPracovne(pomcounter).export_option2 Then rsw.Fields(pomstlpec).Value = tsxdni.jednotlive_Pracovne(pomcounter) - tsxdni2.jednotlive_Pracovne(pomcounter)
-                        Case 2
-                            If typodchodovPracovne(pomcounter).export_option1 Then rsw.Fields(pomstlpec).Value = tsxsum.jednotlive_Pracovne(pomcounter) - tsxsum2.jednotlive_Pracovne(pomcounter)
-                        Case 3
-                            rsw.Fields(pomstlpec).Value = intcislo
-                        Case 6
-                            rsw.Fields(pomstlpec).Value = vyspom
-                        Case 7
-                            rsw.Fields(pomstlpec).Value = dtm
-                    End Select
-                Next pomstlpec
-
-                rsw.Update()
-                Call posledna_zmena()
-            End If
-        Next pomcounter
         ' Same scheme for typodchodovPrestavka.
         For pomcounter = 1 To typodchodovPrestavka(0).pocet + 1
             If tsxsum.jednotlive_Prestavka(pomcounter) - tsxsum2.jednotlive_Prestavka(pomcounter) <> 0 And typodchodovPrestavka(pomcounter).export_check1 Then
@@ -1523,6 +1497,9 @@ Partial Friend Class Frmexport
 ' Reached on any error above. The baselines keep the values from the previous export, so the next
 ' run computes its differences against those again.
 chyba:
+        ' rs may already be closed, so an error from Close is passed over.
+        On Error GoTo -1
+        On Error Resume Next
         rs.Close()
         ' An error while reporting is routed to Chyba2 so that a message is still shown.
         On Error GoTo Chyba2

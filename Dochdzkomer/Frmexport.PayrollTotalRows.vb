@@ -40,7 +40,7 @@ Partial Class Frmexport
         rs1.Close()
         ' Settings rows are read strictly by position with no ORDER BY. Each MoveNext below moves
         ' to the row of the next total, so the stored row order must match the order of the
-        ' blocks. Positions run 0 to 49, so the table needs at least 50 rows. A missing row leaves
+        ' blocks. Positions run 0 to 52, so the table needs at least 53 rows. A missing row leaves
         ' the cursor at EOF, and the next Fields read raises into the handler.
         rs1 = datadb.OpenRecordset("Select * from exportpam")
         Dim i As Object
@@ -895,6 +895,31 @@ Partial Class Frmexport
         End If
 
         rs1.MoveNext()
+        If Not tsxsum.nlmd = 0 And rs1.Fields(1).Value Then
+            rsw.AddNew()
+            For i = 0 To PocetStlpcov
+                Select Case x1(i)
+                    Case 0
+                        rsw.Fields(i).Value = index
+                    Case 1
+                        rsw.Fields(i).Value = rs1.Fields(0).Value
+                    Case 2
+                        If rs1.Fields(3).Value Then rsw.Fields(i).Value = tsxsum.nlmd
+                    Case 3
+                        rsw.Fields(i).Value = Oddelenie
+                    Case 5
+                        If rs1.Fields(2).Value Then rsw.Fields(i).Value = tsxdni.nlmd
+                    Case 6
+                        rsw.Fields(i).Value = nesuc
+                    Case 7
+                        rsw.Fields(i).Value = dtm
+                End Select
+            Next i
+            rsw.Update()
+            posledna_zmena()
+        End If
+
+        rs1.MoveNext()
         If Not tsxsum.rppv = 0 And rs1.Fields(1).Value Then
             rsw.AddNew()
             For i = 0 To PocetStlpcov
@@ -995,7 +1020,7 @@ Partial Class Frmexport
         End If
 
         rs1.MoveNext()
-        ' pn3 uses settings row 49, the last one this method reads.
+        ' pn3 uses settings row 50, Pohotovostdoma row 51 and pracovne row 52, the last one read.
         If Not tsxsum.pn3 = 0 And rs1.Fields(1).Value Then
             rsw.AddNew()
             For i = 0 To PocetStlpcov
@@ -1020,7 +1045,7 @@ Partial Class Frmexport
             posledna_zmena()
         End If
 
-        ' No MoveNext here, so Pohotovostdoma is gated by the same settings row as pn3.
+        rs1.MoveNext()
         If Not tsxsum.Pohotovostdoma = 0 And rs1.Fields(1).Value Then
             rsw.AddNew()
             For i = 0 To PocetStlpcov
@@ -1041,10 +1066,11 @@ Partial Class Frmexport
                         rsw.Fields(i).Value = dtm
                 End Select
             Next i
+            rsw.Update()
+            posledna_zmena()
         End If
 
-        ' pracovne also reads its enable flag, label and sum/day switches from the pn3 settings
-        ' row.
+        rs1.MoveNext()
         If Not tsxsum.pracovne = 0 And rs1.Fields(1).Value Then
             rsw.AddNew()
             For i = 0 To PocetStlpcov
@@ -1065,6 +1091,8 @@ Partial Class Frmexport
                         rsw.Fields(i).Value = dtm
                 End Select
             Next i
+            rsw.Update()
+            posledna_zmena()
         End If
 
         ' PRIPRAV DO ZAPISOVANIA polozky
@@ -1085,11 +1113,11 @@ Partial Class Frmexport
                         Case 1
                             rsw.Fields(i).Value = typodchodovSC(r).export_Text1
                         Case 5
-                            If typodchodovSC(r).export_option2 Then rsw.Fields(i).Value = tsxsum.jednotlive_SC(r)
+                            If typodchodovSC(r).export_option2 Then rsw.Fields(i).Value = tsxdni.jednotlive_SC(r)
                         Case 3
                             rsw.Fields(i).Value = Oddelenie
                         Case 2
-                            If typodchodovSC(r).export_option1 Then rsw.Fields(i).Value = tsxdni.jednotlive_SC(r)
+                            If typodchodovSC(r).export_option1 Then rsw.Fields(i).Value = tsxsum.jednotlive_SC(r)
                         Case 6
                             rsw.Fields(i).Value = nesuc
                         Case 7
@@ -1112,11 +1140,11 @@ Partial Class Frmexport
                         Case 1
                             rsw.Fields(i).Value = typodchodovPV(r).export_Text1
                         Case 5
-                            If typodchodovPV(r).export_option2 Then rsw.Fields(i).Value = tsxsum.jednotlive_PV(r)
+                            If typodchodovPV(r).export_option2 Then rsw.Fields(i).Value = tsxdni.jednotlive_PV(r)
                         Case 3
                             rsw.Fields(i).Value = Oddelenie
                         Case 2
-                            If typodchodovPV(r).export_option1 Then rsw.Fields(i).Value = tsxdni.jednotlive_PV(r)
+                            If typodchodovPV(r).export_option1 Then rsw.Fields(i).Value = tsxsum.jednotlive_PV(r)
                         Case 6
                             rsw.Fields(i).Value = nesuc
                         Case 7
@@ -1139,11 +1167,11 @@ Partial Class Frmexport
                         Case 1
                             rsw.Fields(i).Value = typodchodovNPV(r).export_Text1
                         Case 5
-                            If typodchodovNPV(r).export_option2 Then rsw.Fields(i).Value = tsxsum.jednotlive_NPV(r)
+                            If typodchodovNPV(r).export_option2 Then rsw.Fields(i).Value = tsxdni.jednotlive_NPV(r)
                         Case 3
                             rsw.Fields(i).Value = Oddelenie
                         Case 2
-                            If typodchodovNPV(r).export_option1 Then rsw.Fields(i).Value = tsxdni.jednotlive_NPV(r)
+                            If typodchodovNPV(r).export_option1 Then rsw.Fields(i).Value = tsxsum.jednotlive_NPV(r)
                         Case 6
                             rsw.Fields(i).Value = nesuc
                         Case 7
@@ -1166,11 +1194,11 @@ Partial Class Frmexport
                         Case 1
                             rsw.Fields(i).Value = typodchodovPracovne(r).export_Text1
                         Case 5
-                            If typodchodovPracovne(r).export_option2 Then rsw.Fields(i).Value = tsxsum.jednotlive_Pracovne(r)
+                            If typodchodovPracovne(r).export_option2 Then rsw.Fields(i).Value = tsxdni.jednotlive_Pracovne(r)
                         Case 3
                             rsw.Fields(i).Value = Oddelenie
                         Case 2
-                            If typodchodovPracovne(r).export_option1 Then rsw.Fields(i).Value = tsxdni.jednotlive_Pracovne(r)
+                            If typodchodovPracovne(r).export_option1 Then rsw.Fields(i).Value = tsxsum.jednotlive_Pracovne(r)
                         Case 6
                             rsw.Fields(i).Value = nesuc
                         Case 7
@@ -1193,11 +1221,11 @@ Partial Class Frmexport
                         Case 1
                             rsw.Fields(i).Value = typodchodovPrestavka(r).export_Text1
                         Case 5
-                            If typodchodovPrestavka(r).export_option2 Then rsw.Fields(i).Value = tsxsum.jednotlive_Prestavka(r)
+                            If typodchodovPrestavka(r).export_option2 Then rsw.Fields(i).Value = tsxdni.jednotlive_Prestavka(r)
                         Case 3
                             rsw.Fields(i).Value = Oddelenie
                         Case 2
-                            If typodchodovPrestavka(r).export_option1 Then rsw.Fields(i).Value = tsxdni.jednotlive_Prestavka(r)
+                            If typodchodovPrestavka(r).export_option1 Then rsw.Fields(i).Value = tsxsum.jednotlive_Prestavka(r)
                         Case 6
                             rsw.Fields(i).Value = nesuc
                         Case 7
@@ -1216,10 +1244,12 @@ Partial Class Frmexport
 ' The detailed message uses i, which holds the export column being assigned when the error came
 ' from a column loop. After other errors it holds whatever value i last had.
 chybatu:
-        ' rs1 is closed before the second handler is armed.
+        ' rs1 is closed before the second handler is armed. It may already be closed, so an error
+        ' from Close is passed over.
+        On Error GoTo -1
+        On Error Resume Next
         rs1.Close()
-        ' An error while closing or building the detailed message falls back to the generic
-        ' message below.
+        ' An error while building the detailed message falls back to the generic message below.
         On Error GoTo chybatu2
         ' chyba1 set to True suppresses both messages for this call only.
         If Not chyba1 Then

@@ -104,4 +104,23 @@ Public Class ExportTests
                         Assert.Empty(IO.Directory.GetFiles(dir))
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ExportTxtGivesSickLeaveItsOwnPamCode()
+        Harness.Run(Sub()
+                        Dim f = ImportTests.TwoPeople()
+                        BulkTests.Insert(f, "6.5.2024", "7.5.2024", "00:00", "00:00", "1111111", {0}, tabodchod(8), "8")
+                        ' Row 6 of the PaM codes is overtime, row 9 sick leave.
+                        BackupTests.PamCodes(f, Sub(v)
+                                                    v.Text1(6).Text = "NAD" : v.Text1(9).Text = "PNE"
+                                                End Sub)
+                        zobrazpamkod = 1
+                        Dim file = Path.Combine(Harness.NewFolder(), "vystup.txt")
+                        Export(f, "Command2", file)
+                        Dim sick = IO.File.ReadAllLines(file, Encoding.GetEncoding(1250)).Where(Function(x) x.Contains(tabsum(7))).ToList()
+                        ' Adam's summary and the department's.
+                        Assert.Equal(2, sick.Count)
+                        Assert.All(sick, Sub(x) Assert.StartsWith("PNE ", x))
+                    End Sub)
+    End Sub
 End Class
