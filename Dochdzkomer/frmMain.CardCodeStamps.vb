@@ -116,7 +116,9 @@ cody:
 
         Exit Function
 touPerr:
-        ' CommPort 100 is shown as " ServerCommport " instead of a number.
+        ' Closes the port if the error came after it was opened. CommPort 100 is shown as
+        ' " ServerCommport " instead of a number.
+        If mscserial.portopen Then mscserial.portopen = False
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.OKOnly + MsgBoxStyle.Critical, Modulespol.Text1, Nothing, Nothing)
         Exit Function
     End Function

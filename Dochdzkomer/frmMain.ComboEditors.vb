@@ -158,9 +158,10 @@ Partial Friend Class frmMain
 		End If
 		db.Close()
 		' With no staff rows maxindex is still -1, and -1 \ 100 truncates to 0, so the count
-		' sent is 100, the same value Command3 sends.
+		' sent is 100, the same value Command3 sends. A bank holds 100 here, so no more than
+		' 100 is sent.
 		maxindex = (maxindex \ 100) * 100 + 100
-		buf = ComReceiv(2, Chr(20) & Chr(maxindex))
+		buf = ComReceiv(2, Chr(20) & Chr(Math.Min(maxindex, 100)))
 		' Puts the port back the way it was found.
 		mscserial.portopen = sav
 		cakaj_Serialport = False

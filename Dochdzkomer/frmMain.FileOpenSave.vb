@@ -100,6 +100,8 @@ err_handler:
         Exit Sub
 err_handler:
         cakaj_Serialport = False
+        ' Closes the port if the error came after it was opened.
+        If mscserial.portopen Then mscserial.portopen = False
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Text1)
     End Sub
 
@@ -151,6 +153,8 @@ err_handler:
         Exit Sub
 err_handler:
         cakaj_Serialport = False
+        ' Closes the port if the error came after it was opened.
+        If mscserial.portopen Then mscserial.portopen = False
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Text1)
 
     End Sub
@@ -252,15 +256,18 @@ err_handler:
         If VerifyOnLine() Then mscserial.portopen = old_portopen : cakaj_Serialport = False : rsw.Close() : Exit Sub
         ' Pri zmene count kontroloru. ktora je VA, pretoze sa nezmeni prestane to chodit v Sync_all
         Zisti_verziu(maximum)
-        ' The highest index is rounded down to hundreds and 100 is added, so 150 gives Chr(200)
-        ' and 37 gives Chr(100).
-        Dim ik As Object = ComReceiv(2, Chr(20) & Chr(100 + 100 * ((rsw.Fields(0).Value) \ 100)))
+        ' The highest index is rounded down to hundreds and 100 is added, at most the bank size
+        ' from Zisti_verziu: with 250 per bank 150 gives Chr(200), 37 gives Chr(100) and 400
+        ' gives Chr(250).
+        Dim ik As Object = ComReceiv(2, Chr(20) & Chr(Math.Min(100 + 100 * ((rsw.Fields(0).Value) \ 100), maximum)))
         mscserial.portopen = old_portopen       ''nastavenie portu, dolok je po skoncani portu vrateny povodny stav
         cakaj_Serialport = False
         rsw.Close()
         Exit Sub
 err_handler:
         cakaj_Serialport = False
+        ' Closes the port if the error came after it was opened.
+        If mscserial.portopen Then mscserial.portopen = False
         If Not rsw Is Nothing Then rsw.Close()
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Text1)
     End Sub

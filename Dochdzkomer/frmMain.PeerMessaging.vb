@@ -315,7 +315,9 @@ vytvor_zaz:
                         poz2012.Close()
                         GoTo preskoc_dalsie
                     End If
-                    odpoved = ComReceiv(2, Chr(20) & Chr(100 + 100 * (poz2012.Fields(0).Value \ 100)))
+                    ' As on opening: rounded up to hundreds, at most the bank size from Zisti_verziu.
+                    Zisti_verziu(i)
+                    odpoved = ComReceiv(2, Chr(20) & Chr(Math.Min(100 + 100 * (poz2012.Fields(0).Value \ 100), i)))
                     mscserial.portopen = temp_plati
                     cakaj_Serialport = False
 

@@ -218,6 +218,30 @@ l1:
 
                 End If
 
+                If obmedznia = True Then
+                    If IsDBNull(polaPrac("Obmedzovac").Value) = True Then
+                        info = ComReceiv((0 Or 2), Chr(&H1D) & Chr(polaPrac("pindex").Value Mod byte_count) & Chr(0))
+                    Else
+                        zaokruhlenie = 0
+                        If IsDBNull(polaPrac("Pracden").Value) = True Then
+                            zaokruhlenie = zaokruhlenie + 16
+                        Else
+                            zaokruhlenie = zaokruhlenie + IIf(polaPrac("Pracden").Value = True, 16, 0)
+                        End If
+                        If IsDBNull(polaPrac("Sobota").Value) = True Then
+                            zaokruhlenie = zaokruhlenie + FILE_ATTRIBUTE_ARCHIVE
+                        Else
+                            zaokruhlenie = zaokruhlenie + IIf(polaPrac("Sobota").Value = True, FILE_ATTRIBUTE_ARCHIVE, 0)
+                        End If
+                        If IsDBNull(polaPrac("Nedela").Value) = True Then
+                            zaokruhlenie = zaokruhlenie + 64
+                        Else
+                            zaokruhlenie = zaokruhlenie + IIf(polaPrac("Nedela").Value = True, 64, 0)
+                        End If
+                        info = ComReceiv((0 Or 2), Chr(&H1D) & Chr(polaPrac("pindex").Value Mod byte_count) & Chr(IIf((polaPrac("Obmedzovac").Value = 0), 0, polaPrac("Obmedzovac").Value + (zaokruhlenie))))
+                    End If
+                End If
+
                 tocislo = tocislo + 1
                 stbStatus.Panels.Item(1).Text = "Pridavam pracovnika cislo " & polaPrac("pindex").Value
 

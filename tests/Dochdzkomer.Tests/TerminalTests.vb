@@ -169,6 +169,34 @@ Public Class TerminalTests
                    End Sub)
     End Sub
 
+    ''' <summary>Version 3.10: every employee's limit and day flags go to its slot, not only the first one's.</summary>
+    <Fact>
+    Public Sub UploadSendsRestrictionsOfEveryEmployee()
+        OnTerminal(Sub(f, fake)
+                       fake.Version = 310
+                       AddPerson(0, "Novak Jan", "0000000000001234")
+                       AddPerson(1, "Kovac Peter", "00000000000056AB")
+                       datadb.Execute("UPDATE Persons SET Obmedzovac = 5, Pracden = True")
+                       Harness.DialogHandlers("frmposielaniemena") = Sub(x) Harness.CallPrivate(x, "Command3_Click", DirectCast(x, frmposielaniemena).Command3, EventArgs.Empty)
+                       f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
+                       Assert.Equal({21, 21}, {CInt(fake.SlotAt(0, 0).Restriction), CInt(fake.SlotAt(0, 1).Restriction)})
+                   End Sub)
+    End Sub
+
+    ''' <summary>Opening a file with an employee at index 250 sets the bank's slot count within the bank.</summary>
+    <Fact>
+    Public Sub OpenWithHighIndexSetsSlotCount()
+        OnTerminal(Sub(f, fake)
+                       AddPerson(250, "Novak Jan", "0000000000001234")
+                       Dim name = FileName
+                       f.mnuClose_Click(f.mnuclose, EventArgs.Empty)
+                       Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                       f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                       Assert.Empty(Harness.Messages)
+                       Assert.Equal(100, fake.Banks(0).UsedSlots)
+                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub UploadRefusedAtEmployeeLimit()
         OnTerminal(Sub(f, fake)
@@ -216,6 +244,12 @@ Public Class TerminalTests
                        f.mnuServisDelPerson_Click(f.mnuServisDelPerson, EventArgs.Empty)
                        Assert.Equal("", fake.SlotAt(0, 3).NameText)
                        Assert.Equal(2, Harness.Messages.Count)
+                       ' A terminal that stops answering is reported, and the port is closed again.
+                       fake.Stop()
+                       Harness.Answers.Enqueue(DialogResult.Yes)
+                       f.mnuServisDelPec_Click(f.mnuServisDelPec, EventArgs.Empty)
+                       Assert.False(f.mscserial.portopen)
+                       Assert.Equal(4, Harness.Messages.Count)
                    End Sub)
     End Sub
 
