@@ -266,9 +266,7 @@ Partial Public Class Frmstatistika
             Chartfx1.ThisSerie = 1
             For i = 0 To kolko - 1
                 Chartfx1.set_Value(i, pocetho(13, i + 1))
-                If pom1 = 2 Then
-                    If pocetho(13, i + 1) > pom5 Then pom5 = pocetho(13, i + 1)
-                End If
+                If pocetho(13, i + 1) > pom5 Then pom5 = pocetho(13, i + 1)
             Next i
         End If
         'end graf Odstrihajucej

@@ -338,11 +338,11 @@ L1:
             zmena = DatePart(Microsoft.VisualBasic.DateInterval.Year, edate) * 12 + _
                 DatePart(Microsoft.VisualBasic.DateInterval.Month, edate) - DatePart(Microsoft.VisualBasic.DateInterval.Month, Sdate) - Microsoft.VisualBasic.DateAndTime.DatePart(Microsoft.VisualBasic.DateInterval.Year, Sdate) * 12
         End If
-        If optpostvrtroku.Checked = True Then 'datepart vvráti napríklad 3 pre 30.9.2006 ale datepart 1.9.2006 vráti 2 preto ten mesiac sa vydel 4, lebo 2.mesiac je 0 
-            zmena = DatePart(Microsoft.VisualBasic.DateInterval.Year, edate) * 4 + DatePart(Microsoft.VisualBasic.DateInterval.Month, edate) \ 4 - Microsoft.VisualBasic.DateAndTime.DatePart(Microsoft.VisualBasic.DateInterval.Year, Sdate) * 4 - DatePart(Microsoft.VisualBasic.DateInterval.Month, Sdate) \ 4
+        If optpostvrtroku.Checked = True Then ' The quarter of month m is (m - 1) \ 3, so January to March give 0 and October to December 3.
+            zmena = DatePart(Microsoft.VisualBasic.DateInterval.Year, edate) * 4 + (DatePart(Microsoft.VisualBasic.DateInterval.Month, edate) - 1) \ 3 - Microsoft.VisualBasic.DateAndTime.DatePart(Microsoft.VisualBasic.DateInterval.Year, Sdate) * 4 - (DatePart(Microsoft.VisualBasic.DateInterval.Month, Sdate) - 1) \ 3
         End If
         If Optpopolroku.Checked = True Then
-            zmena = DatePart(Microsoft.VisualBasic.DateInterval.Year, edate) * 2 + DatePart(Microsoft.VisualBasic.DateInterval.Month, edate) \ 2 - Microsoft.VisualBasic.DateAndTime.DatePart(Microsoft.VisualBasic.DateInterval.Year, Sdate) * 2 - DatePart(Microsoft.VisualBasic.DateInterval.Month, Sdate) \ 2
+            zmena = DatePart(Microsoft.VisualBasic.DateInterval.Year, edate) * 2 + (DatePart(Microsoft.VisualBasic.DateInterval.Month, edate) - 1) \ 6 - Microsoft.VisualBasic.DateAndTime.DatePart(Microsoft.VisualBasic.DateInterval.Year, Sdate) * 2 - (DatePart(Microsoft.VisualBasic.DateInterval.Month, Sdate) - 1) \ 6
         End If
 
         If Optporoku.Checked = True Then

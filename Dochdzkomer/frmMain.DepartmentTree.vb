@@ -271,8 +271,8 @@ L1:
         Do While opakuj2
             opakuj2 = False
             For i = 0 To mindeX
-                If ((parents(i) >= 0) And (parents(i) < 255)) Then
-                    If (bookmark(nodes(i) - maxOindex) = False) And bookmark(parents(i)) Then
+                If ((parents(i) - maxOindex >= 0) And (parents(i) - maxOindex < 255)) Then
+                    If (bookmark(nodes(i) - maxOindex) = False) And bookmark(parents(i) - maxOindex) Then
                         opakuj2 = True
                         s1 = nodes(i)
                         s1 = stlpec & (New String("_", 7 - Len(s1))) & s1

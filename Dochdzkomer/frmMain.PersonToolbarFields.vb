@@ -34,18 +34,19 @@ Partial Friend Class frmMain
 		Call GetWindowRect(Cb.Handle.ToInt32, ComboRec)
 		' Keeps the current width, so only the height changes.
 		newWidth = ComboRec.Right_Renamed - ComboRec.Left_Renamed
-		' MoveWindow takes pixels, and -1 asks for a repaint.
-		Call MoveWindow(Cb.Handle.ToInt32, ComboRec.Left_Renamed, ComboRec.Top_Renamed, newWidth, newHeight, -1)
+		' MoveWindow takes pixels in the parent's client coordinates, as Left and Top are (GetWindowRect
+		' gives screen ones), and -1 asks for a repaint.
+		Call MoveWindow(Cb.Handle.ToInt32, Cb.Left, Cb.Top, newWidth, newHeight, -1)
 	End Sub
 	
 	Public Function round1(ByVal s1 As String) As Short
 		
 		Dim pom As Single = CSng(s1)
-		' CSng parses with the current culture and throws on text that is not a number. \ turns
-		' pom into a whole number first, while Mod keeps the fraction. The sum goes to Short with
-		' .5 rounded to even, e.g. "23.4" gives 20 + 3.4 = 23.4, so 23. Values outside the Short
-		' range overflow.
-		round1 = (pom \ 10 * 10) + (pom Mod 10)
+		' CSng parses with the current culture and throws on text that is not a number. \ and CInt
+		' both turn pom into a whole number first, .5 rounded to even, so tens plus units give pom
+		' rounded, e.g. "23.4" gives 20 + 3 = 23 and "29.7" gives 30 + 0 = 30. Values outside the
+		' Short range overflow.
+		round1 = ((pom \ 10) * 10) + (CInt(pom) Mod 10)
 		
 	End Function
 	

@@ -116,6 +116,14 @@ Public Class EmployeeTests
     End Sub
 
     <Fact>
+    Public Sub Round1RoundsToAWholeNumber()
+        Harness.Run(Sub()
+                        Dim f = Harness.BehindLicence()
+                        Assert.Equal({23S, 30S, 10S}, {f.round1((23.4).ToString()), f.round1((29.7).ToString()), f.round1((9.6).ToString())})
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NewEmployeeRefusedAtLicensedCount()
         Harness.Run(Sub()
                         Dim f = BioTouchFile()

@@ -48,6 +48,16 @@ Public Class StatTests
                                                                       Assert.Equal(2, s.Chartfx1.NValues)
                                                                       Assert.Contains("8|7", Series(s.Chartfx1))
                                                                       Assert.Contains("7.5|7", Series(s.Chartfx1))
+                                                                      ' By quarters: June to July is one step, July to September none; by half-years January to March none.
+                                                                      s.optpostvrtroku.Checked = True
+                                                                      Assert.Equal({1S, 0S}, {s.zmena(#6/30/2024#, #7/1/2024#), s.zmena(#7/1/2024#, #9/30/2024#)})
+                                                                      s.Optpopolroku.Checked = True
+                                                                      Assert.Equal({0S, 1S}, {s.zmena(#1/1/2024#, #3/1/2024#), s.zmena(#6/30/2024#, #7/1/2024#)})
+                                                                      ' Lateness chart with Check2: the axis reaches the row 13 values too.
+                                                                      s.Check2.Checked = True
+                                                                      s.pocetho(13, 1) = 1000
+                                                                      s.Optoppr.Checked = True
+                                                                      Assert.Equal(1000.0, s.Chartfx1.get_Adm(1))
                                                                       s.Cmdzrus.PerformClick()
                                                                   End Sub
                         f.mnustatistika_Click(f.mnustatistika, EventArgs.Empty)

@@ -80,6 +80,17 @@ Public Class ViewTests
     End Sub
 
     <Fact>
+    Public Sub DepartmentsFrom500ShowTheirSubDepartments()
+        Harness.Run(Sub()
+                        Dim f = NewDatabaseWithEmployee()
+                        datadb.Execute("INSERT INTO Oddelenia (OIndex, Name, Parent) VALUES (500, 'Bývalí', -1)")
+                        datadb.Execute("INSERT INTO Oddelenia (OIndex, Name, Parent) VALUES (501, 'Sklad', 500)")
+                        f.ShowGroups(Nothing, 3)
+                        Assert.Equal("Sklad", f.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode)().Single().Nodes.Cast(Of TreeNode)().Single().Text)
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub KnownWeekShowsCalculatedHours()
         Harness.Run(Sub()
                         Dim f = NewDatabaseWithEmployee()
