@@ -210,9 +210,8 @@ setpomoc:
             VP22 = VP22 + Spocitaj2(DateValue(PecDat), PeciRS.Fields(0).Value)
         End If
 
-        ' No stamp is written when VP22 already exceeds field 26. Exiting here leaves VP22 with
-        ' the amount added above.
-        If nastrs.Fields(26).Value - VP22 < 0 Then Exit Sub
+        ' No stamp is written when VP22 already exceeds field 26; VP22 gets its saved value back.
+        If nastrs.Fields(26).Value - VP22 < 0 Then VP22 = typ_dokladu : Exit Sub
 
         ' A new stamp starts one minute after the source stamp's Time1.
         CasOdPec = DateAdd(DateInterval.Minute, 1, PeciRS.Fields(1).Value)

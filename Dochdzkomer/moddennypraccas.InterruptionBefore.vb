@@ -60,7 +60,8 @@ Sub PridajPecPred(ByRef PeciRS As Recordset, ByRef nastrs As Recordset, ByRef Da
 
             If TabR.Fields(5).Value = 11 Then
 
-                If (SetR.Fields(1).Value = DajDen1 & SetR.Fields(2).Value) = (Not DajDen2.ToOADate = 0) Then GoTo zial3
+                ' A record with exactly this start and end is saved as it is.
+                If SetR.Fields(1).Value = DajDen1 And SetR.Fields(2).Value = DajDen2 Then SetR.Edit() : GoTo zial3
 
                 ' If the stored start or end differs from this shift, a separate row is appended
                 ' rather than overwritten.

@@ -170,9 +170,9 @@ Partial Module moddennypraccas
                     ' Records of working days under ps do not trigger recalculation of the
                     ' following days.
                     If (rs1("ps") = True) AndAlso (rs1("NepracDni") = False) Then GoTo L2
-                    ' From here on, any error jumps to L2 and skips the rest of the recalculation.
-                    ' The handler stays in effect for the rest of the procedure, later loop passes
-                    ' included.
+                    ' From here to L2, any error jumps to L2 and skips the rest of the
+                    ' recalculation. The handler ends at L2, so an error in a later loop pass
+                    ' reaches the caller.
                     On Error GoTo L2
                     Dim rs2, rs3 As Recordset
                     ' Only later days with HodinyvRSmene = 0 are recalculated. Each one is passed
@@ -187,6 +187,7 @@ Partial Module moddennypraccas
                     rs3.Close()
                     rs2.Close()
 L2:
+                    On Error GoTo 0
                     rs4.Requery()
                     ' This ends the search after the first match, so an arrival never pairs with
                     ' two departures.

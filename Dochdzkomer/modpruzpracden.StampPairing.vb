@@ -335,10 +335,10 @@ Partial Module modpruzpracden
                         ' 47 is false or field 28 is true.
                         If s.Fields(47).Value = True AndAlso s.Fields(28).Value = False Then
                         Else
-                            ' Once reached, this handler stays in force for the rest of the
-                            ' method, so a later error in this or any following row also jumps to
-                            ' Nic. On an error in the loop below, k and p2 stay open, while the
-                            ' Requery and s.Close at Nic still run.
+                            ' From here to Nic, an error jumps to Nic; the handler ends there, so
+                            ' an error in a following row reaches the caller. On an error in the
+                            ' loop below, k and p2 stay open, while the Requery and s.Close at Nic
+                            ' still run.
                             On Error GoTo Nic
                             Dim p2 As DAO.Recordset
                             Dim formattedSQL As String
@@ -363,6 +363,7 @@ Partial Module modpruzpracden
                             p2.Close()
                         End If
 Nic:
+                        On Error GoTo 0
                         ' Requery makes the new row part of PecSet before the next stamp is
                         ' handled.
                         PecSet.Requery()

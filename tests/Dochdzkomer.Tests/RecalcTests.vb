@@ -329,4 +329,56 @@ Public Class RecalcTests
                         Assert.Equal({"04.03.2024 11:30:00;1", "04.03.2024 15:00:00;3"}, Harness.Rows("SELECT Time2, NVN FROM Peciatky WHERE PIndex = 1 AND Type = 3 ORDER BY Time1"))
                     End Sub)
     End Sub
+
+    ''' <summary>
+    ''' A break record (type 3) that already holds exactly the start and end being added, after a
+    ''' departure for the break (type 11) on an earlier day, is saved as it is, not added a second time.
+    ''' </summary>
+    <Fact>
+    Public Sub BreakRecordWithTheSameTimesIsNotAddedAgain()
+        Harness.Run(Sub()
+                        ViewTests.NewDatabaseWithEmployee()
+                        ViewTests.TypedStamps(#3/1/2024 7:00#, 0, #3/1/2024 15:00#, 11)
+                        PptDayBefore(3, 10, 0)
+                        Dim pec = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE Date = #3/4/2024#")
+                        Dim nastrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
+                        moddennypraccas.PridajPecPred(pec, nastrs, #3/4/2024 7:00#, #3/4/2024 15:00#, #3/4/2024 15:00#)
+                        Assert.Equal({"3;10"}, Harness.Rows("SELECT Type, Smena FROM Peciatky WHERE PIndex = 1 AND Type = 3"))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Month without shifts, Settings 47: when the day's absence hours (2 h) take VP22 (7 h) over the
+    ''' plan (Settings 26, 8 h), no top-up stamp is written and VP22 keeps its own value for later days.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthTopUpOverThePlanLeavesTheDaysHours()
+        Harness.Run(Sub()
+                        ViewTests.NewDatabaseWithEmployee()
+                        ViewTests.SetRules(47, True, 26, 8D)
+                        PptDayBefore(3, 10, 0)
+                        datadb.Execute("UPDATE Peciatky SET NVN = 2")
+                        Dim pec = datadb.OpenRecordset("SELECT * FROM Peciatky")
+                        Dim nastrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
+                        pec.Edit()
+                        VP22 = 7
+                        GetType(frmMain).Assembly.GetType("Dochádzkomer.Modulepruzpracmesiacbezzmeny").GetMethod("PridajPecPoIny", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {pec, nastrs, #3/4/2024 0:00:01#})
+                        Assert.Equal(7.0F, VP22)
+                        Assert.Equal({"3"}, Harness.Rows("SELECT Type FROM Peciatky WHERE PIndex = 1"))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The download stores a pair that recalculates the later days, then a pair dated before the
+    ''' employee's rules begin: that pair fails to the caller, as it does when stored alone, and is not
+    ''' passed over in silence.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadPassesOnTheFailureOfAPairAfterOneThatRecalculatedLaterDays()
+        Harness.Run(Sub()
+                        ViewTests.NewDatabaseWithEmployee()
+                        datadb.Execute("UPDATE Settings SET Time1 = #3/2/2024#")
+                        Assert.ThrowsAny(Of Exception)(Sub() ViewTests.Stamps(#3/4/2024 7:00#, #3/4/2024 15:00#, #3/1/2024 7:00#, #3/1/2024 15:00#))
+                    End Sub)
+    End Sub
 End Class
