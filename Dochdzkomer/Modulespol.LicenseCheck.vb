@@ -202,7 +202,7 @@ GetValue_Error:
                     RegGetValue = ""
                 ElseIf ValueType = REG_DWORD Then 'It contains a DWORD, convert it
 
-                    LongResult = RegQueryValueEx(hKey, Value, 0, ValueType, CStr(ValueLong), REG_DWORD)
+                    LongResult = RegQueryValueEx(hKey, Value, 0, ValueType, ValueLong, REG_DWORD)
                     If LongResult = ERROR_SUCCESS Then RegGetValue = CStr(ValueLong)
 
                 Else 'If not, it is a REG_SZ
@@ -525,7 +525,7 @@ chyba:
 
             FileDirty = False
             If datadb.TableDefs(i).Fields.Count <= 3 Then
-                datadb.TableDefs(i).Fields.Append(datadb.TableDefs(i).CreateField("oddelenie", DAO.DataTypeEnum.dbText, 50))
+                datadb.TableDefs(i).Fields.Append(datadb.TableDefs(i).CreateField("oddelenie", DAO.DataTypeEnum.dbMemo, 500))
                 FileDirty = True
             End If
             datadb.TableDefs(i).Fields.Append(datadb.TableDefs(i).CreateField("spatny", DAO.DataTypeEnum.dbBoolean))

@@ -103,6 +103,8 @@ Partial Module Modulespol
 	''' comes back with lpcbData = 5, so the text is the first 4 characters.
 	''' </summary>
 	Public Declare Function RegQueryValueEx Lib "advapi32"  Alias "RegQueryValueExA"(ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByVal lpData As String, ByRef lpcbData As Integer) As Integer
+	''' The same call for a REG_DWORD value, read into an Integer.
+	Public Declare Function RegQueryValueEx Lib "advapi32"  Alias "RegQueryValueExA"(ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByRef lpData As Integer, ByRef lpcbData As Integer) As Integer
 	Public Declare Function RegCloseKey Lib "advapi32" (ByVal hKey As Integer) As Integer
 	
 	''' <summary>
