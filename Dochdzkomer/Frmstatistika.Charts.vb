@@ -213,9 +213,8 @@ Partial Public Class Frmstatistika
     End Sub
 
     Private Sub show_oneskoreniepripr_graf()
-        Dim i, pom1 As Integer
+        Dim i As Integer
         Dim pom5 As Single
-        pom1 = 0
         i = 0
         Chartfx3.Visible = True
         Chartfx2.Visible = True

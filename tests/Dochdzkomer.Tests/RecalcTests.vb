@@ -362,7 +362,7 @@ Public Class RecalcTests
                         Dim nastrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
                         pec.Edit()
                         VP22 = 7
-                        GetType(frmMain).Assembly.GetType("Dochádzkomer.Modulepruzpracmesiacbezzmeny").GetMethod("PridajPecPoIny", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {pec, nastrs, #3/4/2024 0:00:01#})
+                        Harness.CallPrivate(GetType(frmMain).Assembly.GetType("Dochádzkomer.Modulepruzpracmesiacbezzmeny"), "PridajPecPoIny", pec, nastrs, #3/4/2024 0:00:01#)
                         Assert.Equal(7.0F, VP22)
                         Assert.Equal({"3"}, Harness.Rows("SELECT Type FROM Peciatky WHERE PIndex = 1"))
                     End Sub)
