@@ -373,6 +373,7 @@ Wrong_Date:
 		
 		Resume ReSet
 mscnesedigral: 
+		If mscserial.portopen Then mscserial.portopen = False
 		msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Text1)
 	End Function
 	

@@ -488,7 +488,9 @@ chyba2:
 
         Exit Function
 chyba3:
-        ' Port number 100 is displayed as " ServerCommport ".
+        ' Closes the port if the error came after it was opened. Port number 100 is displayed as
+        ' " ServerCommport ".
+        If mscserial.portopen Then mscserial.portopen = False
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, MsgBoxStyle.Critical, Text1)
         Exit Function
 chyba1:

@@ -58,7 +58,7 @@ l1:
             polaPrac.Close()
 
             msgbox1(error_1 & " " & Modulespol.pocet_pindex & " " & error_2, MsgBoxStyle.OkOnly, "")
-			timDoch.Enabled = timteraz : timTime.Enabled = pomTIME : cakaj_Serialport = False
+			timDoch.Enabled = timteraz : timTime.Enabled = pomTIME : SetWorkState("") : cakaj_Serialport = False
 			Exit Sub
 		End If
 		
@@ -271,8 +271,8 @@ l1:
 
 
             ' Banks inside the rounded count get byte_count as their record count and the rest get
-            ' 0, so with tocislo 300 only banks 0 to 2 are filled.
-            If ((pp + 1) * 100) <= tocislo Then
+            ' 0, so with tocislo 300 and byte_count 100 only banks 0 to 2 are filled.
+            If ((pp + 1) * byte_count) <= tocislo Then
 
 
                 info = ComReceiv((0 Or 2), Chr(&H14) & Chr(byte_count))

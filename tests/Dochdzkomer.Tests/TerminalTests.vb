@@ -197,6 +197,19 @@ Public Class TerminalTests
                    End Sub)
     End Sub
 
+    ''' <summary>Version 3.01 (200 per bank): one employee rounds up to 200, so only bank 0 is marked as used.</summary>
+    <Fact>
+    Public Sub UploadMarksBanksByBankSize()
+        OnTerminal(Sub(f, fake)
+                       fake.Version = 301
+                       fake.Banks.Add(New FakeTerminal.Bank())
+                       AddPerson(0, "Novak Jan", "0000000000001234")
+                       Harness.DialogHandlers("frmposielaniemena") = Sub(x) Harness.CallPrivate(x, "Command3_Click", DirectCast(x, frmposielaniemena).Command3, EventArgs.Empty)
+                       f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
+                       Assert.Equal({200, 0}, {fake.Banks(0).UsedSlots, fake.Banks(1).UsedSlots})
+                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub UploadRefusedAtEmployeeLimit()
         OnTerminal(Sub(f, fake)
@@ -206,6 +219,8 @@ Public Class TerminalTests
                        f.mnuprenos_Click(f.mnuPrenos, EventArgs.Empty)
                        Assert.Equal(": " & error_1 & " 2 " & error_2, Harness.Messages.Single())
                        Assert.Empty(fake.Log)
+                       ' The work state is reset, as after any other end of the upload.
+                       Assert.Equal("", f.stbStatus.Panels.Item(1).Text)
                    End Sub)
     End Sub
 
