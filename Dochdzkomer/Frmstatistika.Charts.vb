@@ -360,31 +360,31 @@ Partial Public Class Frmstatistika
                 ' Columns are filled in the order ViewCell 6, 7, 1, 2, 3, 4, 5, not in index
                 ' order; the heading setup must follow the same order.
                 If ViewCell(6) Then
-                    .TextArray(i * .Cols + j) = SelPersRS.Fields(2).Value
+                    .TextArray(i * .Cols + j) = SelPersRS.Fields(2).Value & ""
                     j = j + 1
                 End If
                 If ViewCell(7) Then
-                    .TextArray(i * .Cols + j) = SelPersRS.Fields(3).Value
+                    .TextArray(i * .Cols + j) = SelPersRS.Fields(3).Value & ""
                     j = j + 1
                 End If
                 If ViewCell(1) Then
-                    .TextArray(i * .Cols + j) = SelPersRS.Fields(5).Value
+                    .TextArray(i * .Cols + j) = SelPersRS.Fields(5).Value & ""
                     j = j + 1
                 End If
                 If ViewCell(2) Then
-                    .TextArray(i * .Cols + j) = SelPersRS.Fields(6).Value
+                    .TextArray(i * .Cols + j) = SelPersRS.Fields(6).Value & ""
                     j = j + 1
                 End If
                 If ViewCell(3) Then
-                    .TextArray(i * .Cols + j) = SelPersRS.Fields(7).Value
+                    .TextArray(i * .Cols + j) = SelPersRS.Fields(7).Value & ""
                     j = j + 1
                 End If
                 If ViewCell(4) Then
-                    .TextArray(i * .Cols + j) = SelPersRS.Fields(13).Value
+                    .TextArray(i * .Cols + j) = SelPersRS.Fields(13).Value & ""
                     j = j + 1
                 End If
                 If ViewCell(5) Then
-                    .TextArray(i * .Cols + j) = SelPersRS.Fields(14).Value
+                    .TextArray(i * .Cols + j) = SelPersRS.Fields(14).Value & ""
                 End If
                 SelPersRS.MoveNext()
                 i = i + 1

@@ -120,12 +120,14 @@ Partial Module Modulespol
                               ";PWD=<DB_PASSWORD_2>")
         GoTo End_Compress
 kompress0409:
+        On Error GoTo -1
         On Error GoTo kompres0415
         DAODBEngine_definst.CompactDatabase(Fname, hl_Fname, _
                               ";LANGID=0x0409;CP=1252;COUNTRY=0", , _
                               ";PWD=<DB_PASSWORD_3>")
         GoTo End_Compress
 kompres0415:
+        On Error GoTo -1
         On Error GoTo err_
         DAODBEngine_definst.CompactDatabase(Fname, hl_Fname, _
                               ";LANGID=0x0409;CP=1252;COUNTRY=0", , _

@@ -430,6 +430,7 @@ start1:
         Exit Function
 chyba1:
 
+        On Error GoTo -1
         On Error GoTo chyba2
         datadbx = DAODBEngine_definst.OpenDatabase(Fname, True, False, ";PWD=DB_PASSWORD_B")
         datadbx.NewPassword("DB_PASSWORD_B", "DB_PASSWORD_A")

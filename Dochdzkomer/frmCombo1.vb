@@ -308,7 +308,7 @@ Friend Class frmcombo1
 		
 	End Sub
 	
-	Public Sub show_x(ByRef top1 As Short, ByRef left1 As Short)
+	Public Sub show_x(ByRef top1 As Integer, ByRef left1 As Integer)
 		Dim i As Object
         Me.Top = VB6.TwipsToPixelsY(top1)
 		Me.Left = VB6.TwipsToPixelsX(left1)

@@ -31,12 +31,14 @@ Partial Friend Class frmMain
 ' Files that open only with an older password are opened exclusively and given the current
 ' password before the table and fields are removed.
 heslo1:
+        On Error GoTo -1
         On Error GoTo heslo0
         expdat = DAODBEngine_definst.OpenDatabase(FileName_temp, True, False, ";PWD =SFREYUKL452LM")
         expdat.NewPassword("SFREYUKL452LM", "SFREYUKL452LK")
         GoTo red0
 heslo0:
-        On Error GoTo heslo0
+        On Error GoTo -1
+        On Error GoTo chyba
         expdat = DAODBEngine_definst.OpenDatabase(FileName_temp, True, False, ";PWD =SFREYUKL452LL")
         expdat.NewPassword("SFREYUKL452LL", "SFREYUKL452LK")
 
@@ -53,11 +55,16 @@ red0:
         expdat.Close()
 red1:
 
-        ' Runs on both paths, so the form always closes with no file name set.
+        ' Runs after either open, so the form closes with no file name set.
         FileName = ""
 
         Me.Close()
+        Exit Sub
 
+' A file that opens with none of the passwords is reported; the window and the file stay as they
+' were.
+chyba:
+        msgbox1(TEXT13, MsgBoxStyle.Critical, Text1)
     End Sub
     Public Sub mnufondnaviac_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnufondnaviac.Click
         tbToolbar_Butto("FOND NAVIAC")
@@ -158,6 +165,8 @@ porouch:
         Call msgbox1(" Chyba pri pridavani", MsgBoxStyle.Critical, Text1, Nothing, Nothing)
 
 porouch3:
+        ' The port opened above is closed on every way out, after an error too.
+        If mscserial.portopen Then mscserial.portopen = False
         SetWorkState("")
 
         Exit Sub

@@ -337,6 +337,8 @@ touPerr:
         Dim frmpCreatedLabel As String
         Dim frmp As New frmPrez
 
+        ' Load is called by hand because the form is never shown.
+        frmp.frmPrez_Load()
         If frmprezakoe Then
             frmp.optMounth.Checked = True
             If frmp.cmdOk.Enabled Then frmp.cmdOK_Click(Nothing, New System.EventArgs())

@@ -13,12 +13,12 @@ Partial Friend Class frmMain
             ' previous state.
             If frmhesloktory > 0 Then
                 Dim locPovolitDoch As Boolean
-                locPovolitDoch = (frmhesloktory > 0) OrElse frmheslodopln(frmhesloktory)
+                locPovolitDoch = (frmhesloktory = 0) OrElse frmheslodopln(frmhesloktory)
                 tbToolbar.Items.Item(8).Enabled = locPovolitDoch
                 mnuDataAdd1.Enabled = locPovolitDoch
                 ' These two also stay disabled while lentouch is set.
                 mnunacitatdoyalohy.Enabled = locPovolitDoch And Not lentouch
-                locPovolitDoch = (frmhesloktory > 0) OrElse frmhesloakt(frmhesloktory)
+                locPovolitDoch = (frmhesloktory = 0) OrElse frmhesloakt(frmhesloktory)
                 mnuaktcas.Enabled = locPovolitDoch And Not lentouch
             End If
             mnuPritomny1.Enabled = Value
@@ -128,7 +128,9 @@ L0:
         mscserial.portopen = False
         Exit Sub
 L1:
-        ' Port 100 is reported as " ServerCommport " instead of a number.
+        ' Closes the port if the error came after it was opened. Port 100 is reported as
+        ' " ServerCommport " instead of a number.
+        If mscserial.portopen Then mscserial.portopen = False
         msgbox1(TEXT23 & IIf(mscserial.CommPort = 100, " ServerCommport ", mscserial.CommPort) & TEXT18, _
                 MsgBoxStyle.Critical, Text1, strHelpFile, ln)
     End Sub
@@ -356,13 +358,13 @@ L1:
             ' Optional columns follow ViewCell 6, 7, 1, 2, 3, 4, 5, taken from fields 2, 3, 5, 6,
             ' 7, 13, 14.
             locall = 2
-            If ViewCell(6) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(2).Value) : locall = locall + 1
-            If ViewCell(7) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(3).Value) : locall = locall + 1
-            If ViewCell(1) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(5).Value) : locall = locall + 1
-            If ViewCell(2) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(6).Value) : locall = locall + 1
-            If ViewCell(3) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(7).Value) : locall = locall + 1
-            If ViewCell(4) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(13).Value) : locall = locall + 1
-            If ViewCell(5) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(14).Value)
+            If ViewCell(6) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(2).Value & "") : locall = locall + 1
+            If ViewCell(7) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(3).Value & "") : locall = locall + 1
+            If ViewCell(1) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(5).Value & "") : locall = locall + 1
+            If ViewCell(2) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(6).Value & "") : locall = locall + 1
+            If ViewCell(3) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(7).Value & "") : locall = locall + 1
+            If ViewCell(4) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(13).Value & "") : locall = locall + 1
+            If ViewCell(5) Then locpers.set_TextArray(i * locpers.Cols + locall, SelPersRS.Fields.Item(14).Value & "")
             SelPersRS.MoveNext()
             i = i + 1
         Loop

@@ -58,10 +58,10 @@ Partial Friend Class frmMain
 		Dim y, x As Short
 		' Sums the offsets of the nested containers down to the bottom edge of combo4, so the list
 		' opens under the field. If combo4 moves to another container, this chain must change. The
-		' total is in twips and must fit in Short.
-		y = (VB6.PixelsToTwipsY(Top) + 315 + VB6.PixelsToTwipsY(tbToolbar.Height) + VB6.PixelsToTwipsY(ScrollBoxX4.Top) + VB6.PixelsToTwipsY(fraDoch.Top) + VB6.PixelsToTwipsY(combo4.Top) + VB6.PixelsToTwipsY(combo4.Height))
+		' total is in twips, turned back into the pixels show_s places the list in.
+		y = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Top) + 315 + VB6.PixelsToTwipsY(tbToolbar.Height) + VB6.PixelsToTwipsY(ScrollBoxX4.Top) + VB6.PixelsToTwipsY(fraDoch.Top) + VB6.PixelsToTwipsY(combo4.Top) + VB6.PixelsToTwipsY(combo4.Height))
 		' The same chain of containers as y, for the left edge.
-		x = VB6.PixelsToTwipsX(ScrollBoxX4.Left) + VB6.PixelsToTwipsX(fraDoch.Left) + VB6.PixelsToTwipsX(combo4.Left) + VB6.PixelsToTwipsX(MyBase.Left) + 65
+		x = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(ScrollBoxX4.Left) + VB6.PixelsToTwipsX(fraDoch.Left) + VB6.PixelsToTwipsX(combo4.Left) + VB6.PixelsToTwipsX(MyBase.Left) + 65)
 		combo4.show_s(y, x, Nothing)
 	End Sub
 	

@@ -59,6 +59,7 @@ uloz1:
         On Error GoTo err1
         Dim new_name As String = ""
         Dim new_name2 As String = ""
+        Dim subor_v_praci As String = ""
         Do
 
             new_name = Module3.GetFileName(True)
@@ -70,7 +71,9 @@ uloz1:
 
         If new_name <> "" Then
             Dim Backup_File_Pl As String
-            ' The main database is closed before SaveFileAs copies it to the temporary _x file.
+            ' The main database is closed before SaveFileAs copies it to the temporary _x file. Its
+            ' name is kept, so that the same file is opened again below.
+            subor_v_praci = datadb.Name
             datadb.Close()
             Backup_File_Pl = Modulespol.FileName
             SaveFileAs(new_name2)
@@ -97,6 +100,9 @@ er2:
             datadb1.Properties.Refresh()
 
             datadb1.Close()
+            ' CompactDatabase fails if the target exists, so an earlier copy the user chose to
+            ' replace is removed first.
+            If Dir(new_name) <> "" Then Kill(new_name)
             On Error GoTo err2
             ' Compaction is tried with three passwords in turn, each failure falling through to
             ' the next.
@@ -108,6 +114,8 @@ err2:
             UpgradeSupport.DAODBEngine_definst.CompactDatabase(new_name2, new_name, , , ";PWD =<database-password-2>")
             GoTo vytaz
 err3:
+            On Error GoTo -1
+            On Error GoTo err1
             UpgradeSupport.DAODBEngine_definst.CompactDatabase(new_name2, new_name, , , ";PWD =<database-password-3>")
             On Error GoTo err1
 vytaz:
@@ -116,7 +124,7 @@ vytaz:
 
             Call prav_kopiu_doch_zazanam_sys(new_name, Backup_File_Pl & ".doch_zaznam.zal")
 
-            DBEngineOpenDatabase(LastFile, False, False, ";PWD =<database-password-3>")
+            DBEngineOpenDatabase(subor_v_praci, False, False, ";PWD =<database-password-3>")
 
             ' The old recordset belonged to the closed database, so it is reopened.
             If DochSQL <> "" Then
@@ -131,6 +139,18 @@ vytaz:
         Exit Sub
 
 err1:
+        ' The copy's work file is removed and, once the main database was closed, the file in work
+        ' is opened again with its views, as after a copy.
+        On Error GoTo -1
+        On Error Resume Next
+        datadb1.Close()
+        Kill(new_name2)
+        If subor_v_praci <> "" Then
+            DBEngineOpenDatabase(subor_v_praci, False, False, ";PWD =<database-password-3>")
+            If DochSQL <> "" Then dochpecrs = datadb.OpenRecordset(DochSQL, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            ShowGroups()
+            TreeView1_AfterSelect(TreeView1, Nothing)
+        End If
         msgbox1(TEXT13, MsgBoxStyle.Critical, Text1)
     End Sub
 End Class

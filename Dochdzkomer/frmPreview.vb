@@ -357,31 +357,31 @@ ErrHandler:
 				J = 1
 				
 				If ViewCell(6) = True Then
-					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(2).Value)
+					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(2).Value & "")
 					J = J + 1
 				End If
 				If ViewCell(7) = True Then
-					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(3).Value)
+					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(3).Value & "")
 					J = J + 1
 				End If
 				If ViewCell(1) = True Then
-					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(5).Value)
+					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(5).Value & "")
 					J = J + 1
 				End If
 				If ViewCell(2) = True Then
-					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(6).Value)
+					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(6).Value & "")
 					J = J + 1
 				End If
 				If ViewCell(3) = True Then
-					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(7).Value)
+					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(7).Value & "")
 					J = J + 1
 				End If
 				If ViewCell(4) = True Then
-					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(13).Value)
+					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(13).Value & "")
 					J = J + 1
 				End If
 				If ViewCell(5) = True Then
-					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(14).Value)
+					.set_TextArray(i * .Cols + J, SelPersRS.Fields.Item(14).Value & "")
 				End If
 				i = i + 1
 				SelPersRS.MoveNext()

@@ -115,4 +115,14 @@ Public Class BackupTests
                         Assert.Equal(-1, seen)
                     End Sub)
     End Sub
+
+    ''' <summary>Download into the backup only: the port is closed again afterwards, as after the other terminal jobs.</summary>
+    <Fact>
+    Public Sub DownloadIntoBackupClosesThePort()
+        TerminalTests.OnTerminal(Sub(f, fake)
+                                     Harness.Answers.Enqueue(DialogResult.Yes)
+                                     f.mnunacitatdoyalohy_Click(f.mnunacitatdoyalohy, EventArgs.Empty)
+                                     Assert.False(f.mscserial.portopen)
+                                 End Sub)
+    End Sub
 End Class

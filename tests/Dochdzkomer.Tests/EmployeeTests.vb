@@ -141,4 +141,19 @@ Public Class EmployeeTests
                         Harness.DialogHandlers.Remove("frmNastav")
                     End Sub)
     End Sub
+
+    ''' <summary>The code list of the attendance grid opens by its field also with the window far right (a second monitor).</summary>
+    <Fact>
+    Public Sub CodeListOpensWithTheWindowFarRight()
+        Harness.Run(Sub()
+                        Dim f = Harness.BehindLicence()
+                        f.Left = 3000
+                        Harness.CallPrivate(f, "combo4_DropDown", f.combo4, EventArgs.Empty)
+                        f.combo4.UserControl_unvisible()
+                        Harness.CallPrivate(f, "combo4_DropDown", f.combo4, EventArgs.Empty)
+                        Dim list = Application.OpenForms.OfType(Of frmcombo1)().Single(Function(x) x.Visible)
+                        f.combo4.UserControl_unvisible()
+                        Assert.InRange(list.Left, 3000, 3000 + f.Width)
+                    End Sub)
+    End Sub
 End Class

@@ -255,4 +255,17 @@ Public Class EmployeeTests2
                         Assert.Equal({"1", "2", "2", "3", "4", "5"}, Rows("SELECT typ FROM dovod").ToArray())
                     End Sub)
     End Sub
+
+    ''' <summary>A user without the rights to add stamps and to set the clock finds both menu items off.</summary>
+    <Fact>
+    Public Sub UserWithoutStampAndClockRightsHasThemOff()
+        Harness.Run(Sub()
+                        Dim f = ViewTests.NewDatabaseWithEmployee()
+                        ' As the login sets them for the second user of the file.
+                        frmhesloktory = 1 : frmhesloodd(1) = "11" : frmheslodopln(1) = False : frmhesloakt(1) = False
+                        f.ShowGroups()
+                        Assert.False(f.mnuDataAdd1.Enabled)
+                        Assert.False(f.mnuaktcas.Enabled)
+                    End Sub)
+    End Sub
 End Class

@@ -221,4 +221,80 @@ Public Class FileTests
                         Assert.Equal(1, Count(other, "SELECT Count(*) FROM Peciatky"))
                     End Sub)
     End Sub
+
+    ''' <summary>Export to 2003 of a file that no longer opens (here moved away meanwhile): reported, the file and window stay.</summary>
+    <Fact>
+    Public Sub ExportTo2003OfAFileThatDoesNotOpenIsReported()
+        Harness.Run(Sub()
+                        Dim name = SavedDatabase(#1/5/2024#)
+                        Dim f = Harness.BehindLicence()
+                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        File.Move(name, name & ".old")
+                        Harness.Messages.Clear()
+                        Harness.Answers.Enqueue(DialogResult.Yes)
+                        f.mnuexport2003_Click(f.mnuexport2003, EventArgs.Empty)
+                        Assert.Equal(name, FileName)
+                        Assert.False(f.IsDisposed)
+                        Assert.EndsWith(TEXT13, Harness.Messages.Last())
+                    End Sub)
+    End Sub
+
+    ''' <summary>Save from a date of a file with no stamps fails: reported, the copy's work file removed and the file in work open again.</summary>
+    <Fact>
+    Public Sub SaveFromDateThatFailsKeepsTheFileInWork()
+        Harness.Run(Sub()
+                        Dim name = SavedDatabase()
+                        Dim f = Harness.BehindLicence()
+                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Dim copy = Path.Combine(Path.GetDirectoryName(name), "od.tin")
+                        Harness.Messages.Clear()
+                        Harness.AnswerInputBox("1.2.2024")
+                        Harness.AnswerFileDialog(f.dlgCommonDialog1, copy)
+                        f.mnuulozitod_Click(f.mnuulozitod, EventArgs.Empty)
+                        Assert.EndsWith(TEXT13, Assert.Single(Harness.Messages))
+                        Assert.False(File.Exists(copy & "_x"))
+                        Assert.Equal(0, CInt(datadb.OpenRecordset("SELECT Count(*) FROM Peciatky").Fields(0).Value))
+                    End Sub)
+    End Sub
+
+    ''' <summary>Save from a date twice to the same copy: the second replaces the first.</summary>
+    <Fact>
+    Public Sub SaveFromDateReplacesAnEarlierCopy()
+        Harness.Run(Sub()
+                        Dim name = SavedDatabase(#1/5/2024#, #2/5/2024#, #3/5/2024#)
+                        Dim f = Harness.BehindLicence()
+                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Dim copy = Path.Combine(Path.GetDirectoryName(name), "od.tin")
+                        ' The user's "replace it?" answer: Mono's own prompt inside the file dialog is not answered here.
+                        f.dlgCommonDialog1.OverwritePrompt = False
+                        Harness.Messages.Clear()
+                        For Each d In {"1.2.2024", "1.3.2024"}
+                            Harness.AnswerInputBox(d)
+                            Harness.AnswerFileDialog(f.dlgCommonDialog1, copy)
+                            f.mnuulozitod_Click(f.mnuulozitod, EventArgs.Empty)
+                        Next
+                        Assert.Equal(1, Count(copy, "SELECT Count(*) FROM Peciatky"))
+                        Assert.Empty(Harness.Messages)
+                    End Sub)
+    End Sub
+
+    ''' <summary>Save from a date after a save: the stamps added since stay in the file in work.</summary>
+    <Fact>
+    Public Sub SaveFromDateAfterASaveKeepsLaterChanges()
+        Harness.Run(Sub()
+                        Dim name = SavedDatabase(#1/5/2024#)
+                        Dim f = Harness.BehindLicence()
+                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        f.mnuSave_Click(f.mnuSave, EventArgs.Empty)
+                        AddStamps(#2/5/2024#)
+                        Harness.AnswerInputBox("1.1.2024")
+                        Harness.AnswerFileDialog(f.dlgCommonDialog1, Path.Combine(Path.GetDirectoryName(name), "od.tin"))
+                        f.mnuulozitod_Click(f.mnuulozitod, EventArgs.Empty)
+                        Assert.Equal(2, CInt(datadb.OpenRecordset("SELECT Count(*) FROM Peciatky").Fields(0).Value))
+                    End Sub)
+    End Sub
 End Class

@@ -258,4 +258,17 @@ Public Class FormTests
                         Assert.Empty(Harness.Messages)
                     End Sub)
     End Sub
+
+    ''' <summary>Set clock: an answer of the terminal that stays short (a line error) is reported, and the port is closed again.</summary>
+    <Fact>
+    Public Sub SetClockLineErrorClosesThePort()
+        TerminalTests.OnTerminal(Sub(f, fake)
+                                     ' As a 3.10 terminal sets it: the clock's answer then carries the weekday, which this one leaves out.
+                                     obmedznia = True
+                                     Harness.DialogHandlers("frmakt") = Sub(x) DirectCast(x, frmakt).Command3.PerformClick()
+                                     f.mnuaktcas_Click(f.mnuaktcas, EventArgs.Empty)
+                                     Assert.Contains("ServerCommport", Assert.Single(Harness.Messages))
+                                     Assert.False(f.mscserial.portopen)
+                                 End Sub)
+    End Sub
 End Class

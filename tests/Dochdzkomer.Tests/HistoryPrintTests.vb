@@ -193,4 +193,17 @@ Public Class HistoryPrintTests
                         Assert.Empty(Harness.Messages)
                     End Sub)
     End Sub
+
+    ''' <summary>The period the export form takes from the period dialog in code: the last month with stamps.</summary>
+    <Fact>
+    Public Sub PeriodChosenInCodeIsTheLastMonthWithStamps()
+        Harness.Run(Sub()
+                        Dim f = ViewTests.NewDatabaseWithEmployee()
+                        ViewTests.Stamps(#3/4/2024 7:00#, #3/4/2024 15:30#)
+                        frmprezakoe = True
+                        Dim q = ""
+                        Assert.Equal("03." & comes & "2024", f.Prezeranie_(q))
+                        Assert.Contains("DatePart('m', Time1) = 3", q)
+                    End Sub)
+    End Sub
 End Class

@@ -269,4 +269,29 @@ Public Class ViewTests
                         Assert.Equal({"05.03.2024 11:00:00;05.03.2024;5;11;9;1"}, Harness.Rows("SELECT Time1, Time2, Type, Smena, Odchod, SC FROM Peciatky WHERE Type = 5"))
                     End Sub)
     End Sub
+
+    ''' <summary>An employee with empty optional fields (shown columns) is listed with them empty.</summary>
+    <Fact>
+    Public Sub EmployeeWithEmptyShownFieldsIsListed()
+        Harness.Run(Sub()
+                        Dim f = NewDatabaseWithEmployee()
+                        datadb.Execute("INSERT INTO Persons (Name, Kode, PIndex, State, OIndex, Name1) VALUES ('Kováč Peter', '0000000000000002', 2, 1, 1, 'Kovac Peter')")
+                        f.ShowGroups()
+                        Assert.Equal(2, f.dbgPersons.Rows)
+                        Assert.Equal("Kováč Peter| |||||||", RowText(f.dbgPersons, 0))
+                        ' The print preview and the statistics list the same empty fields.
+                        Dim lists As New List(Of String)
+                        Harness.DialogHandlers("frmPreview") = Sub(d)
+                                                                   lists.Add(RowText(CType(d, frmPreview).dbgPersons, 0))
+                                                                   CType(d, frmPreview).cmdZtvor.PerformClick()
+                                                               End Sub
+                        f.mnuPreview_Click(f.mnuPreview, EventArgs.Empty)
+                        Harness.DialogHandlers("Frmstatistika") = Sub(d)
+                                                                      lists.Add(RowText(CType(d, Frmstatistika).dbgpersons, 0))
+                                                                      CType(d, Frmstatistika).Cmdzrus.PerformClick()
+                                                                  End Sub
+                        f.mnustatistika_Click(f.mnustatistika, EventArgs.Empty)
+                        Assert.Equal({"Kováč Peter|||||||", "Kováč Peter|||||||"}, lists)
+                    End Sub)
+    End Sub
 End Class
