@@ -229,6 +229,9 @@ Partial Public Class Frmstatistika
                 End If
             End If
         Else
+            ' With no record the range stays as it was; before the first one it is empty, so the
+            ' working-time fund walks no day.
+            If koncas = Nothing Then zazzac = koncas.AddDays(1)
             SetWorkState("")
         End If
     End Sub

@@ -256,7 +256,7 @@ Partial Public Class Frmstatistika
 L0:
         msgbox1("Tlačenie grafov sa neuskutočnilo", MsgBoxStyle.ApplicationModal, "", Nothing, Nothing)
 L1:
-        TreeView1.Visible = False
+        TreeView4.Visible = False
         MSFlexGrid2.Visible = False
         ScrollBoxX1.Visible = True
         ScrollBoxX2.Visible = True

@@ -173,8 +173,8 @@ L2:
         ' nacitanie textov dovodov
 
         Do
-            ' From here on, any load error goes to L3. L3 deletes every row and reseeds the five
-            ' empty groups, so user-defined reasons are lost.
+            ' From here on, any load error goes to L3. L3 shows it and, only if the user agrees,
+            ' deletes every row and reseeds the five empty groups.
             On Error GoTo L3
             ' A header's pocet is one less than the number of detail rows after it, and -1 means
             ' none. Example: pocet 2 gives ReDim(4), so indexes 0..4. Index 0 is the header, the
@@ -339,6 +339,8 @@ L3:
             datadovod_1 = Nothing
 
         End If
+        ' Without the user's Yes the table keeps its rows as they are.
+        If msgbox1(Err.Description & vbCr & "Dôvody odchodu sa nedajú načítať. Nahradiť ich prázdnymi?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "") <> MsgBoxResult.Yes Then Exit Sub
         datadovod_1 = datadb_1.OpenRecordset("Select * from dovod")
         ' Every row is deleted so that L1 can seed a clean default set.
         While datadovod_1.EOF = False

@@ -86,4 +86,17 @@ Public Class SettingsTests
                         Assert.Contains("24.12.2000;Štedrý deň", Rows("SELECT datum, popis FROM Sviatky"))
                     End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ReasonsStayWhenTheirTableCannotBeRead()
+        Harness.Run(Sub()
+                        Harness.NewDatabaseFile()
+                        ' The work group counts two reasons, but only "Montáž" follows its header.
+                        datadb.Execute("UPDATE dovod SET pocet = 1 WHERE typ = 5")
+                        datadb.Execute("INSERT INTO dovod (typ, pocet, reprezentovane, popis, poznamka, PV, export_option2, export_option1, export_check1, export_Text1) VALUES (5, 1, 77, 'Montáž', 'x', False, False, False, False, '')")
+                        pridajanacitajdatabazudovod(datadb)
+                        Assert.Single(Harness.Messages)
+                        Assert.Contains("Montáž", Rows("SELECT popis FROM dovod"))
+                    End Sub)
+    End Sub
 End Class

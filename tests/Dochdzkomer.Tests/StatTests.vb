@@ -64,6 +64,38 @@ Public Class StatTests
                         Assert.Empty(Harness.Messages)
                     End Sub)
     End Sub
+    <Fact>
+    Public Sub PrintingStatisticsKeepsTheFormsTree()
+        Harness.Run(Sub()
+                        Dim f = ViewTests.NewDatabaseWithEmployee()
+                        moddennypraccas.query1 = ""
+                        ViewTests.Stamps(#3/4/2024 7:00#, #3/4/2024 15:30#)
+                        Dim shown As Boolean() = Nothing
+                        Harness.DialogHandlers("Frmstatistika") = Sub(d)
+                                                                      Dim s = CType(d, Frmstatistika)
+                                                                      ' Printed or not, the form's own tree stays and the print copy is hidden again.
+                                                                      s.mnuPrint()
+                                                                      shown = {s.TreeView1.Visible, s.TreeView4.Visible}
+                                                                      s.Cmdzrus.PerformClick()
+                                                                  End Sub
+                        f.mnustatistika_Click(f.mnustatistika, EventArgs.Empty)
+                        Assert.Equal({True, False}, shown)
+                    End Sub)
+    End Sub
+    <Fact>
+    Public Sub StatisticsOfADatabaseWithoutStamps()
+        Harness.Run(Sub()
+                        Dim f = ViewTests.NewDatabaseWithEmployee()
+                        moddennypraccas.query1 = ""
+                        Dim fund As String = Nothing
+                        Harness.DialogHandlers("Frmstatistika") = Sub(d)
+                                                                      fund = CType(d, Frmstatistika).lbldochspolusmien.Text
+                                                                      CType(d, Frmstatistika).Cmdzrus.PerformClick()
+                                                                  End Sub
+                        f.mnustatistika_Click(f.mnustatistika, EventArgs.Empty)
+                        Assert.Equal("0,00", fund)
+                    End Sub)
+    End Sub
     ''' <summary>The test database with a second department "Sklad" (index 2) and employee 2 "Adam Peter" (code 2) in it; the tree shown.</summary>
     Private Shared Function TwoDepartments() As frmMain
         Dim f = ViewTests.NewDatabaseWithEmployee()
