@@ -13,8 +13,8 @@ Partial Module Modulepruzpracmesiacbezzmeny
         Dim osst As Short
         Dim rsv As DAO.Recordset
 
-        ' Only open records, oldest start first. Each is closed by the first odd-Type stamp in
-        ' Pecs for the same person.
+        ' Only open records, oldest start first. Each is closed by the person's first stamp in
+        ' Pecs when that is odd-Type; an even-Type (arrival) first leaves the record open.
         rs = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE Type = 2 ORDER BY Time1")
         If (rs.EOF <> True) Then rs.MoveFirst()
 
@@ -200,6 +200,8 @@ Partial Module Modulepruzpracmesiacbezzmeny
                     ' closed by one stamp only. The stamp stays in Pecs and is still seen by the
                     ' second loop.
                     j = Rec
+                ElseIf Pecs(j).pindex = rs.Fields(0).Value Then
+                    j = Rec
                 End If
             Next
             rs.MoveNext()
@@ -211,7 +213,7 @@ Partial Module Modulepruzpracmesiacbezzmeny
         For j = 0 To Rec - 1  'Hlada vystup
             If (Pecs(j).Type And 1) = 0 Then
                 ' Starting at j is harmless because Pecs(j) is even and never matches itself. The
-                ' first odd-Type stamp of the same person after j in array order closes it.
+                ' next stamp of the same person after j in array order closes it when odd-Type.
                 For i = j To Rec - 1    'Hlada vstup
                     If ((Pecs(i).Type And 1) = 1 And Pecs(j).pindex = Pecs(i).pindex) Then
                         ' The person is flagged as changed before any write.
@@ -383,11 +385,12 @@ A:
                         ' here because the refresh above uses it.
                         rs3.Close()
                     Else
-                        ' Reached only when the last array element did not pair, that is, when no
-                        ' odd-Type stamp of this person follows j. Example with Rec = 5 and j = 3:
-                        ' i = 3 and i = 4 do not match, so at i = 4 the stamp is saved as an open
-                        ' record. If j is itself the last element, i = j triggers it.
-                        If i = Rec - 1 Then 'Ide o niekedajsi zapis - vyvola changed 
+                        ' Reached when the person's next stamp after j is even-Type (another
+                        ' arrival), or when the last array element did not pair, that is, when no
+                        ' stamp of this person follows j. Example with Rec = 5 and j = 3: i = 3 and
+                        ' i = 4 do not match, so at i = 4 the stamp is saved as an open record. If j
+                        ' is itself the last element, i = j triggers it.
+                        If i = Rec - 1 Or (i > j And Pecs(i).pindex = Pecs(j).pindex) Then 'Ide o niekedajsi zapis - vyvola changed 
 
                             PecChanged(Pecs(j).pindex) = True
                             rsvstup = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex = " & Pecs(j).pindex & " ORDER BY OIndex")
@@ -519,6 +522,8 @@ A:
                             Call posledna_zmena()
                             ' Reloads Peciatky so the next stamp sees this open record.
                             rs.Requery()
+                            ' Ends the inner loop, so j is not paired with a later stamp as well.
+                            i = Rec
                         End If
                     End If
                 Next

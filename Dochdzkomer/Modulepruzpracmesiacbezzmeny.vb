@@ -75,7 +75,7 @@ err_gui:
 err_gui:
         pDelPeciRS.Close()
     End Function
-    Private Sub DelToltPec2(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean)
+    Private Sub DelToltPec2(ByRef PecDat As Date, ByVal ToltPIndex As Short, ByRef pom As Boolean)
         On Error GoTo err_gui
         Dim pDelPeciRS As DAO.Recordset
         pDelPeciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 AND smena>=4 and timevalue(time2)='0:00:00'  ORDER BY Date")
@@ -86,7 +86,7 @@ err_gui:
         pDelPeciRS.Close()
 err_gui:
     End Sub
-    Private Sub DelToltPec3(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean, ByRef Datum As Date, ByRef interval1 As String)
+    Private Sub DelToltPec3(ByRef PecDat As Date, ByVal ToltPIndex As Short, ByRef pom As Boolean, ByVal Datum As Date, ByVal interval1 As String)
         Dim interval2 As Single
         Dim max_datum As Date
         ' znizit is module-level and is reset before the error handler is set, so callers see 0
@@ -129,7 +129,7 @@ err_gui:
         pDelPeciRS.Close()
 err_gui:
     End Sub
-    Private Sub EditToltPec(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset)
+    Private Sub EditToltPec(ByVal PecDat As Date, ByVal ToltPIndex As Short, ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset)
         On Error GoTo err_gui
         Dim pEditPeciRS As DAO.Recordset
         pEditPeciRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & PecDat & "') AND HodinyvRSmene = 0 AND Type < 3 ORDER BY Date")

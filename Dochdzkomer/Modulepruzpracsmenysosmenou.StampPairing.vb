@@ -6,9 +6,9 @@ Partial Module Modulepruzpracsmenysosmenou
 
     ''' <summary>
     ''' Pairs the Rec stamps in Pecs with Peciatky records. The first pass closes records still open
-    ''' (Type = 2) with a matching departure. The second pass writes a record for each arrival:
-    ''' closed if a later departure of the same person exists, open otherwise. Odd Pecs Type means a
-    ''' departure and even means an arrival.
+    ''' (Type = 2) with the person's first stamp when that is a departure. The second pass writes a
+    ''' record for each arrival: closed if the person's next stamp is a departure, open otherwise.
+    ''' Odd Pecs Type means a departure and even means an arrival.
     ''' </summary>
     Private Sub ProcessData(ByVal Rec As Short, ByRef Pecs() As TPecs)
         Dim pecIdx As Short
@@ -41,8 +41,8 @@ Partial Module Modulepruzpracsmenysosmenou
 
             For pecIdx = 0 To Rec - 1
 
-                ' Only a departure of the same person can close the open record. The first such
-                ' stamp in Pecs wins, because the loop is ended after it.
+                ' Only a departure of the same person can close the open record, and only when it
+                ' is that person's first stamp in Pecs; an arrival first leaves the record open.
                 If (Pecs(pecIdx).Type And 1) = 1 And Pecs(pecIdx).pindex = rsPec.Fields(0).Value Then
 
                     datum = DateValue(CStr(rsPec.Fields(1).Value))
@@ -207,6 +207,8 @@ Partial Module Modulepruzpracsmenysosmenou
                         pecIdx = Rec
                     End If
                     pecIdx = Rec
+                ElseIf Pecs(pecIdx).pindex = rsPec.Fields(0).Value Then
+                    pecIdx = Rec
                 End If
             Next
 
@@ -219,8 +221,8 @@ Partial Module Modulepruzpracsmenysosmenou
         For pecIdx = 0 To Rec - 1
 
             If (Pecs(pecIdx).Type And 1) = 0 Then
-                ' The scan starts at the arrival itself and takes the first later departure of the
-                ' same person.
+                ' The scan starts at the arrival itself and takes the same person's next stamp when
+                ' that is a departure.
                 For endIdx = pecIdx To Rec - 1
                     If (Pecs(endIdx).Type And 1) = 1 And Pecs(pecIdx).pindex = Pecs(endIdx).pindex Then
                         ExtState = False
@@ -385,9 +387,10 @@ errExt:
                         rsSet.Close()
 
                     Else
-                        ' The arrival is stored open only once the scan reaches the last stamp
-                        ' without finding its departure.
-                        If endIdx = Rec - 1 Then
+                        ' The arrival is stored open when the person's next stamp is another
+                        ' arrival, or once the scan reaches the last stamp without finding its
+                        ' departure.
+                        If endIdx = Rec - 1 Or (endIdx > pecIdx And Pecs(endIdx).pindex = Pecs(pecIdx).pindex) Then
                             ExtState = True
                             PecChanged(Pecs(pecIdx).pindex) = True
                             datum = DateValue(CStr(Pecs(pecIdx).time))
@@ -521,6 +524,8 @@ errExt:
                             ' Refreshes the recordset so the added open record is included for the
                             ' following arrivals.
                             rsPec.Requery()
+                            ' Ends the scan, so the arrival is not paired with a later stamp as well.
+                            endIdx = Rec
                         End If
                     End If
                 Next

@@ -45,7 +45,7 @@ Err_Renamed:
         vyhbaRS.Close()
 Err_Renamed:
     End Sub
-    Private Sub EditToltPec(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset)
+    Private Sub EditToltPec(ByVal PecDat As Date, ByVal ToltPIndex As Short, ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset)
         On Error GoTo Err_Renamed
         Dim vyhbaRS As DAO.Recordset
         vyhbaRS = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & CStr(PecDat) & "') AND HodinyvRSmene = 0 AND Type < 3 ORDER BY Date")

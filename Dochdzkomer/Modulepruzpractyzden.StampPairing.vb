@@ -5,9 +5,9 @@ Partial Module Modulepruzpractyzden
     Private Sub ProcessData(ByVal Rec As Short, ByRef Pecs() As TPecs)
 
         ' Two passes over Pecs, where Rec entries are used, odd Type means departure and even Type
-        ' means arrival. The first pass closes stored rows with Type = 2 using the first departure
-        ' in Pecs for the same person. The second pass pairs each arrival with the next departure
-        ' of the same person, or stores it alone when none follows.
+        ' means arrival. The first pass closes stored rows with Type = 2 using the person's first
+        ' stamp in Pecs when that is a departure. The second pass pairs each arrival with the
+        ' person's next stamp when that is a departure, or stores it alone otherwise.
         Dim DatasetPec1, DatasetOsoba, DatasetNast, DatasetPec, DatasetDen As DAO.Recordset
         Dim r As Short
         Dim pocprichodov As Short
@@ -177,6 +177,9 @@ Partial Module Modulepruzpractyzden
                     End If
                     ' Setting i to Rec ends the scan, so each open row is closed with the first
                     ' matching departure only.
+                    i = Rec
+                ElseIf Pecs(i).pindex = DatasetPec1.Fields(0).Value Then
+                    ' The person's first stamp is an arrival, so the row stays open.
                     i = Rec
                 End If
             Next i
@@ -365,10 +368,11 @@ L0:
                         j = Rec
                         DatasetNast.Close()
                     Else
-                        ' This branch runs for every non-matching j but acts only at the last
-                        ' index. It is reached only when no later departure of this person exists,
-                        ' including when the arrival is the last entry.
-                        If j = Rec - 1 Then 'AK nie je propojene rovnakym pindex-om vypocitaj to
+                        ' This branch runs for every non-matching j but acts only at the person's
+                        ' next arrival or at the last index, that is, when no departure of this
+                        ' person follows before another arrival, including when the arrival is the
+                        ' last entry.
+                        If j = Rec - 1 Or (j > i And Pecs(j).pindex = Pecs(i).pindex) Then 'AK nie je propojene rovnakym pindex-om vypocitaj to
                             PecChanged(Pecs(i).pindex) = True '+ ODPOCTENA PECIATKA
                             DatasetOsoba = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex = " & Pecs(i).pindex & " ORDER BY OIndex")
                             DatasetNast = datadb.OpenRecordset("SELECT * FROM Settings WHERE time1<=datevalue('" & DateValue(Pecs(i).time) & "') and PIndex = " & Pecs(i).pindex & " ORDER BY Time1,time2")
@@ -496,6 +500,8 @@ L0:
                             DatasetPec1.Update(1, False)
                             posledna_zmena()
                             DatasetPec1.Requery()
+                            ' Ends the search, so the arrival is not paired with a later stamp as well.
+                            j = Rec
                         End If
                     End If
                 Next

@@ -100,7 +100,7 @@ error_handler:
 
         Spocitaj3 = ratc
     End Function
-    Private Sub DelToltPec2(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean)
+    Private Sub DelToltPec2(ByRef PecDat As Date, ByVal ToltPIndex As Short, ByRef pom As Boolean)
 
         On Error GoTo error_handler
         Dim PeciRS As DAO.Recordset
@@ -115,7 +115,7 @@ error_handler:
 error_handler:
 
     End Sub
-    Private Sub DelToltPec3(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean, ByRef Datum As Date, ByRef interval1 As String)
+    Private Sub DelToltPec3(ByRef PecDat As Date, ByVal ToltPIndex As Short, ByRef pom As Boolean, ByVal Datum As Date, ByVal interval1 As String)
         Dim PeciRS As DAO.Recordset
         Dim dtm As Date
         Dim intervalraw As Single
@@ -160,7 +160,7 @@ error_handler:
 error_handler:
 
     End Sub
-    Private Sub EditToltPec(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset)
+    Private Sub EditToltPec(ByVal PecDat As Date, ByVal ToltPIndex As Short, ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset)
 
         On Error GoTo error_handler
 

@@ -120,6 +120,7 @@ Partial Public Class frmNewPec
                             rsdoch.Fields(22).Value = rsdoch.Fields(22).Value - rsdoch.Fields(18).Value
                             rsdoch.Fields(18).Value = 0
                         ElseIf TSmena = tabodchod(16) Then
+                            hodmenu = hodmenu + rsdoch.Fields(19).Value
                             rsdoch.Fields(19).Value = 0
                         ElseIf TSmena = tabodchod(14) Then
                             rsdoch.Fields(20).Value = 0

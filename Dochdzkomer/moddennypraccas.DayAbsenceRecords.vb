@@ -403,7 +403,7 @@ DelToltPec_Err:
         '</EhFooter>
     End Function
 
-    Sub DelToltPec2(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean)
+    Sub DelToltPec2(ByRef PecDat As Date, ByVal ToltPIndex As Short, ByRef pom As Boolean)
 
         '--- vymaže záznam o držaní pečiatky
         '-------------------------------------
@@ -437,7 +437,7 @@ DelToltPec_Err:
         '</EhFooter>
     End Sub
 
-    Sub DelToltPec3(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef pom As Boolean, ByRef Datum As Date, ByRef interval1 As String)
+    Sub DelToltPec3(ByRef PecDat As Date, ByVal ToltPIndex As Short, ByRef pom As Boolean, ByVal Datum As Date, ByVal interval1 As String)
         Dim pridaj As Single
         ' znizit is module-level. It is reset on each call and then collects the column 18 hours
         ' of type 11 records visited below.

@@ -1,6 +1,6 @@
 Partial Module moddennypraccas
 
-    Public Sub EditToltPec(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset)
+    Public Sub EditToltPec(ByVal PecDat As Date, ByVal ToltPIndex As Short, ByRef PeciRS As DAO.Recordset, ByRef nastrs As DAO.Recordset)
         On Error GoTo ErrorHandler ' ======= ON ERROR OTHER TOLT ======
         Dim newtoltrs As DAO.Recordset
         newtoltrs = datadb.OpenRecordset("SELECT * FROM Peciatky WHERE PIndex = " & ToltPIndex & " AND DateValue(Date) = DateValue('" & CStr(PecDat) & "') AND HodinyvRSmene = 0 AND Type < 3 ORDER BY Date")

@@ -3,9 +3,9 @@ Imports DAO
 Partial Module moddennypraccas
 
     ''' <summary>
-    ''' Pairs each arrival stamp in Pecs(0 To Rec - 1) with a departure of the same person and
-    ''' stores one day record per arrival. An arrival with no departure still gets a record, with
-    ''' Time2 equal to Time1.
+    ''' Pairs each arrival stamp in Pecs(0 To Rec - 1) with the same person's next stamp when that
+    ''' is a departure, and stores one day record per arrival. An arrival with no departure still
+    ''' gets a record, with Time2 equal to Time1.
     ''' </summary>
     Public Sub ProcessData(ByVal Rec As Short, ByRef Pecs() As Modulespol.TPecs)
         Dim i, j As Short
@@ -22,8 +22,8 @@ Partial Module moddennypraccas
             ' Starting at i cannot match Pecs(i) itself, since its bit 0 is clear. A departure is
             ' found only if it comes after the arrival in Pecs.
             For j = i To Rec - 1
-                ' The first departure of the same pindex wins, so Pecs must be ordered by time
-                ' within each person.
+                ' The next stamp of the same pindex pairs when it is a departure, so Pecs must be
+                ' ordered by time within each person.
                 If ((Pecs(j).Type And 1) = 1 And (Pecs(i).pindex = Pecs(j).pindex)) Then
                     PecChanged(Pecs(i).pindex) = True
                     rs = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex = " & Pecs(i).pindex & " ORDER BY OIndex")
@@ -194,9 +194,9 @@ L2:
                     j = Rec
                     rs1.Close()
                 Else
-                    ' This is reached only when the scan got to the last stamp without a matching
-                    ' departure.
-                    If j = Rec - 1 Then
+                    ' This is reached when the person's next stamp is another arrival, or when the
+                    ' scan got to the last stamp without a matching departure.
+                    If j = Rec - 1 Or (j > i And Pecs(j).pindex = Pecs(i).pindex) Then
                         PecChanged(Pecs(i).pindex) = True
 
                         rs = datadb.OpenRecordset("SELECT * FROM Persons WHERE PIndex = " & Pecs(i).pindex & " ORDER BY OIndex")
@@ -322,6 +322,8 @@ L2:
                         rs4.Update(1, False)
                         posledna_zmena()
                         rs4.Requery()
+                        ' Ends the search, so the arrival is not paired with a later stamp as well.
+                        j = Rec
                     End If
                 End If
             Next j

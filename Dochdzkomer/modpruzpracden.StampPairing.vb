@@ -189,8 +189,9 @@ Partial Module modpruzpracden
 
         ' Dodatocne peciatky
         PecSet = datadb.OpenRecordset("SELECT * FROM Peciatky ORDER BY Time1")
-        ' Second pass: an even-typed stamp is paired with the next odd-typed stamp of the same
-        ' person, searching forward in array order, and the pair is stored as a new row.
+        ' Second pass: an even-typed stamp is paired with the next stamp of the same person,
+        ' searching forward in array order, when that is odd-typed, and the pair is stored as a
+        ' new row.
         For i = 0 To Rec - 1
             If (Pecs(i).Type And 1) = 0 Then
                 For IX = i To Rec - 1
@@ -370,9 +371,10 @@ Nic:
                         ' Setting IX to Rec ends the inner loop after the first pairing.
                         IX = Rec
                         s.Close()
-                    ElseIf IX = Rec - 1 Then
+                    ElseIf IX = Rec - 1 Or (IX > i And Pecs(IX).pindex = Pecs(i).pindex) Then
 
-                        ' This is reached on the last array entry when no closing stamp was found.
+                        ' This is reached on the person's next stamp when that is even-typed (another
+                        ' arrival), or on the last array entry when no closing stamp was found.
                         ' The row is stored with its end time equal to its start time, field 3 = 2
                         ' and field 5 = 1, and DelToltPec2 gets True instead of False.
                         PecChanged(Pecs(i).pindex) = True
@@ -508,6 +510,8 @@ Nic:
                         PecSet.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
                         posledna_zmena()
                         PecSet.Requery()
+                        ' Ends the inner loop, so the stamp is not paired with a later one as well.
+                        IX = Rec
                     End If
                 Next
             End If

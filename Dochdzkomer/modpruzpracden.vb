@@ -94,7 +94,7 @@ error_:
         rs.Close()
 error_:
     End Sub
-    Private Sub EditToltPec(ByRef PecDat As Date, ByRef ToltPIndex As Short, ByRef PeciRS As Recordset, ByRef nastrs As Recordset)
+    Private Sub EditToltPec(ByVal PecDat As Date, ByVal ToltPIndex As Short, ByRef PeciRS As Recordset, ByRef nastrs As Recordset)
         Dim rs As Recordset
         On Error GoTo error_
 

@@ -112,4 +112,28 @@ Public Class CorrectionTests
                         Assert.Empty(Harness.Messages)
                     End Sub)
     End Sub
+
+    ''' <summary>
+    ''' frmNewPec: the hours of today's overtime entry (Nadčas) changed from 2 to 3 add the 1 hour
+    ''' difference to the day's worked hours, not the whole 3.
+    ''' </summary>
+    <Fact>
+    Public Sub NewPecOvertimeEntryEditedAddsTheDifferenceToTheDay()
+        Harness.Run(Sub()
+                        Dim f = PersonView()
+                        Dim spolu = CDbl(Rows("SELECT HodinySpolu FROM Peciatky WHERE PIndex = 1 AND Smena < 4").Single())
+                        Dim rs = datadb.OpenRecordset("SELECT * FROM Peciatky")
+                        rs.AddNew()
+                        For i = 8 To 35 : rs.Fields(i).Value = 0 : Next
+                        rs.Fields(0).Value = 1 : rs.Fields(1).Value = Today : rs.Fields(2).Value = Today : rs.Fields(3).Value = 4 : rs.Fields(4).Value = 12
+                        rs.Fields(5).Value = 0 : rs.Fields(6).Value = Today : rs.Fields(7).Value = 1 : rs.Fields(19).Value = 2 : rs.Fields(36).Value = " "
+                        rs.Update() : rs.Close()
+                        f.Toolbar1.Items(3).PerformClick()   ' Vlož
+                        Dim d = Global.Dochádzkomer.My.MyProject.Forms.frmNewPec
+                        Dim r = Enumerable.Range(1, d.dbgDoch.Rows - 1).Single(Function(x) d.dbgDoch.get_TextArray(x * d.dbgDoch.Cols + 7) = tabodchod(16))
+                        d.dbgDoch.set_TextArray(r * d.dbgDoch.Cols + 8, "3")
+                        d.cmdOk.PerformClick()
+                        Assert.Equal(spolu + 1, CDbl(Rows("SELECT HodinySpolu FROM Peciatky WHERE PIndex = 1 AND Smena < 4").Single()))
+                    End Sub)
+    End Sub
 End Class

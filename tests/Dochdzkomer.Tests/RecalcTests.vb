@@ -381,4 +381,57 @@ Public Class RecalcTests
                         Assert.ThrowsAny(Of Exception)(Sub() ViewTests.Stamps(#3/4/2024 7:00#, #3/4/2024 15:00#, #3/1/2024 7:00#, #3/1/2024 15:00#))
                     End Sub)
     End Sub
+
+    ''' <summary>Stamps of employee 1 (pairs time, type) stored by the month mode's own pairing (Modulepruzpracmesiacbezzmeny.ProcessData).</summary>
+    Private Shared Sub MonthStamps(ParamArray st As Object())
+        Dim p(st.Length \ 2 - 1) As Modulespol.TPecs
+        For i = 0 To p.Length - 1
+            p(i).pindex = 1 : p(i).time = CDate(st(2 * i)) : p(i).Type = CShort(st(2 * i + 1))
+        Next
+        Harness.CallPrivate(GetType(frmMain).Assembly.GetType("Dochádzkomer.Modulepruzpracmesiacbezzmeny"), "ProcessData", CShort(p.Length), p)
+    End Sub
+
+    ''' <summary>
+    ''' Month without shifts, stamps paired: an arrival left open on 1.3. stays open when the batch starts with
+    ''' an arrival, and of two arrivals (7:00, 8:00) before one departure (15:00) the first is stored without
+    ''' an end, so the departure ends the 8:00 record only.
+    ''' </summary>
+    <Fact>
+    Public Sub MonthPairingEndsOneRecordWithEachDeparture()
+        Harness.Run(Sub()
+                        ViewTests.NewDatabaseWithEmployee()
+                        ViewTests.Stamps(#3/1/2024 7:00#)
+                        MonthStamps(#3/4/2024 7:00#, 0, #3/4/2024 8:00#, 0, #3/4/2024 15:00#, 1)
+                        Assert.Equal({"01.03.2024 7:00:00;01.03.2024 7:00:00;2", "04.03.2024 7:00:00;04.03.2024 7:00:00;0", "04.03.2024 8:00:00;04.03.2024 15:00:00;1"},
+                                     Harness.Rows("SELECT Time1, Time2, Type FROM Peciatky WHERE PIndex = 1 AND Type < 3 ORDER BY Time1"))
+                    End Sub)
+    End Sub
+
+    ''' <summary>Month without shifts: a downloaded departure closes the arrival left open earlier that day.</summary>
+    <Fact>
+    Public Sub MonthPairingClosesTheOpenArrival()
+        Harness.Run(Sub()
+                        ViewTests.NewDatabaseWithEmployee()
+                        ViewTests.Stamps(#3/4/2024 7:00#)
+                        MonthStamps(#3/4/2024 15:00#, 1)
+                        Assert.Equal({"04.03.2024 7:00:00;04.03.2024 15:00:00;1"}, Harness.Rows("SELECT Time1, Time2, Type FROM Peciatky WHERE PIndex = 1 AND Type < 3"))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The download of a day that ends with a departure for time off in lieu (type 5) turns each of the
+    ''' absent days already filled in after it (5.3. and 6.3.) into NV (code 8), not the first one only.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadCarriesTheDeparturesAbsenceIntoEveryLaterAbsentDay()
+        Harness.Run(Sub()
+                        ViewTests.NewDatabaseWithEmployee()
+                        Dim nastrs = datadb.OpenRecordset("SELECT * FROM Settings WHERE PIndex = 1")
+                        For Each d In {#3/5/2024#, #3/6/2024#}
+                            Harness.CallPrivate(GetType(frmMain).Assembly.GetType("Dochádzkomer.modpruzpracden"), "NovyPec", nastrs, d)
+                        Next
+                        ViewTests.TypedStamps(#3/4/2024 7:00#, 0, #3/4/2024 15:00#, 5)
+                        Assert.Equal({"8", "8"}, Harness.Rows("SELECT Smena FROM Peciatky WHERE PIndex = 1 AND Date > #3/4/2024# ORDER BY Time1"))
+                    End Sub)
+    End Sub
 End Class
