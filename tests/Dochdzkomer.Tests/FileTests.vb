@@ -23,6 +23,14 @@ Public Class FileTests
         Return name
     End Function
 
+    ''' <summary>The program behind the licence with the given file opened through Súbor → Otvoriť.</summary>
+    Private Shared Function OpenedBehindLicence(name As String) As frmMain
+        Dim f = Harness.BehindLicence()
+        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
+        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+        Return f
+    End Function
+
     ''' <summary>Stamps of employee 1 on the given days, 7:00 to 15:00, into the open database.</summary>
     Private Shared Sub AddStamps(ParamArray days As Date())
         Dim rs = datadb.OpenRecordset("SELECT * FROM Peciatky")
@@ -167,9 +175,7 @@ Public Class FileTests
     Public Sub SaveFromDateKeepsLaterStampsInCopy()
         Harness.Run(Sub()
                         Dim name = SavedDatabase(#1/5/2024#, #2/5/2024#, #3/5/2024#)
-                        Dim f = Harness.BehindLicence()
-                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
-                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Dim f = OpenedBehindLicence(name)
                         For k = 1 To 2
                             Dim copy = Path.Combine(Path.GetDirectoryName(name), "od" & k & ".tin")
                             Harness.DialogHandlers("Form") = Sub(d) d.BeginInvoke(Sub()
@@ -190,9 +196,7 @@ Public Class FileTests
     Public Sub ExportTo2003AsksThenClosesTheProgram()
         Harness.Run(Sub()
                         Dim name = SavedDatabase(#1/5/2024#)
-                        Dim f = Harness.BehindLicence()
-                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
-                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Dim f = OpenedBehindLicence(name)
                         Harness.Answers.Enqueue(DialogResult.No)
                         f.mnuexport2003_Click(f.mnuexport2003, EventArgs.Empty)
                         Assert.Equal(name, FileName)
@@ -227,9 +231,7 @@ Public Class FileTests
     Public Sub ExportTo2003OfAFileThatDoesNotOpenIsReported()
         Harness.Run(Sub()
                         Dim name = SavedDatabase(#1/5/2024#)
-                        Dim f = Harness.BehindLicence()
-                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
-                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Dim f = OpenedBehindLicence(name)
                         File.Move(name, name & ".old")
                         Harness.Messages.Clear()
                         Harness.Answers.Enqueue(DialogResult.Yes)
@@ -245,9 +247,7 @@ Public Class FileTests
     Public Sub SaveFromDateThatFailsKeepsTheFileInWork()
         Harness.Run(Sub()
                         Dim name = SavedDatabase()
-                        Dim f = Harness.BehindLicence()
-                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
-                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Dim f = OpenedBehindLicence(name)
                         Dim copy = Path.Combine(Path.GetDirectoryName(name), "od.tin")
                         Harness.Messages.Clear()
                         Harness.AnswerInputBox("1.2.2024")
@@ -264,9 +264,7 @@ Public Class FileTests
     Public Sub SaveFromDateReplacesAnEarlierCopy()
         Harness.Run(Sub()
                         Dim name = SavedDatabase(#1/5/2024#, #2/5/2024#, #3/5/2024#)
-                        Dim f = Harness.BehindLicence()
-                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
-                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Dim f = OpenedBehindLicence(name)
                         Dim copy = Path.Combine(Path.GetDirectoryName(name), "od.tin")
                         ' The user's "replace it?" answer: Mono's own prompt inside the file dialog is not answered here.
                         f.dlgCommonDialog1.OverwritePrompt = False
@@ -286,9 +284,7 @@ Public Class FileTests
     Public Sub SaveFromDateAfterASaveKeepsLaterChanges()
         Harness.Run(Sub()
                         Dim name = SavedDatabase(#1/5/2024#)
-                        Dim f = Harness.BehindLicence()
-                        Harness.AnswerFileDialog(f.dlgCommonDialog, name)
-                        f.mnuOpen_Click(f.mnuOpen, EventArgs.Empty)
+                        Dim f = OpenedBehindLicence(name)
                         f.mnuSave_Click(f.mnuSave, EventArgs.Empty)
                         AddStamps(#2/5/2024#)
                         Harness.AnswerInputBox("1.1.2024")

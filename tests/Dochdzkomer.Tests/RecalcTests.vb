@@ -384,10 +384,7 @@ Public Class RecalcTests
 
     ''' <summary>Stamps of employee 1 (pairs time, type) stored by the month mode's own pairing (Modulepruzpracmesiacbezzmeny.ProcessData).</summary>
     Private Shared Sub MonthStamps(ParamArray st As Object())
-        Dim p(st.Length \ 2 - 1) As Modulespol.TPecs
-        For i = 0 To p.Length - 1
-            p(i).pindex = 1 : p(i).time = CDate(st(2 * i)) : p(i).Type = CShort(st(2 * i + 1))
-        Next
+        Dim p = ViewTests.TypedPecs(st)
         Harness.CallPrivate(GetType(frmMain).Assembly.GetType("Dochádzkomer.Modulepruzpracmesiacbezzmeny"), "ProcessData", CShort(p.Length), p)
     End Sub
 

@@ -24,12 +24,18 @@ Public Class ViewTests
 
     ''' <summary>Stamps of employee 1 as the download stores them: pairs time, type.</summary>
     Friend Shared Sub TypedStamps(ParamArray st As Object())
+        Dim p = TypedPecs(st)
+        sprav(p.Length - 1, p, True, "")
+    End Sub
+
+    ''' <summary>Stamps of employee 1 from pairs time, type, as the pairing gets them.</summary>
+    Friend Shared Function TypedPecs(st As Object()) As Modulespol.TPecs()
         Dim p(st.Length \ 2 - 1) As Modulespol.TPecs
         For i = 0 To p.Length - 1
             p(i).pindex = 1 : p(i).time = CDate(st(2 * i)) : p(i).Type = CInt(st(2 * i + 1))
         Next
-        sprav(p.Length - 1, p, True, "")
-    End Sub
+        Return p
+    End Function
 
     ''' <summary>Employee 1's rules: the Settings columns given as (index, value) pairs.</summary>
     Friend Shared Sub SetRules(ParamArray pairs As Object())
